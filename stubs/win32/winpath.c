@@ -1,0 +1,23 @@
+/* Stand-in for Windows' file-name rules in native code (loaded with LD_PRELOAD).
+ * Mono's MONO_IOMAP maps "\" and letter case for managed file calls only; libgdiplus opens the
+ * files of Image.FromFile, New Bitmap(path) and Image.Save itself with fopen. This library makes
+ * fopen take a path with backslashes as Windows does: "\" is a folder separator and each name
+ * matches without regard to case. Paths without a backslash pass through unchanged. */
+#define _GNU_SOURCE
+#include <dlfcn.h>
+#include <stdio.h>
+#include "winpath.h"
+
+static FILE *open_with(const char *name, const char *path, const char *mode)
+{
+    FILE *(*real)(const char *, const char *) = (FILE *(*)(const char *, const char *))dlsym(RTLD_NEXT, name);
+    if (path && strchr(path, '\\')) {
+        char mapped[4096];
+        win_path(path, mapped, sizeof mapped);
+        return real(mapped, mode);
+    }
+    return real(path, mode);
+}
+
+FILE *fopen(const char *path, const char *mode) { return open_with("fopen", path, mode); }
+FILE *fopen64(const char *path, const char *mode) { return open_with("fopen64", path, mode); }

@@ -1,0 +1,54 @@
+Imports System.Diagnostics
+Imports System.IO
+Imports System.Reflection
+
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Runs a test inside the program's folder, as the start command lays it out. The code finds its
+''' files through Application.StartupPath, the folder of the running executable, so a test that
+''' begins with RunElsewhere is run again by a child process started from that folder.
+''' </summary>
+Public Module ProgramFolder
+    Public ReadOnly Folder As String = "/Bratetec/VectorPro"
+
+    ''' <summary>
+    ''' In the test runner: lays the program out, runs the calling test in the child process, fails
+    ''' with its output if it failed, and returns True. In the child: returns False.
+    ''' </summary>
+    Public Function RunElsewhere() As Boolean
+        If Application.StartupPath = Folder Then Return False
+        Dim test As MethodBase = New StackFrame(1).GetMethod()
+        Dim repo As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../.."))
+        Run("bash", """" & repo & "/layout.sh"" """ & AppDomain.CurrentDomain.BaseDirectory & """", repo)
+        Run("mono", "--debug " & Path.GetFileName(Assembly.GetExecutingAssembly().Location) & " " & test.DeclaringType.FullName & " " & test.Name, Folder)
+        Return True
+    End Function
+
+    Private Sub Run(ByVal program As String, ByVal args As String, ByVal dir As String)
+        Dim start As New ProcessStartInfo(program, args)
+        start.WorkingDirectory = dir
+        start.UseShellExecute = False
+        start.RedirectStandardOutput = True
+        start.RedirectStandardError = True
+        start.EnvironmentVariables("MONO_IOMAP") = "all"
+        start.EnvironmentVariables("LD_PRELOAD") = Folder & "/libwinpath.so"
+        Dim p As Process = Process.Start(start)
+        Dim errors = p.StandardError.ReadToEndAsync()
+        Dim output As String = p.StandardOutput.ReadToEnd()
+        p.WaitForExit()
+        Xunit.Assert.True(p.ExitCode = 0, program & " " & args & " failed:" & vbLf & output & errors.Result)
+    End Sub
+
+    ''' <summary>The child process: runs the test named by its arguments.</summary>
+    Public Sub Main(ByVal args() As String)
+        Dim t As Type = Assembly.GetExecutingAssembly().GetType(args(0))
+        Try
+            t.GetMethod(args(1)).Invoke(Activator.CreateInstance(t), Nothing)
+        Catch ex As TargetInvocationException
+            Console.Error.WriteLine(ex.InnerException.ToString())
+            Environment.Exit(1)
+        End Try
+        Environment.Exit(0)
+    End Sub
+End Module
