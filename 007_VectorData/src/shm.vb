@@ -68,11 +68,11 @@ Friend Class VectorProLink
         VP_CALIBRATE_ERROR = &H193
     End Enum
 
-    Public Enum Errs
-        VP_ERR_NONE = &H3000
-        VP_ERR_NO_VECTORPRO = &H3001
-        VP_ERR_INVALID_CAL = &H3002
-        VP_ERR_CAL_NOT_READY = &H3003
+    Public Enum vpError
+        VECTORPRO_OK = &H3000
+        VECTORPRO_NO_CAMERA = &H3001
+        VECTORPRO_CALIB_ERROR = &H3002
+        VECTORPRO_NO_CAL = &H3003
         VP_ERR_INVALID_TL_CAL = &H3004
         VP_ERR_INVALID_IMAGE_FILE = &H3005
     End Enum
@@ -86,19 +86,19 @@ Friend Class VectorProLink
     ''' Each value is a separate bit, so several can be combined in one Integer. For example, 17 is
     ''' contrast plus too close.
     ''' </summary>
-    Public Enum Warning
+    Public Enum vpWarnings
         VP_WARN_NONE = 0
-        VP_WARN_CONTRAST = 1
-        VP_WARN_BALL_ILLUM = 2
-        VP_WARN_BALL_SIZE = 4
-        VP_WARN_EDGE_QUALITY = 8
-        VP_WARN_TOO_CLOSE = 16
-        VP_WARN_TOO_FAR = 32
-        VP_WARN_NO_PLANES = 64
-        VP_WARN_LOW_PLANES = 128
-        VP_WARN_SPEED = 256
-        VP_WARN_VANGLE = 512
-        VP_WARN_SANGLE = 1024
+        vpWarn_Poor_Ball_Contrast = 1
+        vpWarn_Uneven_Illumination = 2
+        vpWarn_Too_Far_Away = 4
+        vpWarn_Low_Ball_Quality = 8
+        vpWarn_To_Close = 16
+        vpWarn_To_Far = 32
+        vpWarn_No_Planes = 64
+        vpWarn_Low_Planes = 128
+        vpWarn_Speed_Out_Of_Range = 256
+        vpWarn_VAngle_Out_Of_Range = 512
+        vpWarn_SAngle_Out_Of_Range = 1024
     End Enum
 
     Public Sub VectorProAction(ByVal Command As Cmd, Optional ByVal Param1 As Integer = 0, Optional ByVal Param2 As Integer = 0, Optional ByVal LoadPathFile As String = "")

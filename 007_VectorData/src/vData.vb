@@ -342,7 +342,7 @@ Imports SetJ
     Private Sub SecurityDateChk(ByVal CompanyDate As String)
         If LicenseMsgShow Then
             LicenseMsgShow = False
-            Dim DaysToExp As Integer = DateDiff(DateInterval.DayOfYear, Now, CompanyDate)
+            Dim DaysToExp As Integer = DateDiff(DateInterval.DayOfYear, Now, CDate(CompanyDate))
             If DaysToExp < 30 Then
                 If DaysToExp < 0 Then
                     MsgBox(Security.CompanyName & " Vector Pro license has expired. Please contact " & Security.CompanyName & " for assistance.", MsgBoxStyle.Critical, "License Expiration")
@@ -1426,6 +1426,9 @@ Imports SetJ
         VP_CMD_SHOW_SC = &H101DS            ' show the screen capture control
         VP_CMD_TRIGGERUNIT = &H101ES        ' enables trigger callback
         VP_CMD_SHOW_PRODCON = &H101FS       ' shows the production control dlg
+        vpAutoService = &H1020S             ' shows the service center controls
+        vpEngineDown = &H1021S              ' releases the camera while the setup wizard runs
+        vpEngineReset = &H1022S             ' takes the camera back after the setup wizard
     End Enum
     Public Enum vpStatus
         VP_OPS_WAITING = &H2001S   ' Waiting for cmd

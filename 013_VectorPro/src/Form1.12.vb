@@ -299,7 +299,7 @@ Partial Public Class Form1
         ' and the service-center title is applied last.
         If Val(INI.GetIniKeyValue(vpProcessPath & "\" & vpINIFile, "Setup", "ProductionControls", "0")) = 1 Then
             showProductionOnly = True
-            vd.VectorProAction(vd.vpCmd.vpAutoProduction, 0, 0, "")
+            vd.VectorProAction(vd.vpCmd.VP_CMD_SHOW_PRODCON, 0, 0, "")
             If vd.vpHwnd Then vd.SetVpParent(0)
             vd.VectorProAction(4101, 0, 0, "")
             vd.ShowWindow(vd.vpHwnd, 1)

@@ -172,9 +172,9 @@ Partial Public Class Form1
             ' Any value other than exactly "Right-handed", including an empty one, selects the
             ' left hand.
             If Hand = "Right-handed" Then
-                vd.Set_Hand(vData.Hand.RHand)
+                vd.Set_Hand(vData.Hand.Right_Hand)
             Else
-                vd.Set_Hand(vData.Hand.LHand)
+                vd.Set_Hand(vData.Hand.Left_Hand)
             End If
 
             Dim OS As OperatingSystem = Environment.OSVersion

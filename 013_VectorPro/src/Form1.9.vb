@@ -597,7 +597,7 @@ Partial Public Class Form1
         If Val(lShotCnt.Text) > 0 Then
             ' Every ".b" is replaced by "pv.b", so "_42.bmp" becomes "_42pv.bmp". This is skipped
             ' when the counter is "--" or 0.
-            vd.VectorProAction(VectorData.vData.vpCmd.vpcmd_processBallFile, 0, 0, sShotData(Val(lShotCnt.Text)).BallFile.Replace(".b", "pv.b"))
+            vd.VectorProAction(VectorData.vData.vpCmd.VP_CMD_LOAD_IMAGE_FILE, 0, 0, sShotData(Val(lShotCnt.Text)).BallFile.Replace(".b", "pv.b"))
         End If
 
         panPicBall.BringToFront()

@@ -194,7 +194,7 @@ Public Class frmOption
             ' The hand is pushed to the live session only while the customer label contains
             ' "Select". Otherwise only the default hand changes.
             If InStr(fMain.lCustName.Text, "Select") > 0 Then
-                fMain.vd.Set_Hand(VectorData.vData.Hand.Right)
+                fMain.vd.Set_Hand(VectorData.vData.Hand.Right_Hand)
                 fMain.profileFitting.Right_Hand = True
                 fMain.ProfileInstruction.Right_Hand = True
                 fMain.Hand = fMain.Default_Hand
@@ -202,7 +202,7 @@ Public Class frmOption
         Else
             fMain.Default_Hand = "Left-handed"
             If InStr(fMain.lCustName.Text, "Select") > 0 Then
-                fMain.vd.Set_Hand(VectorData.vData.Hand.Left)
+                fMain.vd.Set_Hand(VectorData.vData.Hand.Left_Hand)
                 fMain.profileFitting.Right_Hand = False
                 fMain.ProfileInstruction.Right_Hand = False
                 fMain.Hand = fMain.Default_Hand

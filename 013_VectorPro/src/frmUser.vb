@@ -44,9 +44,9 @@ Public Class frmUser
     fMain.Hand = hand
 
     If hand = "Right-handed" Then
-      fMain.vd.Set_Hand(VectorData.vData.Hand.Right)
+      fMain.vd.Set_Hand(VectorData.vData.Hand.Right_Hand)
     Else
-      fMain.vd.Set_Hand(VectorData.vData.Hand.Left)
+      fMain.vd.Set_Hand(VectorData.vData.Hand.Left_Hand)
     End If
 
   End Sub
