@@ -1,4 +1,4 @@
-Class cFileIni
+Public Class cFileIni
 
    ''' <summary>
    ''' Buffer size in characters for one read; longer values are cut to fit.

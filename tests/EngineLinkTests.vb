@@ -1,0 +1,57 @@
+Imports System.Diagnostics
+Imports System.Runtime.InteropServices
+Imports System.Threading
+Imports Xunit
+
+''' <summary>
+''' vData's link to the camera engine, another process: the shared mapping "VectorProIF" and the
+''' registered message "vpMsg" that the engine broadcasts. A child process plays the engine.
+''' </summary>
+Public Class EngineLinkTests
+    Private Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" (ByVal hFile As IntPtr, ByVal lpAttributes As IntPtr, ByVal flProtect As Integer, ByVal sizeHigh As Integer, ByVal sizeLow As Integer, ByVal lpName As String) As IntPtr
+    Private Declare Function MapViewOfFile Lib "kernel32" (ByVal hMapping As IntPtr, ByVal access As UInteger, ByVal offHigh As UInteger, ByVal offLow As UInteger, ByVal bytes As UInteger) As IntPtr
+    Private Declare Function RegisterWindowMessage Lib "user32" Alias "RegisterWindowMessageA" (ByVal name As String) As Integer
+    Private Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As Integer
+
+    <Fact>
+    Public Sub TheEngineTakesTheCommandAndItsStatusReachesvData()
+        Dim vd As New VectorData.vData()
+        Dim status As Double = 0
+        AddHandler vd.StatusUpdate, Sub(msg As Double, twoClick As Boolean) status = msg
+        vd.StartFileMapping(5414900)
+        Dim r As New Random()
+        Dim level As Integer = r.Next(1, 18), gain As Integer = r.Next(1, 34)
+        vd.SetMicroPhoneSensitivity(level, gain, False)
+
+        Dim start As New ProcessStartInfo("mono", "VectorPro.Tests.exe " & GetType(EngineLinkTests).FullName & " Engine")
+        start.UseShellExecute = False
+        start.WorkingDirectory = AppDomain.CurrentDomain.BaseDirectory
+        start.RedirectStandardError = True
+        Dim engine As Process = Process.Start(start)
+        Dim errors As String = engine.StandardError.ReadToEnd()
+        engine.WaitForExit()
+        Assert.True(engine.ExitCode = 0, errors)
+
+        Dim limit As Date = Now.AddSeconds(10)
+        Do While status = 0 And Now < limit
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Assert.Equal(305, status) ' VP_OPS_VPRO_CONNECTED
+        Assert.Equal(level & "/" & gain, vd.Trigger_Level & "/" & vd.Trigger_Gain)
+        ' Each engine restart maps the memory again: what is in it stays.
+        vd.StartFileMapping(5414900)
+        Assert.Equal(level & "/" & gain, vd.Trigger_Level & "/" & vd.Trigger_Gain)
+    End Sub
+
+    ''' <summary>The engine, in the child process: sets the trigger it is given, then says it is connected.</summary>
+    Public Sub Engine()
+        Dim view As IntPtr = MapViewOfFile(CreateFileMapping(New IntPtr(-1), IntPtr.Zero, 4, 0, 5414900, "VectorProIF"), 2, 0, 0, 0)
+        Assert.Equal(&H101C, Marshal.ReadInt32(view, 0)) ' cmd: VP_CMD_SET_TRIGGER
+        Marshal.WriteInt32(view, 460, Marshal.ReadInt32(view, 8)) ' Trigger_Level = Param1
+        Marshal.WriteInt32(view, 464, Marshal.ReadInt32(view, 12)) ' Trigger_Gain = Param2
+        Marshal.WriteInt32(view, 160, 1) ' connected
+        Marshal.WriteInt32(view, 0, &H1000) ' cmd: VP_CMD_NONE, done
+        PostMessage(New IntPtr(&HFFFF), RegisterWindowMessage("vpMsg"), IntPtr.Zero, New IntPtr(305))
+    End Sub
+End Class
