@@ -806,6 +806,13 @@ Public Class cPractice
         picOvr.Refresh()
     End Sub
 
+    ' The flag follows the stamp as it is dragged, so that SaveFlagPosition saves where it was let go.
+    Private Sub picOvr_MouseMove(ByVal sender As Object, ByVal e As MouseEventArgs)
+        If IsNothing(stamp2) Then Return
+        FlagPosX = CInt(stamp2.Bounds.Left) + 50
+        FlagPosY = CInt(stamp2.Bounds.Top) + 50
+    End Sub
+
     Private Sub fswPractice_Changed(ByVal sender As Object, ByVal e As System.IO.FileSystemEventArgs) Handles fswPractice.Changed
 
 
