@@ -135,7 +135,7 @@ Namespace Annotations
                 Dim o As AnnDrawable = If(t Is Nothing, Nothing, TryCast(Activator.CreateInstance(t), AnnDrawable))
                 If o Is Nothing Then Return Nothing
                 Dim n() As Single = Array.ConvertAll(f.Skip(2).Take(5).ToArray(), Function(s) Single.Parse(s, CultureInfo.InvariantCulture))
-                If n(0) > 0 Then o.Pen = New AnnPen(Color.FromArgb(CInt(f(1))), New AnnLength(n(0), AnnUnit.Pixel))
+                o.Pen = New AnnPen(Color.FromArgb(CInt(f(1))), New AnnLength(n(0), AnnUnit.Pixel))
                 o.Box = New AnnRectangle(n(1), n(2), n(3), n(4), AnnUnit.Pixel)
                 If TypeOf o Is AnnStampObject AndAlso f.Length > 7 Then
                     DirectCast(o, AnnStampObject).Picture = New AnnPicture(Image.FromStream(New MemoryStream(Convert.FromBase64String(f(7)))))
