@@ -223,6 +223,8 @@ Public Class Form1
             ' Outside AUTO mode this only closes the form; the copy steps run only when started
             ' with the AUTO argument.
             If Microsoft.VisualBasic.Command <> "AUTO" Then
+                ' Mono ignores Close on a disabled form, and butOk_Click disabled it.
+                Me.Enabled = True
                 Me.Close()
                 Exit Sub
             End If
