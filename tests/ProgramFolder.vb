@@ -18,6 +18,9 @@ Public Module ProgramFolder
     ''' </summary>
     Public Function RunElsewhere() As Boolean
         If Application.StartupPath = Folder Then Return False
+        ' Keeps this process connected to the X server while children come and go: Xvfb resets
+        ' when its last client leaves, and a client that connects meanwhile fails.
+        Dim screenSize As Size = Screen.PrimaryScreen.Bounds.Size
         Dim test As MethodBase = New StackFrame(1).GetMethod()
         Dim repo As String = Path.GetFullPath(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "../../../.."))
         Run("bash", """" & repo & "/layout.sh"" """ & AppDomain.CurrentDomain.BaseDirectory & """", repo)
