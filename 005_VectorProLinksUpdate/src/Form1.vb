@@ -17,7 +17,10 @@ Public Class Form1
             ' Moving the form far above the screen keeps it running but out of sight.
             Me.Top = -10000
         End If
-        ' The update waits 4000 ms while the 200 ms timer adds a dot, about 20 dots in all.
+        ' The update waits 4000 ms while the 200 ms timer adds a dot, about 20 dots in all. Both
+        ' timers raise Elapsed on this form's thread: under Mono the labels can't be set from another.
+        tmr.SynchronizingObject = Me
+        tmrcnt.SynchronizingObject = Me
         tmr.Interval = 4000
         tmr.Enabled = True
         tmrcnt.Interval = 200
@@ -25,7 +28,7 @@ Public Class Form1
     End Sub
 
     Private Sub tmr_Elapsed(ByVal sender As Object, ByVal e As System.Timers.ElapsedEventArgs) Handles tmr.Elapsed
-        ' Both timers keep firing on pool threads while enabled, so they are stopped first to run
+        ' Both timers keep firing while enabled, so they are stopped first to run
         ' the update once and end the dots.
         tmr.Enabled = False
         tmrcnt.Enabled = False
