@@ -44,6 +44,60 @@ Public Class EngineLinkTests
         Assert.Equal(level & "/" & gain, vd.Trigger_Level & "/" & vd.Trigger_Gain)
     End Sub
 
+    ''' <summary>
+    ''' Behind the licence check, as Engine_Start goes on after it: vData maps the memory and the engine
+    ''' stand-in runs from its folder. Each shot comes as 301 then 303 with its own ball figures and flight;
+    ''' one under [Setup] MinBallSpeed comes back as terminated.
+    ''' </summary>
+    <Fact>
+    Public Sub TheEnginesShotsReachvDataWithTheirFlight()
+        If RunElsewhere() Then Return
+        Dim ini As New VectorData.cFileIni()
+        ini.WriteIniKeyValue("\Bratetec\VectorPro\VectorPro.ini", "Setup", "MinBallSpeed", "100")
+        Dim vd As New VectorData.vData()
+        Dim seen As New List(Of String)
+        AddHandler vd.StatusUpdate, Sub(msg As Double, twoClick As Boolean) seen.Add(msg & " " & twoClick & If(msg = 303, " " & vd.BallSpeedFPS & " " & vd.BallVerticalAngle & " " & vd.BallSideAngle & " " & vd.BallBackSpin & " " & vd.BallSideSpin & " " & vd.FlightCarryDRyds & " " & vd.FlightCarryOLydsTxt, ""))
+        vd.StartFileMapping(5414900)
+
+        Dim folder As String = "/Bratetec/vpProcess/"
+        IO.Directory.CreateDirectory(folder)
+        For Each f As String In New String() {"vpProcess.exe", "vpProcess.exe.config", "libkernel32.so", "libuser32.so"}
+            IO.File.Copy(f, folder & f, True)
+        Next
+        Dim start As New ProcessStartInfo("mono", folder & "vpProcess.exe")
+        start.UseShellExecute = False
+        start.WorkingDirectory = folder
+        start.RedirectStandardInput = True
+        Dim engine As Process = Process.Start(start)
+        Dim shots()() As Double = {New Double() {220, 12, 2, 3000, -600}, New Double() {150, 18, -3, 6500, 400}, New Double() {90, 14, 0, 5000, 0}}
+        For Each s As Double() In shots
+            engine.StandardInput.WriteLine(String.Join(" ", s))
+        Next
+        engine.StandardInput.Close()
+        Dim limit As Date = Now.AddSeconds(30)
+        Do While seen.Count < 7 And Now < limit
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        ' The engine's exit command, as Engine_ShutDown writes it.
+        Marshal.WriteInt32(MapViewOfFile(CreateFileMapping(New IntPtr(-1), IntPtr.Zero, 4, 0, 5414900, "VectorProIF"), 2, 0, 0, 0), 0, &H1001)
+        If Not engine.WaitForExit(5000) Then engine.Kill()
+
+        Dim expected As New List(Of String) From {"305 False"}
+        For Each s As Double() In shots
+            expected.Add("301 False")
+            If s(0) < 100 Then
+                expected.Add("302 False")
+            Else
+                Dim carry, carryOL, total, totalOL, roll, apex, time As Double
+                vd.FlyBall(s(0), s(1), s(3), s(4), s(2), False)
+                vd.GetFlight(carry, carryOL, total, totalOL, roll, apex, time)
+                expected.Add(String.Format("303 False {0:0.0} {1:0.0} {2:0.0} {3} {4} {5:0.0} {6:0.0} yds  {7}", s(0), s(1), s(2), s(3), s(4), carry, carryOL, If(carryOL > 0, "R", "L")))
+            End If
+        Next
+        Assert.Equal(expected, seen)
+    End Sub
+
     ''' <summary>The engine, in the child process: sets the trigger it is given, then says it is connected.</summary>
     Public Sub Engine()
         Dim view As IntPtr = MapViewOfFile(CreateFileMapping(New IntPtr(-1), IntPtr.Zero, 4, 0, 5414900, "VectorProIF"), 2, 0, 0, 0)
