@@ -446,7 +446,7 @@ Public Class player
         ' States other than Paused, Running and Stopped raise no event.
         Select Case e.state
             Case LTMMLib.ltmmPlay_State.ltmmPlay_State_Paused
-                RaiseEvent Player_StateChanged("Paused")
+                RaiseEvent Player_StateChanged("Pause")
                 Exit Select
             Case LTMMLib.ltmmPlay_State.ltmmPlay_State_Running
                 RaiseEvent Player_StateChanged("Running")
