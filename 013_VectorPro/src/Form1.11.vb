@@ -11,6 +11,9 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
+    ' The top view's height above the field, the same as the instruction view's.
+    Private Const Y_DistAboveField As Double = 20
+
     ' This sub plots the ball flights on the ProfileView
     Private Sub DrawPlot(Optional ByVal DrawLastRowYellow As Boolean = True)
         ' An error in one row moves on to the next statement, so the remaining rows are still
@@ -107,6 +110,10 @@ Partial Public Class Form1
             profileFitting.ShowTopSideViewImages()
 
         End With
+    End Sub
+    ' The what-if figures the user typed for an analysis are drawn yellow on the fitting view.
+    Private Sub PlotUserSubmittedBallFlight()
+        If DoAnalysisFlag Then profileFitting.PlotBallFlight(Val(txtBallSpeed.Text), Val(txtLaunch.Text), Val(txtBackSpin.Text), Val(txtSideSpin.Text), Val(txtSideAngle.Text), Color.Yellow)
     End Sub
     Private Sub SinglePlotFitting(ballSpeed As Double, launchAngle As Double, backSpin As Double, sideSpin As Double, sideAngle As Double, ballColor As Color)
         profileFitting.SetBaseImages()

@@ -6,11 +6,6 @@ Imports ClubSensor
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
     Friend Const WM_NCLBUTTONDOWN As Int32 = &HA1
-    Friend Declare Function ReleaseCapture Lib "user32" () As Int32
-    Friend Declare Function SendMessage Lib "user32" Alias "SendMessageA" _
-       (ByVal hwnd As Int32, ByVal wMsg As Int32, ByVal wParam As Int32, ByRef lParam As Int32) As Int32
-    Private Declare Function MoveWindow Lib "user32" _
-       (ByVal hwnd As Int32, ByVal x As Int32, ByVal y As Int32, ByVal nWidth As Int32, ByVal nHeight As Int32, ByVal bRepaint As Int32) As Int32
 
     Public Enum Session
         Instruction = 1
@@ -484,8 +479,8 @@ Partial Public Class Form1
     Private Sub Club_Sensor_ClubData(ByVal DataReady As Boolean, ByVal ErrorMsg As String, ByVal SensorType As ClubSensor.ClubSensor.Sensor) Handles Club_Sensor.ClubData
 
         Select Case SensorType
-            Case ClubSensor.ClubSensor.Sensor.CPM
-            Case ClubSensor.ClubSensor.Sensor.Photo_Sensor
+            Case ClubSensor.ClubSensor.Sensor.GolfTek
+            Case ClubSensor.ClubSensor.Sensor.BrateTec_Sensor_Mat
         End Select
     End Sub
 

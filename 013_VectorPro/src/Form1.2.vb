@@ -80,7 +80,7 @@ Partial Public Class Form1
 
     Public SkillEng As String = ""
     'power pro
-    Public vd As New VectorData.vData
+    Public WithEvents vd As New VectorData.vData
     Public CurrentShortNbr As Integer = 0
     Public CurrRecId As Integer = -1
     Public CurrSessionName As String = ""
@@ -143,28 +143,21 @@ Partial Public Class Form1
 
     Public psInfo2 As New ProcessStartInfo
 
-    Dim vpWizard As New BackgroundWorker
-    Dim vpCaptureBackgroundWorker As New BackgroundWorker
-    Dim SetDirCleanupBackgroundWorker As New BackgroundWorker
-
-    Dim TmrStartUp As New Timer
-    Dim TmrVectorConnected As New Timer
 
     Dim XP_OS As Boolean = True
 
-    Dim loadingDataFlag As Boolean = False
+    Friend loadingDataFlag As Boolean = False
     Dim grdClickRowFlag As Boolean = False
 
     Dim ZoomFlag As Boolean = False          'for zooming 
     Dim ZoomFlagLoad As Boolean = False          'for zooming 
 
     'For PC Tag
-    Dim lClubTag As String = "1"
+    Friend lClubTag As String = "1"
     Dim lLessonTag As String = "1"
 
     'added 2-3
     Dim showCalcClub As Integer = 2
-    Dim Club_Sensor As New ClubSensor.ClubSensor
     Dim COMPortLazer As String = "COM4"
     Dim vProStarting As Boolean = False
 
@@ -183,7 +176,7 @@ Partial Public Class Form1
 
     Dim WizardRunning As Boolean = False
 
-    Dim ShowDefaultTriggerMsg As Boolean = True
+    Friend ShowDefaultTriggerMsg As Boolean = True
 
     Dim MouseRow As Integer = 0
 

@@ -12,10 +12,10 @@ Imports cProfile
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Private WithEvents vpWizard As System.ComponentModel.BackgroundWorker
-    Private WithEvents vpCaptureBackgroundWorker As System.ComponentModel.BackgroundWorker
-    Private WithEvents SetDirCleanupBackgroundWorker As System.ComponentModel.BackgroundWorker
-    Private WithEvents TmrStartUp As System.Windows.Forms.Timer
+    Private WithEvents vpWizard As New System.ComponentModel.BackgroundWorker
+    Private WithEvents vpCaptureBackgroundWorker As New System.ComponentModel.BackgroundWorker
+    Private WithEvents SetDirCleanupBackgroundWorker As New System.ComponentModel.BackgroundWorker
+    Private WithEvents TmrStartUp As New System.Windows.Forms.Timer
 
     ''' <summary>
     ''' Finalizers run before the trim so that objects they free are released first. Passing -1, -1
@@ -189,8 +189,8 @@ Partial Public Class Form1
             Default_Hand = Hand
             profileFitting.Right_Hand = IIf(Hand = "Right-handed", True, False)
             ProfileInstruction.Right_Hand = IIf(Hand = "Right-handed", True, False)
-            vImpact1.SizeMode = cImpact.SizeModeType.Normal
-            SAImpact1.SizeMode = cImpact.SizeModeType.Stretch
+            vImpact1.SizeMode = 0
+            SAImpact1.SizeMode = 1
             vImpact1.UseDriverImage = True
             SAImpact1.UseDriverImage = True
             resetImpact()

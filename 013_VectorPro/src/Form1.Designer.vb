@@ -1074,10 +1074,10 @@ Partial Class Form1
         Me.SAImpact1.Font = Nothing
         Me.SAImpact1.LaunchAngle = ""
         Me.SAImpact1.Name = "SAImpact1"
-        Me.SAImpact1.Show_Data = cImpact.Impact.ShowData.All
+        Me.SAImpact1.Show_Data = cImpact.Impact.ShowData.NumbersAndText
         Me.SAImpact1.Show_Japanese = False
         Me.SAImpact1.ShowText = False
-        Me.SAImpact1.SizeMode = cImpact.Impact.SizeModeEnum.AutoSize
+        Me.SAImpact1.SizeMode = 0
         Me.TipStudent.SetToolTip(Me.SAImpact1, resources.GetString("SAImpact1.ToolTip"))
         Me.SAImpact1.UseDriverImage = True
         '
@@ -1407,10 +1407,10 @@ Partial Class Form1
         Me.vImpact1.Font = Nothing
         Me.vImpact1.LaunchAngle = ""
         Me.vImpact1.Name = "vImpact1"
-        Me.vImpact1.Show_Data = cImpact.Impact.ShowData.All
+        Me.vImpact1.Show_Data = cImpact.Impact.ShowData.NumbersAndText
         Me.vImpact1.Show_Japanese = False
         Me.vImpact1.ShowText = False
-        Me.vImpact1.SizeMode = cImpact.Impact.SizeModeEnum.Stretch
+        Me.vImpact1.SizeMode = 1
         Me.TipStudent.SetToolTip(Me.vImpact1, resources.GetString("vImpact1.ToolTip"))
         Me.vImpact1.UseDriverImage = True
         '

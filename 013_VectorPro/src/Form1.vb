@@ -230,7 +230,6 @@ Partial Public Class Form1
     Private annVideoFileName As String
     ' Holds data for camera settings.. which view which camera.
 
-    Friend WithEvents vd As VectorData.vData
 
     ' used for data bases..these values go  into the session table        
     Friend uName As String
@@ -296,7 +295,7 @@ Partial Public Class Form1
 
 
 
-    Friend WithEvents TmrVectorConnected As System.Windows.Forms.Timer
+    Friend WithEvents TmrVectorConnected As New System.Windows.Forms.Timer
     ''' <summary>
     ''' A Mutex belongs to the thread that acquired it. ReleaseMutex from any other thread throws
     ''' ApplicationException. If the owning thread ends without releasing it, the next wait throws
@@ -308,7 +307,7 @@ Partial Public Class Form1
 
     Private Wether As Weather
     'Objects
-    Friend WithEvents Club_Sensor As ClubSensor.ClubSensor
+    Friend WithEvents Club_Sensor As New ClubSensor.ClubSensor
     Private DoReportDef As Integer
     Private ShowUIDef As Integer
     Friend Default_Hand As String

@@ -142,6 +142,10 @@ Public Class C1FlexGrid
         Return Value(_rows(row), ColumnAt(colName))
     End Function
 
+    Public Function GetData(ByVal row As Long, ByVal colName As String) As Object
+        Return GetData(CInt(row), colName)
+    End Function
+
     Public Sub SetData(ByVal row As Integer, ByVal col As Integer, ByVal value As Object)
         Dim c As Column = ColumnAt(col)
         If value Is Nothing Then _rows(row).Cells.Remove(c) Else _rows(row).Cells(c) = value
