@@ -135,10 +135,10 @@ Public Class frmAppConfig
 
         'VIDEO
         If radVideo1.Checked = True Then
-            INI.WriteIniKeyValue(fMain.VectorProINI, "ApplicationConfig", "videomenu", "enabled")
+            INI.WriteIniKeyValue(fMain.VectorProINI, "ApplicationConfig", "videocontrol", "enabled")
             fMain.VideoView = True
         Else
-            INI.WriteIniKeyValue(fMain.VectorProINI, "ApplicationConfig", "videomenu", "disabled")
+            INI.WriteIniKeyValue(fMain.VectorProINI, "ApplicationConfig", "videocontrol", "disabled")
             fMain.VideoView = False
         End If
 
@@ -240,11 +240,11 @@ Public Class frmAppConfig
         nowenabled = panVideo.Tag
         If nowenabled = "enabled" Then
             radVideo1.Checked = True
-            INI.WriteIniKeyValue(fMain.VectorProINI, "ApplicationConfig", "videomenu", "enabled")
+            INI.WriteIniKeyValue(fMain.VectorProINI, "ApplicationConfig", "videocontrol", "enabled")
             fMain.VideoView = True
         Else
             radVideo2.Checked = True
-            INI.WriteIniKeyValue(fMain.VectorProINI, "ApplicationConfig", "videomenu", "disabled")
+            INI.WriteIniKeyValue(fMain.VectorProINI, "ApplicationConfig", "videocontrol", "disabled")
             fMain.VideoView = False
         End If
 
