@@ -1,6 +1,7 @@
 Imports System.Diagnostics
 Imports System.IO
 Imports System.Reflection
+Imports System.Threading
 
 <Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
 
@@ -42,6 +43,22 @@ Public Module ProgramFolder
         p.WaitForExit()
         Xunit.Assert.True(p.ExitCode = 0, program & " " & args & " failed:" & vbLf & output & errors.Result)
     End Sub
+
+    ''' <summary>
+    ''' Starts a program's own entry point on a thread of this process, and returns its main form
+    ''' once it is shown.
+    ''' </summary>
+    Public Function StartProgram(ByVal exe As String, ByVal args() As String, ByRef program As Thread) As Form
+        Dim main As MethodInfo = Assembly.LoadFrom(Folder & "/" & exe).EntryPoint
+        program = New Thread(Sub() main.Invoke(Nothing, New Object() {args}))
+        program.SetApartmentState(ApartmentState.STA)
+        program.Start()
+        For i As Integer = 1 To 200
+            If Application.OpenForms.Count > 0 AndAlso Application.OpenForms(0).Visible Then Return Application.OpenForms(0)
+            Thread.Sleep(50)
+        Next
+        Throw New TimeoutException(exe & " showed no form")
+    End Function
 
     ''' <summary>The child process: runs the test named by its arguments.</summary>
     Public Sub Main(ByVal args() As String)

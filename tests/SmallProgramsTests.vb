@@ -11,22 +11,6 @@ Public Class SmallProgramsTests
         Return p.ExitCode
     End Function
 
-    ''' <summary>
-    ''' Starts a program's own entry point on a thread of this process, and returns its main form
-    ''' once it is shown.
-    ''' </summary>
-    Private Shared Function StartProgram(ByVal exe As String, ByVal args() As String, ByRef program As Thread) As Form
-        Dim main As MethodInfo = Assembly.LoadFrom(Folder & "/" & exe).EntryPoint
-        program = New Thread(Sub() main.Invoke(Nothing, New Object() {args}))
-        program.SetApartmentState(ApartmentState.STA)
-        program.Start()
-        For i As Integer = 1 To 200
-            If Application.OpenForms.Count > 0 AndAlso Application.OpenForms(0).Visible Then Return Application.OpenForms(0)
-            Thread.Sleep(50)
-        Next
-        Throw New TimeoutException(exe & " showed no form")
-    End Function
-
     <Fact>
     Public Sub LinksUpdateWritesTheSerialKeysOnlyWhereVectorLinksIsInstalled()
         If RunElsewhere() Then Return
