@@ -48,13 +48,15 @@ Public Module ProgramFolder
     ''' Starts a program's own entry point on a thread of this process, and returns its main form
     ''' once it is shown.
     ''' </summary>
-    Public Function StartProgram(ByVal exe As String, ByVal args() As String, ByRef program As Thread) As Form
+    Public Function StartProgram(ByVal exe As String, ByVal args() As String, ByRef program As Thread, Optional ByVal formName As String = Nothing) As Form
         Dim main As MethodInfo = Assembly.LoadFrom(Folder & "/" & exe).EntryPoint
         program = New Thread(Sub() main.Invoke(Nothing, New Object() {args}))
         program.SetApartmentState(ApartmentState.STA)
         program.Start()
-        For i As Integer = 1 To 200
-            If Application.OpenForms.Count > 0 AndAlso Application.OpenForms(0).Visible Then Return Application.OpenForms(0)
+        For i As Integer = 1 To 400
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                If f.Visible AndAlso (formName Is Nothing OrElse f.Name = formName) Then Return f
+            Next
             Thread.Sleep(50)
         Next
         Throw New TimeoutException(exe & " showed no form")

@@ -209,8 +209,8 @@ Friend Class VectorProLink
 
     Friend Sub UpdateDataFromvpProcess()
         ' Replaces every local field, including a command set by VectorProAction but not yet seen
-        ' as written.
-        Marshal.PtrToStructure(mFile, VectorProMem)
+        ' as written. Until the view is mapped (no engine started) the local fields stay as they are.
+        If mFile <> IntPtr.Zero Then Marshal.PtrToStructure(mFile, VectorProMem)
     End Sub
     Private f As VectorData.frmMsg
     Private ini As New cFileIni
