@@ -3,10 +3,6 @@ Imports C1.Win.C1FlexGrid
 Imports Xunit
 
 Public Class MainWindowTests
-    Private Shared Function Find(ByVal window As Form, ByVal name As String) As Control
-        Return window.Controls.Find(name, True)(0)
-    End Function
-
     <Fact>
     Public Sub TheStartShowsTheMainWindowWithItsPanelsTheStudentToSelectTheGridAndTheIniUnits()
         If RunElsewhere() Then Return

@@ -53,14 +53,42 @@ Public Module ProgramFolder
         program = New Thread(Sub() main.Invoke(Nothing, New Object() {args}))
         program.SetApartmentState(ApartmentState.STA)
         program.Start()
+        Return WaitForForm(formName)
+    End Function
+
+    ''' <summary>The first shown form named formName (any, if Nothing), waited for up to 20 s.</summary>
+    Public Function WaitForForm(Optional ByVal formName As String = Nothing) As Form
         For i As Integer = 1 To 400
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                 If f.Visible AndAlso (formName Is Nothing OrElse f.Name = formName) Then Return f
             Next
             Thread.Sleep(50)
         Next
-        Throw New TimeoutException(exe & " showed no form")
+        Throw New TimeoutException("no form " & formName & " shown")
     End Function
+
+    ''' <summary>
+    ''' Runs action on the form named formName once it shows, on that form's thread: for a modal
+    ''' dialog that the test's click opens, which holds the click until it closes.
+    ''' </summary>
+    Public Sub WhenShown(ByVal formName As String, ByVal action As Action(Of Form))
+        Dim waiter As New Thread(Sub()
+                                     Dim f As Form = WaitForForm(formName)
+                                     f.BeginInvoke(action, f)
+                                 End Sub)
+        waiter.IsBackground = True
+        waiter.Start()
+    End Sub
+
+    ''' <summary>The control named name on window, at any depth.</summary>
+    Public Function Find(ByVal window As Control, ByVal name As String) As Control
+        Return window.Controls.Find(name, True)(0)
+    End Function
+
+    ''' <summary>Runs what a user's click on the control runs (its Click handlers).</summary>
+    Public Sub Click(ByVal c As Control)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
+    End Sub
 
     ''' <summary>The child process: runs the test named by its arguments.</summary>
     Public Sub Main(ByVal args() As String)
