@@ -74,8 +74,7 @@ Partial Public Class Form1
     Private Sub vpCaptureBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles vpCaptureBackgroundWorker.DoWork
     End Sub
     ''' <summary>
-    ''' Runs off the UI thread. TestShots is created only together with a new video folder. Any
-    ''' files already in TestShots are deleted on every start.
+    ''' Runs off the UI thread. Any files already in TestShots are deleted on every start.
     ''' </summary>
     Private Sub SetDirCleanupBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SetDirCleanupBackgroundWorker.DoWork
         If Len(Dir(Application.StartupPath & "\StudentFiles", FileAttribute.Directory)) = 0 Then
@@ -83,8 +82,8 @@ Partial Public Class Form1
         End If
         If Len(Dir(CVideo.VideoPath, FileAttribute.Directory)) = 0 Then
             MkDir(CVideo.VideoPath)
-            MkDir(CVideo.VideoPath & "\TestShots")
         End If
+        If Len(Dir(CVideo.VideoPath & "\TestShots", FileAttribute.Directory)) = 0 Then MkDir(CVideo.VideoPath & "\TestShots")
         StudentPath = CVideo.VideoPath & "\TestShots"
         If Len(Dir(CVideo.VideoPath & "\TestShots\*.*", FileAttribute.Normal)) <> 0 Then
             Kill(CVideo.VideoPath & "\TestShots\*.*")

@@ -32,6 +32,8 @@ Partial Public Class Form1
 
         ' This runs before any field is changed to the new shot.
         SaveAnnotation()
+        ' Drawings from here on are saved with this shot.
+        annVideoFileName = sShotData(ShotNbr).AnnotationVideoFile
 
         lastShot = CurrentShortNbr
 
