@@ -30,35 +30,51 @@ Public Class MediaTests
         Return True
     End Function
 
+    Private Const EngineFolder As String = "/Bratetec/vpProcess/"
+
     ''' <summary>
-    ''' The program started with the camera in use, the camera chosen in the device settings the
-    ''' start asks for, and, past the licence check, the engine stand-in linked as Engine_Start
-    ''' links it.
+    ''' Starts the program once no engine is installed (its start would ask for it and the licence
+    ''' check refuses), and waits until its start-up timer has run; with the camera in use, answers
+    ''' the device settings that the start asks for.
     ''' </summary>
-    Private Sub StartWithCameraAndEngine()
-        Dim dir As String = "/Bratetec/vpProcess/"
-        If Directory.Exists(dir) Then Directory.Delete(dir, True)
-        Dim ini As New VectorData.cFileIni()
-        ini.WriteIniKeyValue(Folder & "/VectorPro.ini", "Camera", "Use", "True")
-        ini.WriteIniKeyValue(Folder & "/VectorPro.ini", "video", "PreRoll", "1")
+    Private Sub Start(Optional ByVal camera As Boolean = False)
+        If Directory.Exists(EngineFolder) Then Directory.Delete(EngineFolder, True)
+        If camera Then
+            Dim ini As New VectorData.cFileIni()
+            ini.WriteIniKeyValue(Folder & "/VectorPro.ini", "Camera", "Use", "True")
+            ini.WriteIniKeyValue(Folder & "/VectorPro.ini", "video", "PreRoll", "1")
+            ChooseCamera()
+        End If
+        w = CType(StartProgram("VectorPro.exe", New String() {}, program, "Form1"), VectorPro.Form1)
+        Dim video As cVideo.cVideo = CType(Find(w, "CVideo"), cVideo.cVideo)
+        If camera Then Assert.True(Until(20, Function() video.LiveVideoRunning))
+        Thread.Sleep(If(camera, 1000, 8000))
+    End Sub
+
+    Private Shared Sub ChooseCamera()
         WhenShown("frmDeviceSettings", Sub(d)
                                             CType(d, cVideo.frmDeviceSettings).cboDevice.SelectedIndex = 0
                                             CType(d, cVideo.frmDeviceSettings).cmdOK.PerformClick()
                                         End Sub)
-        w = CType(StartProgram("VectorPro.exe", New String() {}, program, "Form1"), VectorPro.Form1)
-        Dim camera As cVideo.cVideo = CType(Find(w, "CVideo"), cVideo.cVideo)
-        Assert.True(Until(20, Function() camera.LiveVideoRunning))
-        Thread.Sleep(1000)
+    End Sub
+
+    ''' <summary>Past the licence check, the engine stand-in linked as Engine_Start links it.</summary>
+    Private Sub LinkEngine()
         Run(Sub() w.vd.StartFileMapping(5414900))
-        Directory.CreateDirectory(dir)
+        Directory.CreateDirectory(EngineFolder)
         For Each f As String In New String() {"vpProcess.exe", "vpProcess.exe.config", "libkernel32.so", "libuser32.so"}
-            File.Copy(f, dir & f, True)
+            File.Copy(f, EngineFolder & f, True)
         Next
-        Dim start As New ProcessStartInfo("mono", dir & "vpProcess.exe")
+        Dim start As New ProcessStartInfo("mono", EngineFolder & "vpProcess.exe")
         start.UseShellExecute = False
-        start.WorkingDirectory = dir
+        start.WorkingDirectory = EngineFolder
         start.RedirectStandardInput = True
         engine = Process.Start(start)
+    End Sub
+
+    Private Sub StopEngine()
+        engine.Kill()
+        Directory.Delete(EngineFolder, True)
     End Sub
 
     ''' <summary>Drags the mouse over the control from one point to another.</summary>
@@ -92,7 +108,8 @@ Public Class MediaTests
     <Fact>
     Public Sub AShotsSwingClipIsSavedAndPlayedAndItsDrawingStaysWithTheShot()
         If RunElsewhere() Then Return
-        StartWithCameraAndEngine()
+        Start(True)
+        LinkEngine()
         Try
             Dim trk As TrackBar = CType(Find(w, "trkPosition"), TrackBar)
             Dim player As cPlayer.player = CType(Find(w, "Player1"), cPlayer.player)
@@ -157,7 +174,38 @@ Public Class MediaTests
                 End Sub)
             Assert.Equal(29, Run(Function() trk.Value))
         Finally
-            engine.Kill()
+            StopEngine()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub CameraOptionsWriteTheClipTimesAndStartOrReleaseTheCamera()
+        If RunElsewhere() Then Return
+        Start()
+        Dim camera As cVideo.cVideo = CType(Find(w, "CVideo"), cVideo.cVideo)
+        Dim ini As New VectorData.cFileIni()
+        Dim key As Func(Of String, String, String) = Function(s, k) ini.GetIniKeyValue(Folder & "/VectorPro.ini", s, k, "")
+        ' With no [Camera] Use yet, the panel offers the camera; OK asks for the device and starts it.
+        ChooseCamera()
+        Run(Sub()
+                Click(Find(w, "loptions"))
+                Assert.True(Find(w, "panOptions").Visible)
+                Assert.True(CType(Find(w, "chkUsingVideo"), CheckBox).Checked)
+                CType(Find(w, "cmbPreRoll"), ComboBox).SelectedIndex = 6
+                CType(Find(w, "cmbClipLength"), ComboBox).SelectedIndex = 2
+                Click(Find(w, "butOkOptions"))
+            End Sub)
+        Assert.Equal("3.5 1.5 True", key("video", "PreRoll") & " " & key("video", "ClipLength") & " " & key("Camera", "Use"))
+        Assert.Equal(5.0, camera.PreRoll + camera.ClipLength)
+        Assert.True(Run(Function() camera.LiveVideoRunning AndAlso File.Exists(Folder & "/device.xml")))
+        ' Unticked, OK releases the camera and forgets its device.
+        Run(Sub()
+                Click(Find(w, "loptions"))
+                CType(Find(w, "chkUsingVideo"), CheckBox).Checked = False
+                Click(Find(w, "butOkOptions"))
+            End Sub)
+        Assert.Equal("False", key("Camera", "Use"))
+        Assert.False(Run(Function() camera.LiveVideoRunning OrElse File.Exists(Folder & "/device.xml")))
+        Assert.True(Run(Function() Find(w, "lvideoPic").Visible))
     End Sub
 End Class
