@@ -12,5 +12,6 @@ mkdir -p "$dest"
 cp -a "$src"/. "$dest"/
 # MONO_IOMAP maps "\" but not letter case: the code spells some names in two ways.
 [ -d "$dest/images" ] && ln -sfn images "$dest/Images"
+[ -f "$dest/cProfile.dll" ] && ln -sfn cProfile.dll "$dest/cProFile.dll"
 ln -sfn Bratetec /BrateTec
 echo "$dest"

@@ -1,14 +1,11 @@
 /* Stand-in for Windows' file-name rules in native code (loaded with LD_PRELOAD).
  * Mono's MONO_IOMAP maps "\" and letter case for managed file calls only; libgdiplus opens the
- * files of Image.FromFile, New Bitmap(path) and Image.Save itself with fopen; a program started by
- * a path such as StartupPath & "\vpWizard.exe" is run by the runtime with that path, from which
- * it takes its folder (for its DLLs and .config). This library makes fopen and execve take a path
- * with backslashes as Windows does: "\" is a folder separator and each name matches without
- * regard to case. Paths without a backslash pass through unchanged. */
+ * files of Image.FromFile, New Bitmap(path) and Image.Save itself with fopen. This library makes
+ * fopen take a path with backslashes as Windows does: "\" is a folder separator and each name
+ * matches without regard to case. Paths without a backslash pass through unchanged. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
 #include <stdio.h>
-#include <unistd.h>
 #include "winpath.h"
 
 static FILE *open_with(const char *name, const char *path, const char *mode)
@@ -25,19 +22,24 @@ static FILE *open_with(const char *name, const char *path, const char *mode)
 FILE *fopen(const char *path, const char *mode) { return open_with("fopen", path, mode); }
 FILE *fopen64(const char *path, const char *mode) { return open_with("fopen64", path, mode); }
 
-/* Each argument that names an existing file by a path with backslashes is given mapped. */
+#include <stdlib.h>
+
+/* A program started by a path such as StartupPath & "\vpWizard.exe" is run by the runtime with
+ * that path, from which it takes its folder (for its DLLs and .config): each argument that names
+ * an existing file by a path with backslashes is given mapped. */
 int execve(const char *path, char *const argv[], char *const envp[])
 {
     int (*real)(const char *, char *const[], char *const[]) = (int (*)(const char *, char *const[], char *const[]))dlsym(RTLD_NEXT, "execve");
     size_t n = 0;
     while (argv[n]) n++;
-    char *args[n + 1], mapped[n + 1][4096];
+    char *args[n + 1];
     struct stat st;
     for (size_t i = 0; i <= n; i++) {
         args[i] = argv[i];
         if (i < n && strchr(argv[i], '\\')) {
-            win_path(argv[i], mapped[i], sizeof mapped[i]);
-            if (stat(mapped[i], &st) == 0) args[i] = mapped[i];
+            char *mapped = malloc(4096);
+            win_path(argv[i], mapped, 4096);
+            if (stat(mapped, &st) == 0) args[i] = mapped;
         }
     }
     return real(path, args, envp);
