@@ -352,11 +352,9 @@ Public Class frmUser
         fMain.sShotData(fMain.CurrentShortNbr).TotalOffLine = ShotRec("Total_OffLine")
         fMain.sShotData(fMain.CurrentShortNbr).descendingAngle = ShotRec("DescendingAngle")
         fMain.sShotData(fMain.CurrentShortNbr).roll = ShotRec("Roll")
-        fMain.sShotData(fMain.CurrentShortNbr).videoFile = System.Windows.Forms.Application.StartupPath & _
-                                                            "\StudentFiles\StudentFiles" & fMain.uNameID & _
+        fMain.sShotData(fMain.CurrentShortNbr).videoFile = fMain.StudentPath & _
                                                             "\" & ShotRec("videofile")
-        fMain.sShotData(fMain.CurrentShortNbr).BallFile = System.Windows.Forms.Application.StartupPath & _
-                                                            "\StudentFiles\StudentFiles" & fMain.uNameID & _
+        fMain.sShotData(fMain.CurrentShortNbr).BallFile = fMain.StudentPath & _
                                                             "\" & ShotRec("BallFile")
         fMain.sShotData(fMain.CurrentShortNbr).flightTime = ShotRec("FlightTime")
         fMain.sShotData(fMain.CurrentShortNbr).AnnotationFlagFile = ShotRec("AnnotationFlagFile")
@@ -651,7 +649,7 @@ Public Class frmUser
     Else
       Comm22.CommandText = "SELECT Item, Club FROM lkuItem"
     End If
-    Comm22.Connection = C2
+    Comm22.Connection = C22
 
 
     Comm22.Connection.Open()
