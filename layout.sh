@@ -7,7 +7,8 @@ set -e
 cd "$(dirname "$0")"
 src=${1:-013_VectorPro/src/bin/Debug/net48}
 dest=/Bratetec/VectorPro
-rm -rf "$dest"
+# The engine is not part of the layout (README: the camera engine): one left by a run goes.
+rm -rf "$dest" /Bratetec/vpProcess
 mkdir -p "$dest"
 cp -a "$src"/. "$dest"/
 # MONO_IOMAP maps "\" but not letter case: the code spells some names in two ways.
