@@ -128,7 +128,7 @@ Public Class SettingsTests
             engine.Kill()
         End Try
         Assert.Equal("Metric 1000 21.1 1013.00", String.Join(" ", {"Units", "Altitude", "Temperature", "Barometer"}.Select(Function(k) Read("Weather", k))))
-        Assert.Equal("Meters KPH", Read("Setup", "DistanceDisplay") & " " & Read("Setup", "SpeedDisplay"))
+        Assert.Equal("Meters KPH LE", String.Join(" ", {"DistanceDisplay", "SpeedDisplay", "PerformanceIndex"}.Select(Function(k) Read("Setup", k))))
         Assert.Equal("Left-handed", Read("Setup", "Handed", "/Bratetec/vpProcess/vpProcess.ini"))
 
         ' The engine flies the ball in the weather given in English units.

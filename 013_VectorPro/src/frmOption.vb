@@ -85,6 +85,7 @@ Public Class frmOption
                 radVector.Checked = True
             Case Else
                 radVector.Checked = True
+                grpScore.Tag = "LE"
         End Select
 
         ' When the stored text is unknown, Yards may already be checked from the designer, so no
