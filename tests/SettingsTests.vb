@@ -38,13 +38,26 @@ Public Class SettingsTests
         Return Application.OpenForms.Cast(Of Form)().FirstOrDefault(Function(f) f.Name = name AndAlso f.Visible)
     End Function
 
-    ''' <summary>The text of a message box.</summary>
-    Private Shared Function Said(ByVal box As Form) As String
-        Return box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)
+    Private Shared Sub Choose(ByVal f As Form, ByVal ParamArray names() As String)
+        For Each name As String In names
+            CType(Find(f, name), RadioButton).Checked = True
+        Next
+    End Sub
+
+    ''' <summary>Does action and returns the text of the message box it shows, which is closed.</summary>
+    Private Shared Function Answered(ByVal action As Action) As String
+        Dim text As String = Nothing
+        WhenShown("", Sub(box)
+                          text = box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box)
+                          box.Close()
+                      End Sub)
+        action()
+        Return text
     End Function
 
-    Private Shared Function Read(ByVal section As String, ByVal key As String, Optional ByVal file As String = Nothing) As String
-        Return Ini.GetIniKeyValue(If(file, Folder & "/VectorPro.ini"), section, key)
+    ''' <summary>The keys' values in the section of VectorPro.ini, one space between them.</summary>
+    Private Shared Function Read(ByVal section As String, ByVal ParamArray keys() As String) As String
+        Return String.Join(" ", keys.Select(Function(k) Ini.GetIniKeyValue(Folder & "/VectorPro.ini", section, k)))
     End Function
 
     <Fact>
@@ -118,18 +131,16 @@ Public Class SettingsTests
 
             Menu(main, "PreferencesToolStripMenuItem").PerformClick()
             Dim options As Form = Open("frmOption")
-            CType(Find(options, "radMetric"), RadioButton).Checked = True
+            Choose(options, "radMetric")
             Find(options, "txtAlt").Text = "1000"
-            For Each choice As String In New String() {"radMeters", "radKMH", "radLeft"}
-                CType(Find(options, choice), RadioButton).Checked = True
-            Next
+            Choose(options, "radMeters", "radKMH", "radLeft")
             Click(Find(options, "butOk"))
         Finally
             engine.Kill()
         End Try
-        Assert.Equal("Metric 1000 21.1 1013.00", String.Join(" ", {"Units", "Altitude", "Temperature", "Barometer"}.Select(Function(k) Read("Weather", k))))
-        Assert.Equal("Meters KPH LE", String.Join(" ", {"DistanceDisplay", "SpeedDisplay", "PerformanceIndex"}.Select(Function(k) Read("Setup", k))))
-        Assert.Equal("Left-handed", Read("Setup", "Handed", "/Bratetec/vpProcess/vpProcess.ini"))
+        Assert.Equal("Metric 1000 21.1 1013.00", Read("Weather", "Units", "Altitude", "Temperature", "Barometer"))
+        Assert.Equal("Meters KPH LE", Read("Setup", "DistanceDisplay", "SpeedDisplay", "PerformanceIndex"))
+        Assert.Equal("Left-handed", Ini.GetIniKeyValue(engineFolder & "vpProcess.ini", "Setup", "Handed"))
 
         ' The engine flies the ball in the weather given in English units.
         Dim carry, carryOL, total, totalOL, roll, apex, time, expected As Double
@@ -154,32 +165,25 @@ Public Class SettingsTests
         Dim config As ToolStripItem = Menu(main, "ApplicationConfigurationToolStripMenuItem")
         config.PerformClick()
         Dim f As Form = Open("frmAppConfig")
-        For Each choice As String In New String() {"radInst2", "radFit2", "radReport2"}
-            CType(Find(f, choice), RadioButton).Checked = True
-        Next
+        Choose(f, "radInst2", "radFit2", "radReport2")
         Click(Find(f, "butSave"))
         Assert.True(f.IsDisposed)
-        Assert.Equal("disabled enabled disabled disabled", String.Join(" ", {"instruction", "practice", "fitting", "reportsmenu"}.Select(Function(k) Read("ApplicationConfig", k))))
-        Assert.Equal("True False False", Find(main, "panPractice").Visible & " " & Find(main, "picNav").Visible & " " & CType(Find(main, "ts"), ToolStrip).Items("butReports").Enabled)
+        Assert.Equal("disabled enabled disabled disabled", Read("ApplicationConfig", "instruction", "practice", "fitting", "reportsmenu"))
+        Dim reports As ToolStripItem = CType(Find(main, "ts"), ToolStrip).Items("butReports")
+        Assert.Equal("True False False", Find(main, "panPractice").Visible & " " & Find(main, "picNav").Visible & " " & reports.Enabled)
 
         config.PerformClick()
         f = Open("frmAppConfig")
-        CType(Find(f, "radReport1"), RadioButton).Checked = True
+        Choose(f, "radReport1")
         Click(Find(f, "butCancel"))
         Assert.Equal("disabled", Read("ApplicationConfig", "reportsmenu"))
-        Assert.False(CType(Find(main, "ts"), ToolStrip).Items("butReports").Enabled)
+        Assert.False(reports.Enabled)
 
         ' One activity at least stays enabled.
         config.PerformClick()
         f = Open("frmAppConfig")
-        CType(Find(f, "radPract2"), RadioButton).Checked = True
-        Dim message As String = Nothing
-        WhenShown("", Sub(box)
-                          message = Said(box)
-                          box.Close()
-                      End Sub)
-        Click(Find(f, "butSave"))
-        Assert.Equal("Please leave atleast one Activity (Instruction, Practice, or Fitting) enabled", message)
+        Choose(f, "radPract2")
+        Assert.Equal("Please leave atleast one Activity (Instruction, Practice, or Fitting) enabled", Answered(Sub() Click(Find(f, "butSave"))))
         Assert.True(f.Visible)
     End Sub
 
@@ -215,13 +219,8 @@ Public Class SettingsTests
     Public Sub HelpOpensTheGuideAndAboutShowsTheVersionsAndSerial()
         If RunElsewhere() Then Return
         Dim main As VectorPro.Form1 = Shown()
-        Dim message As String = Nothing
-        WhenShown("", Sub(box)
-                          message = Said(box)
-                          box.Close()
-                      End Sub)
-        Menu(main, "VectorProHelpToolStripMenuItem").PerformClick()
-        Assert.Equal("Help File Missing.", message)
+        Dim help As ToolStripItem = Menu(main, "VectorProHelpToolStripMenuItem")
+        Assert.Equal("Help File Missing.", Answered(AddressOf help.PerformClick))
 
         ' Mono's help viewer is the program MONO_HELP_VIEWER names: here one that notes the file it is given.
         Dim guide As String = Folder & "/VectorPro User Guide - English.pdf"
@@ -229,7 +228,7 @@ Public Class SettingsTests
         File.WriteAllText(Folder & "/viewer", "#!/bin/sh" & vbLf & "echo ""$1"" > " & Folder & "/viewed" & vbLf)
         Process.Start("chmod", "+x " & Folder & "/viewer").WaitForExit()
         Environment.SetEnvironmentVariable("MONO_HELP_VIEWER", Folder & "/viewer")
-        Menu(main, "VectorProHelpToolStripMenuItem").PerformClick()
+        help.PerformClick()
         Assert.True(Pump(Function() File.Exists(Folder & "/viewed")))
         Assert.Equal(guide, File.ReadAllText(Folder & "/viewed").Trim())
 
