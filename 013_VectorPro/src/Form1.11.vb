@@ -79,7 +79,7 @@ Partial Public Class Form1
                     If Val(.GetData(i, "BallSpeed")) > 0 Then
                         drawTop = True
                         If i <> grdShot.Rows.Count - 1 Then
-                            profileFitting.PlotBallFlight(.GetData(i, "BallSpeed"), .GetData(i, "LaunchAngle"), .GetData(i, "BackSpin"), .GetData(i, "SideSpin"),
+                            profileFitting.PlotBallFlight(Convert(.GetData(i, "BallSpeed"), UnitType.Speed, True), .GetData(i, "LaunchAngle"), .GetData(i, "BackSpin"), .GetData(i, "SideSpin"),
                                                  .GetData(i, "SideAngle"), col)
                         Else
                             ' In a saved session a last row marked "None" is never drawn, even
@@ -88,11 +88,11 @@ Partial Public Class Form1
                             If (ViewingSavedSession) Then
                                 'Plot all points untill NONE and plot last one yellow
                                 If (grdShot.GetData(i, "Plot") <> "None") Then
-                                    profileFitting.PlotBallFlight(.GetData(i, "BallSpeed"), .GetData(i, "LaunchAngle"), .GetData(i, "BackSpin"), .GetData(i, "SideSpin"),
+                                    profileFitting.PlotBallFlight(Convert(.GetData(i, "BallSpeed"), UnitType.Speed, True), .GetData(i, "LaunchAngle"), .GetData(i, "BackSpin"), .GetData(i, "SideSpin"),
                                      .GetData(i, "SideAngle"), col)
                                 End If
                             Else
-                                profileFitting.PlotBallFlight(.GetData(i, "BallSpeed"), .GetData(i, "LaunchAngle"), .GetData(i, "BackSpin"), .GetData(i, "SideSpin"),
+                                profileFitting.PlotBallFlight(Convert(.GetData(i, "BallSpeed"), UnitType.Speed, True), .GetData(i, "LaunchAngle"), .GetData(i, "BackSpin"), .GetData(i, "SideSpin"),
                                     .GetData(i, "SideAngle"), col)
 
                             End If
@@ -103,7 +103,7 @@ Partial Public Class Form1
 
             ' The instruction view always gets the values now in the text boxes, drawn yellow,
             ' whatever the grid rows hold.
-            SinglePlotInstruction(Val(txtBallSpeed.Text), Val(txtLaunch.Text), Val(txtBackSpin.Text), Val(txtSideSpin.Text), Val(txtSideAngle.Text), Color.Yellow)
+            SinglePlotInstruction(Convert(Val(txtBallSpeed.Text), UnitType.Speed, True), Val(txtLaunch.Text), Val(txtBackSpin.Text), Val(txtSideSpin.Text), Val(txtSideAngle.Text), Color.Yellow)
 
             ' Images are saved and shown only once every row has been drawn onto the base images.
             profileFitting.SavePlotImages()
@@ -113,7 +113,7 @@ Partial Public Class Form1
     End Sub
     ' The what-if figures the user typed for an analysis are drawn yellow on the fitting view.
     Private Sub PlotUserSubmittedBallFlight()
-        If DoAnalysisFlag Then profileFitting.PlotBallFlight(Val(txtBallSpeed.Text), Val(txtLaunch.Text), Val(txtBackSpin.Text), Val(txtSideSpin.Text), Val(txtSideAngle.Text), Color.Yellow)
+        If DoAnalysisFlag Then profileFitting.PlotBallFlight(Convert(Val(txtBallSpeed.Text), UnitType.Speed, True), Val(txtLaunch.Text), Val(txtBackSpin.Text), Val(txtSideSpin.Text), Val(txtSideAngle.Text), Color.Yellow)
     End Sub
     Private Sub SinglePlotFitting(ballSpeed As Double, launchAngle As Double, backSpin As Double, sideSpin As Double, sideAngle As Double, ballColor As Color)
         profileFitting.SetBaseImages()

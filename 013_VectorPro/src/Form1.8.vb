@@ -442,7 +442,7 @@ Partial Public Class Form1
 
         'Add average subtotals
         With grdShot
-            For X = 4 To 16
+            For X = 4 To 18
                 .Subtotal(AggregateEnum.Average, 0, 1, 1, X, "{0}")
             Next
 
@@ -451,6 +451,7 @@ Partial Public Class Form1
 
         End With
 
+        CalcAvg()
         'Redisplay last shot
         NavigateShots(CInt(Val(lShotCnt.Text)))
     End Sub
