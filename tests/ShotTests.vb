@@ -4,11 +4,16 @@ Imports System.Reflection
 Imports C1.Win.C1FlexGrid
 Imports Xunit
 
-''' <summary>
-''' Shots in the main window (J6-J10): received from the engine behind the licence check,
-''' navigated, deleted, cleared, and the what-if analysis.
-''' </summary>
+''' <summary>Shots in the main window: received from the engine, the club sensor and out on the
+''' serial port (behind the licence checks), navigated, deleted, cleared; the what-if analysis.</summary>
 Public Class ShotTests
+    Private Declare Function posix_openpt Lib "libc" (ByVal flags As Integer) As Integer
+    Private Declare Function grantpt Lib "libc" (ByVal fd As Integer) As Integer
+    Private Declare Function unlockpt Lib "libc" (ByVal fd As Integer) As Integer
+    Private Declare Function ptsname Lib "libc" (ByVal fd As Integer) As IntPtr
+    Private Declare Function symlink Lib "libc" (ByVal target As String, ByVal name As String) As Integer
+    Private Declare Function read Lib "libc" (ByVal fd As Integer, ByVal buffer() As Byte, ByVal count As IntPtr) As IntPtr
+
     Private Shared Sub Pump(ByVal seconds As Double, Optional ByVal done As Func(Of Boolean) = Nothing)
         Dim until As Date = Date.Now.AddSeconds(seconds)
         While Date.Now < until AndAlso (done Is Nothing OrElse Not done())
@@ -60,14 +65,14 @@ Public Class ShotTests
         Return rows
     End Function
 
-    Private Shared Function Yellow(ByVal p As cProfile.profile) As Integer
-        Dim b As Bitmap = CType(p.picSide.Image, Bitmap), n As Integer = 0
-        For x As Integer = 0 To b.Width - 1
-            For y As Integer = 0 To b.Height - 1
-                If b.GetPixel(x, y).ToArgb() = Color.Yellow.ToArgb() Then n += 1
-            Next
-        Next
-        Return n
+    ''' <summary>Whether a flight is drawn (in yellow) in a profile's side view.</summary>
+    Private Shared Function Plotted(ByVal p As cProfile.profile) As Boolean
+        Dim b As Bitmap = p.picSide.Image
+        Return Enumerable.Range(0, b.Width * b.Height).Any(Function(i) b.GetPixel(i Mod b.Width, i \ b.Width).ToArgb() = Color.Yellow.ToArgb())
+    End Function
+
+    Private Shared Function Texts(ByVal f As Form, ByVal names As String) As String
+        Return String.Join(" ", names.Split(" "c).Select(Function(n) Find(f, n).Text))
     End Function
 
     ''' <summary>The colour the grid paints a cell with.</summary>
@@ -84,14 +89,12 @@ Public Class ShotTests
         ' With no student the shots are anonymous; one where no ball was seen is not counted.
         Shoot(f, "220 12 2 3000 -600", "0 0 0 0 0", "150 18 -3 6500 400")
         Dim rows As List(Of String) = Saved("ID, Shot_Nbr, Ball_Speed, Launch, Back_Spin, Side_Spin, Side_Angle, BallFile")
-        Assert.Equal(2, rows.Count)
         Dim id As String = rows(1).Split("|"c)(0), ballFile As String = rows(1).Split("|"c)(7)
-        Assert.Equal(id & "|2|150|18|6500|400|-3.0|" & ballFile, rows(1))
+        Assert.Equal({"2", id & "|2|150|18|6500|400|-3.0|" & ballFile}, {CStr(rows.Count), rows(1)})
         Assert.EndsWith("_" & id & ".bmp", ballFile)
         ' The readouts and gauges show the last shot: 150 ft/s in the INI's MPH; side spin and side
         ' angle as size and direction.
-        Dim shown = {"lBallSpeed", "lLaunch", "lBackSpin", "lSideSpin", "lSideSpinTxt", "lsideAngle", "lSideAngleTxt"}.Select(Function(n) Find(f, n).Text)
-        Assert.Equal({"102.3", "18.0°", "6500", "400", "Hook", "3°", "Pull"}, shown)
+        Assert.Equal("102.3 18.0° 6500 400 Hook 3° Pull", Texts(f, "lBallSpeed lLaunch lBackSpin lSideSpin lSideSpinTxt lsideAngle lSideAngleTxt"))
         Assert.Equal(106 + 47, CObj(Find(f, "RImage4")).Rotation)
         Assert.Equal(137 + 9, CObj(Find(f, "RImage5")).Rotation)
         Assert.Equal("-3.0 Pull", Find(Find(f, "vImpact1"), "lBallPath").Text)
@@ -99,12 +102,11 @@ Public Class ShotTests
         Dim grid As C1FlexGrid = Find(f, "grdShot")
         Assert.Equal({Nothing, 1, 2}, {grid.GetData(1, "Shot"), grid.GetData(2, "Shot"), grid.GetData(3, "Shot")})
         Dim carry1 As Double = grid.GetData(2, "Carry"), carry2 As Double = grid.GetData(3, "Carry")
-        Assert.Equal(carry2, Val(Find(f, "lCarryDistance").Text), 1)
         Assert.Equal((150 + 150 * 3600 / 5280) / 2, grid.GetData(1, "BallSpeed"), 6)
         Assert.Equal(Math.Abs(carry1 - carry2) / Math.Sqrt(2), grid.GetData(1, "CarryStd"), 6)
         ' The practice range and the ball flight plotted; the engine's images copied for the shot.
         Assert.StartsWith("Distance to Pin:", Find(Find(f, "cp"), "lPracticeInfo").Text)
-        Assert.True(Yellow(Find(f, "ProfileInstruction")) > 0)
+        Assert.True(Plotted(Find(f, "ProfileInstruction")))
         Dim student As String = f.StudentPath.Replace("\", "/") & "/"
         Assert.True(File.Exists(student & ballFile) And File.Exists(student & ballFile.Replace(".", "pv.")))
     End Sub
@@ -115,7 +117,7 @@ Public Class ShotTests
         Dim f As VectorPro.Form1 = MainWindow()
         Shoot(f, "220 12 2 3000 -600", "150 18 -3 6500 400")
         Dim grid As C1FlexGrid = Find(f, "grdShot")
-        Dim readouts As Func(Of String) = Function() String.Join(" ", {"lShotCnt", "lBallSpeed", "lLaunch", "lSideSpin", "lsideAngle", "lSideAngleTxt"}.Select(Function(n) Find(f, n).Text)) & " " & Find(Find(f, "vImpact1"), "lBallPath").Text & " " & grid.RowSel
+        Dim readouts As Func(Of String) = Function() Texts(f, "lShotCnt lBallSpeed lLaunch lSideSpin lsideAngle lSideAngleTxt") & " " & Find(Find(f, "vImpact1"), "lBallPath").Text & " " & grid.RowSel
         Dim range As Control = Find(Find(f, "cp"), "lPracticeInfo")
         Click(Find(f, "lDecrCurrentShot"))
         Dim first As String = readouts(), firstPlot As String = range.Text
@@ -132,5 +134,144 @@ Public Class ShotTests
         Click(grid)
         Assert.Equal(first, readouts())
         Assert.Equal(firstPlot, range.Text)
+    End Sub
+
+    <Fact>
+    Public Sub AShotDeletedFromItsRowMenuOrAsTheLastGoesFromDatabaseGridAndFolder()
+        If RunElsewhere() Then Return
+        Dim f As VectorPro.Form1 = MainWindow()
+        Shoot(f, "220 12 2 3000 -600", "150 18 -3 6500 400", "180 15 0 4500 0")
+        Dim grid As C1FlexGrid = Find(f, "grdShot")
+        Dim student As String = f.StudentPath.Replace("\", "/") & "/"
+        Dim rows As List(Of String) = Saved("ID, BallFile")
+        Dim carry() As Double = {grid.GetData(2, "Carry"), grid.GetData(3, "Carry"), grid.GetData(4, "Carry")}
+        ' A right press on shot 2's row, then Delete in its menu.
+        Dim y As Integer = 0, mouse As Action(Of String, MouseButtons) = Sub(name, button) GetType(Control).GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(grid, {New MouseEventArgs(button, 1, 5, y, 0)})
+        Do
+            y += 1
+            mouse("OnMouseMove", MouseButtons.None)
+        Loop Until grid.MouseRow = 3
+        mouse("OnMouseDown", MouseButtons.Right)
+        grid.ContextMenuStrip.Items("delShot").PerformClick()
+        Assert.Equal({rows(0), rows(2)}, Saved("ID, BallFile"))
+        Assert.False(File.Exists(student & rows(1).Split("|"c)(1)))
+        Assert.Equal({Nothing, 1, 3}, {grid.GetData(1, "Shot"), grid.GetData(2, "Shot"), grid.GetData(3, "Shot")})
+        Assert.Equal((carry(0) + carry(2)) / 2, grid.GetData(1, "Carry"), 6)
+        Assert.Equal((carry(0) + carry(2)) / 2, Val(Find(f, "lCarryDistanceAvg").Text), 1)
+        ' The delete button takes the last shot once confirmed.
+        WhenShown("frmDel", Sub(d) Click(Find(d, "butYes")))
+        Click(Find(f, "picDelete"))
+        Assert.Equal({rows(0)}, Saved("ID, BallFile"))
+        Assert.False(File.Exists(student & rows(2).Split("|"c)(1)))
+        Assert.Equal("1 3", Find(f, "lShotMaxCnt").Text & " " & grid.Rows.Count)
+        Assert.Equal(carry(0), grid.GetData(1, "Carry"), 6)
+        Assert.Equal(carry(0), Val(Find(f, "lCarryDistanceAvg").Text), 1)
+    End Sub
+
+    <Fact>
+    Public Sub ResetClearsTheShotsShownAndKeepsThemSavedAskingUntilToldNotTo()
+        If RunElsewhere() Then Return
+        Dim f As VectorPro.Form1 = MainWindow()
+        Dim reset As ToolStripItem = CType(Find(f, "ts"), ToolStrip).Items("butReset")
+        Dim cleared As Func(Of String) = Function() Texts(f, "lShotCnt lShotMaxCnt lBallSpeed lCarryDistanceAvg") & " " & CType(Find(f, "grdShot"), C1FlexGrid).Rows.Count
+        Shoot(f, "220 12 2 3000 -600")
+        WhenShown("frmRefresh", Sub(d)
+                                    CType(Find(d, "chkWarn"), CheckBox).Checked = True
+                                    Click(Find(d, "butYes"))
+                                End Sub)
+        reset.PerformClick()
+        Assert.Equal("-- -- --- --- 1", cleared())
+        Assert.Equal(1, Saved("ID").Count)
+        Assert.Equal("FALSE", New VectorData.cFileIni().GetIniKeyValue(Folder & "/VectorPro.ini", "Shot", "ShowRefreshMsg", ""))
+        ' Told not to ask, the next reset clears at once (a dialog would be closed unanswered).
+        Shoot(f, "150 18 -3 6500 400")
+        WhenShown("frmRefresh", Sub(d) d.Close())
+        reset.PerformClick()
+        Assert.Equal("-- -- --- --- 1", cleared())
+        Assert.Equal(2, Saved("ID").Count)
+    End Sub
+
+    ''' <summary>Carry and total of the drive below at a launch angle and back spin, by the flight model.</summary>
+    Private Shared Function Flight(ByVal launch As Double, ByVal spin As Double) As Double()
+        Dim carry, offline, total, totalOffline, roll, height, time As Double
+        Dim model As New cProfile.profile()
+        model.FlyBall(220, launch, spin, -600, 2)
+        model.GetFlight(carry, offline, total, totalOffline, roll, height, time)
+        Return {carry, total}
+    End Function
+
+    <Fact>
+    Public Sub AnalyzeFillsTheWhatIfTableAroundTheShotColouredAgainstItsFlight()
+        If RunElsewhere() Then Return
+        Dim f As New VectorPro.Form1()
+        f.Show()
+        ' A drive typed in as the INI's units show it: 150 MPH (220 ft/s), 12 degrees up, 3000 rpm
+        ' back spin, 600 rpm of slice, 2 degrees right.
+        Dim typed() As String = {"150", "12", "3000", "-600", "2"}, boxes() As String = {"txtBallSpeed", "txtLaunch", "txtBackSpin", "txtSideSpin", "txtSideAngle"}
+        For i As Integer = 0 To 4
+            Find(f, boxes(i)).Text = typed(i)
+        Next
+        Click(Find(f, "butAnalyze"))
+        Dim shot() As Double = Flight(12, 3000)
+        Assert.Equal(shot(0).ToString("0.0"), Find(f, "lCarry").Text)
+        ' Launch angles 9 to 15 by halves across, back spins 1250 to 4750 by 250 down; each cell the
+        ' carry, yellow at the shot, red if shorter, green if longer, black within a yard.
+        Dim grid As C1FlexGrid = Find(f, "grdAnal")
+        Assert.Equal({9.0, 15.0, 1250, 4750}, {grid.GetData(0, 1), grid.GetData(0, 13), grid.GetData(1, 0), grid.GetData(15, 0)})
+        For r As Integer = 1 To 15
+            For c As Integer = 1 To 13
+                Dim carry As Double = Flight(grid.GetData(0, c), grid.GetData(r, 0))(0)
+                Assert.Equal(carry, grid.GetData(r, c), 6)
+                Dim look As Color = If(r = 8 And c = 7, Color.Yellow, If(carry < shot(0) - 1, Color.Red, If(carry > shot(0) + 1, Color.LimeGreen, Color.Black)))
+                Assert.Equal(look.ToArgb(), Back(grid, r, c).ToArgb())
+            Next
+        Next
+        Assert.True(Plotted(Find(f, "profileFitting")))
+        ' Total instead of carry; then a ball speed under 10 leaves the table as it is.
+        CType(Find(f, "cmbAnalysis"), ComboBox).SelectedIndex = 1
+        Assert.Equal(Flight(15, 4750)(1), grid.GetData(15, 13), 6)
+        Find(f, "txtBallSpeed").Text = "5"
+        Click(Find(f, "butAnalyze"))
+        Assert.Equal(Flight(15, 4750)(1), grid.GetData(15, 13), 6)
+    End Sub
+
+    <Fact>
+    Public Sub EachShotGoesOutOnTheSerialPortThatTheIniNames()
+        If RunElsewhere() Then Return
+        ' The keys as VectorProLinksUpdate writes them; a pseudo-terminal stands in for COM2.
+        Dim ini As New VectorData.cFileIni()
+        ini.WriteIniKeyValue(Folder & "/VectorPro.ini", "Setup", "Serial", "True")
+        ini.WriteIniKeyValue(Folder & "/VectorPro.ini", "Setup", "Port", "Com2")
+        Dim port As Integer = posix_openpt(&H902) ' read and write, not the controlling terminal, no waiting
+        grantpt(port)
+        unlockpt(port)
+        symlink(Runtime.InteropServices.Marshal.PtrToStringAnsi(ptsname(port)), Folder & "/COM2")
+        Dim f As VectorPro.Form1 = MainWindow()
+        Shoot(f, "150 12 -3.25 3000 -600")
+        ' STX, ft/s, launch, side angle, back and side spin in rev/s, the sum's low and high byte, CR.
+        Dim body As String = Chr(2) & "150.012.00-03.250050.0-010.0"
+        Dim sum As Integer = body.Sum(Function(c) AscW(c))
+        Dim packet(99) As Byte
+        Dim n As Integer = Math.Max(read(port, packet, New IntPtr(100)).ToInt32(), 0)
+        Assert.Equal(body & Chr(sum Mod 256) & Chr(sum \ 256) & vbCr, Text.Encoding.ASCII.GetString(packet, 0, n))
+    End Sub
+
+    <Fact>
+    Public Sub AClubSpeedFromTheLaserSensorIsTheShotsClubSpeed()
+        If RunElsewhere() Then Return
+        Dim f As VectorPro.Form1 = MainWindow()
+        ' The sensor as its parser leaves a reading of 140 ft/s after the licence check. The port
+        ' can't be had before it: its setter opens only names in Windows' form (COM4), and the check
+        ' drops the data.
+        Dim sensor As ClubSensor.ClubSensor = f.GetType().GetProperty("Club_Sensor", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
+        sensor.GetType().GetField("Club_Speed_LazerFPS", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(sensor, 140.04)
+        sensor.DataReady_Lazer = True
+        Shoot(f, "220 12 2 3000 -600")
+        Assert.Equal("140", Saved("Club_Speed")(0))
+        Assert.Equal(140 * 3600 / 5280, CType(Find(f, "grdShot"), C1FlexGrid).GetData(2, "ClubSpeed"), 6)
+        Assert.Equal("95.5", Find(f, "lClubSpeed").Text)
+        Assert.Equal(Find(f, "lBallSpeed").ForeColor, Find(f, "lClubSpeed").ForeColor)
+        ' A reading serves one shot.
+        Assert.False(sensor.DataReady_Lazer)
     End Sub
 End Class

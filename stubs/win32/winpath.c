@@ -2,10 +2,17 @@
  * Mono's MONO_IOMAP maps "\" and letter case for managed file calls only; libgdiplus opens the
  * files of Image.FromFile, New Bitmap(path) and Image.Save itself with fopen. This library makes
  * fopen take a path with backslashes as Windows does: "\" is a folder separator and each name
- * matches without regard to case. Paths without a backslash pass through unchanged. */
+ * matches without regard to case. Paths without a backslash pass through unchanged.
+ * It also lets a pseudo-terminal stand in for a COM port (a device): Mono's SerialPort.Open sets
+ * the DTR and RTS lines, which a terminal with no modem lines refuses; there those calls succeed
+ * with no line set, as on a cable that carries none. */
 #define _GNU_SOURCE
 #include <dlfcn.h>
+#include <errno.h>
+#include <stdarg.h>
 #include <stdio.h>
+#include <sys/ioctl.h>
+#include <unistd.h>
 #include "winpath.h"
 
 static FILE *open_with(const char *name, const char *path, const char *mode)
@@ -21,3 +28,19 @@ static FILE *open_with(const char *name, const char *path, const char *mode)
 
 FILE *fopen(const char *path, const char *mode) { return open_with("fopen", path, mode); }
 FILE *fopen64(const char *path, const char *mode) { return open_with("fopen64", path, mode); }
+
+int ioctl(int fd, unsigned long request, ...)
+{
+    static int (*real)(int, unsigned long, ...);
+    if (!real) real = (int (*)(int, unsigned long, ...))dlsym(RTLD_NEXT, "ioctl");
+    va_list ap;
+    va_start(ap, request);
+    void *arg = va_arg(ap, void *);
+    va_end(ap);
+    int result = real(fd, request, arg);
+    if (result == -1 && errno == ENOTTY && (request == TIOCMGET || request == TIOCMSET) && isatty(fd)) {
+        if (request == TIOCMGET) *(int *)arg = 0;
+        return 0;
+    }
+    return result;
+}
