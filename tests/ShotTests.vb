@@ -22,9 +22,8 @@ Public Class ShotTests
         End While
     End Sub
 
-    ''' <summary>Form1 as the start creates it, past its start-up timer (with no engine installed).</summary>
+    ''' <summary>Form1 as the start creates it, past its start-up timer.</summary>
     Private Shared Function MainWindow() As VectorPro.Form1
-        If Directory.Exists("/Bratetec/vpProcess") Then Directory.Delete("/Bratetec/vpProcess", True)
         Dim f As New VectorPro.Form1()
         f.Show()
         Pump(8)
@@ -33,8 +32,7 @@ Public Class ShotTests
 
     ''' <summary>
     ''' Behind the licence check, as Engine_Start goes on after it: the memory mapped and the engine
-    ''' stand-in run from its folder with these shots, until the window has taken those with a ball;
-    ''' then the engine ends and is removed (installed, it would be started at the next start).
+    ''' stand-in run from its folder with these shots, until the window has taken those with a ball.
     ''' </summary>
     Private Shared Sub Shoot(ByVal f As VectorPro.Form1, ByVal ParamArray shots() As String)
         f.vd.StartFileMapping(5414900)
@@ -51,7 +49,6 @@ Public Class ShotTests
         Pump(10 + 5 * shots.Length, Function() Find(f, "lShotMaxCnt").Text = count)
         f.vd.Engine_ShutDown()
         If Not engine.WaitForExit(5000) Then engine.Kill()
-        Directory.Delete(folder, True)
     End Sub
 
     ''' <summary>The anonymous shots in the database, each as its columns joined by "|".</summary>
