@@ -78,12 +78,12 @@ Partial Public Class Form1
     ''' files already in TestShots are deleted on every start.
     ''' </summary>
     Private Sub SetDirCleanupBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SetDirCleanupBackgroundWorker.DoWork
-        If Len(Dir(Application.StartupPath & "\StudentFiles", FileAttribute.Directory)) = 0 Then
-            MkDir(Application.StartupPath & "\StudentFiles")
-        End If
         If Len(Dir(CVideo.VideoPath, FileAttribute.Directory)) = 0 Then
             MkDir(CVideo.VideoPath)
             MkDir(CVideo.VideoPath & "\TestShots")
+        End If
+        If Len(Dir(Application.StartupPath & "\StudentFiles", FileAttribute.Directory)) = 0 Then
+            MkDir(Application.StartupPath & "\StudentFiles")
         End If
         StudentPath = CVideo.VideoPath & "\TestShots"
         If Len(Dir(CVideo.VideoPath & "\TestShots\*.*", FileAttribute.Normal)) <> 0 Then

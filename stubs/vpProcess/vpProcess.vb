@@ -7,7 +7,10 @@
 ''' and side spin (rpm, + = hook), e.g. "220 12 2 3000 -600". For each it posts 301 (tee off),
 ''' writes the ball figures and blank images in its folder, and posts 303 (analysis complete); a
 ''' ball speed of 0 is a shot where no ball was seen, posted as 302 (analysis terminated).
-''' It runs until the client's exit command; the other commands are acknowledged.
+''' After the client's command to load a shot's image, the next line is that image analysed again
+''' from the user's two clicks: the same shot, its update number raised, posted as 303 alone.
+''' It runs until the client's exit command; show and hide set its window's visible flag, the
+''' other commands are acknowledged.
 ''' </summary>
 Module Engine
     Private Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" (ByVal hFile As IntPtr, ByVal lpAttributes As IntPtr, ByVal flProtect As Integer, ByVal sizeHigh As Integer, ByVal sizeLow As Integer, ByVal lpName As String) As IntPtr
@@ -17,11 +20,12 @@ Module Engine
 
     Private Const HWND_BROADCAST As Integer = &HFFFF
     Private Const VP_CMD_NONE As Integer = &H1000, VP_CMD_EXIT As Integer = &H1001, VP_CMD_SET_TRIGGER As Integer = &H101C
+    Private Const VP_CMD_SHOW As Integer = &H1005, VP_CMD_HIDE As Integer = &H1006, VP_CMD_LOAD_IMAGE_FILE As Integer = &H1019
 
     ' Offsets in the mapping. The client writes the command fields (cmd to paramStr); the engine
     ' owns the rest, from ops to the end.
     Private Const CMD As Integer = 0, PARAM1 As Integer = 8, PARAM2 As Integer = 12
-    Private Const OPS As Integer = 144, CONNECTED As Integer = 160, SHOT_NUM As Integer = 224, UPDATE_NUM As Integer = 228
+    Private Const OPS As Integer = 144, VISIBLE As Integer = 156, CONNECTED As Integer = 160, SHOT_NUM As Integer = 224, UPDATE_NUM As Integer = 228
     Private Const SPEED_FPS As Integer = 232, SPEED_MPH As Integer = 240, V_ANGLE As Integer = 248, S_ANGLE As Integer = 256
     Private Const TOTAL_SPIN As Integer = 264, SPIN_AXIS As Integer = 272, BACK_SPIN As Integer = 280, SIDE_SPIN As Integer = 288
     Private Const FIRM_MAJOR As Integer = 440, TRIGGER_DEFAULT As Integer = 456, TRIGGER_LEVEL As Integer = 460, TRIGGER_GAIN As Integer = 464
@@ -33,6 +37,7 @@ Module Engine
     Private ReadOnly busy As New Object
     Private view As IntPtr
     Private vpMsg As Integer
+    Private imageLoaded As Boolean
 
     Sub Main()
         ' An earlier run's values stay in the memory: every field of the engine is written now.
@@ -64,11 +69,19 @@ Module Engine
             Return
         End If
         Dim speed As Double = Val(v(0)), back As Double = Val(v(3)), side As Double = Val(v(4))
-        Post(&H12D) ' VP_OPS_TEE_OFF
+        ' A command given before this line is taken first.
+        TakeCommand()
+        Dim again As Boolean = imageLoaded
+        imageLoaded = False
+        If Not again Then Post(&H12D) ' VP_OPS_TEE_OFF
         If speed > 0 Then
             SyncLock busy
-                SetInteger(SHOT_NUM, BitConverter.ToInt32(fields, SHOT_NUM - OWN) + 1)
-                SetInteger(UPDATE_NUM, 0)
+                If again Then
+                    SetInteger(UPDATE_NUM, BitConverter.ToInt32(fields, UPDATE_NUM - OWN) + 1)
+                Else
+                    SetInteger(SHOT_NUM, BitConverter.ToInt32(fields, SHOT_NUM - OWN) + 1)
+                    SetInteger(UPDATE_NUM, 0)
+                End If
                 SetDouble(SPEED_FPS, speed)
                 SetDouble(SPEED_MPH, speed * 3600 / 5280)
                 SetDouble(V_ANGLE, Val(v(1)))
@@ -90,26 +103,32 @@ Module Engine
         Thread.Sleep(3000)
     End Sub
 
-    ''' <summary>Looks for the client's command, acts on it and sets it back to none.</summary>
     Private Sub TakeCommands()
         Do
-            Dim command As Integer = Marshal.ReadInt32(view, CMD)
-            If command <> VP_CMD_NONE Then
-                SyncLock busy
-                    If command = VP_CMD_EXIT Then SetInteger(CONNECTED, 0)
-                    If command = VP_CMD_SET_TRIGGER Then
-                        ' Level 0 and gain 0 are the default trigger.
-                        SetInteger(TRIGGER_LEVEL, Marshal.ReadInt32(view, PARAM1))
-                        SetInteger(TRIGGER_GAIN, Marshal.ReadInt32(view, PARAM2))
-                        SetInteger(TRIGGER_DEFAULT, If(Marshal.ReadInt32(view, PARAM1) = 0 And Marshal.ReadInt32(view, PARAM2) = 0, 1, 0))
-                    End If
-                    WriteFields()
-                    Marshal.WriteInt32(view, CMD, VP_CMD_NONE)
-                End SyncLock
-                If command = VP_CMD_EXIT Then Environment.Exit(0)
-            End If
+            TakeCommand()
             Thread.Sleep(50)
         Loop
+    End Sub
+
+    ''' <summary>Looks for the client's command, acts on it and sets it back to none.</summary>
+    Private Sub TakeCommand()
+        Dim command As Integer
+        SyncLock busy
+            command = Marshal.ReadInt32(view, CMD)
+            If command = VP_CMD_NONE Then Return
+            If command = VP_CMD_EXIT Then SetInteger(CONNECTED, 0)
+            If command = VP_CMD_SHOW Or command = VP_CMD_HIDE Then SetInteger(VISIBLE, If(command = VP_CMD_SHOW, 1, 0))
+            If command = VP_CMD_LOAD_IMAGE_FILE Then imageLoaded = True
+            If command = VP_CMD_SET_TRIGGER Then
+                ' Level 0 and gain 0 are the default trigger.
+                SetInteger(TRIGGER_LEVEL, Marshal.ReadInt32(view, PARAM1))
+                SetInteger(TRIGGER_GAIN, Marshal.ReadInt32(view, PARAM2))
+                SetInteger(TRIGGER_DEFAULT, If(Marshal.ReadInt32(view, PARAM1) = 0 And Marshal.ReadInt32(view, PARAM2) = 0, 1, 0))
+            End If
+            WriteFields()
+            Marshal.WriteInt32(view, CMD, VP_CMD_NONE)
+        End SyncLock
+        If command = VP_CMD_EXIT Then Environment.Exit(0)
     End Sub
 
     Private Sub SetInteger(ByVal offset As Integer, ByVal value As Integer)
