@@ -82,6 +82,8 @@ Public Class EngineLinkTests
         ' The engine's exit command, as Engine_ShutDown writes it.
         Marshal.WriteInt32(MapViewOfFile(CreateFileMapping(New IntPtr(-1), IntPtr.Zero, 4, 0, 5414900, "VectorProIF"), 2, 0, 0, 0), 0, &H1001)
         If Not engine.WaitForExit(5000) Then engine.Kill()
+        ' Installed, the engine would meet the licence check at the program's next start.
+        IO.File.Delete(folder & "vpProcess.exe")
 
         Dim expected As New List(Of String) From {"305 False"}
         For Each s As Double() In shots

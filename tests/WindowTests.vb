@@ -11,8 +11,8 @@ Imports Xunit
 ''' stand-in, after Form1's start-up timer has run.
 ''' </summary>
 Public Class WindowTests
-    Private Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" (ByVal hFile As IntPtr, ByVal lpAttributes As IntPtr, ByVal flProtect As Integer, ByVal sizeHigh As Integer, ByVal sizeLow As Integer, ByVal lpName As String) As IntPtr
-    Private Declare Function MapViewOfFile Lib "kernel32" (ByVal hMapping As IntPtr, ByVal access As UInteger, ByVal offHigh As UInteger, ByVal offLow As UInteger, ByVal bytes As UInteger) As IntPtr
+    Private Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" (ByVal f As IntPtr, ByVal a As IntPtr, ByVal p As Integer, ByVal h As Integer, ByVal l As Integer, ByVal name As String) As IntPtr
+    Private Declare Function MapViewOfFile Lib "kernel32" (ByVal m As IntPtr, ByVal a As UInteger, ByVal h As UInteger, ByVal l As UInteger, ByVal n As UInteger) As IntPtr
 
     ''' <summary>Lets messages and timers run until done, for up to the given seconds.</summary>
     Private Shared Function Pump(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
@@ -191,13 +191,17 @@ Public Class WindowTests
         Assert.Equal("VectorPro Not Connected!", connected.ToolTipText)
         Dim engine As Process = StartEngine(f)
         Try
+            ' The user answers Yes to each prompt shown.
+            Dim offered As Integer = 0, user As New Windows.Forms.Timer With {.Interval = 100, .Enabled = True}
+            AddHandler user.Tick, Sub()
+                                      For Each d As Form In Application.OpenForms.OfType(Of VectorPro.frmDefaultMsg).Where(Function(m) m.Visible And m.Tag Is Nothing).ToArray()
+                                          d.Tag = 1
+                                          offered += 1
+                                          Click(Find(d, "butYes"))
+                                      Next
+                                  End Sub
             ' A trigger of the user's own, kept by the engine.
             f.vd.SetMicroPhoneSensitivity(5, 20, False)
-            Dim offered As Integer = 0
-            WhenShown("frmDefaultMsg", Sub(d)
-                                           offered += 1
-                                           Click(Find(d, "butYes"))
-                                       End Sub)
             Assert.True(Pump(Function() offered = 1 AndAlso f.vd.Trigger_DefaultFlag = 1))
             Assert.Equal("VectorPro Connected!", connected.ToolTipText)
             Assert.Equal("0/0", f.vd.Trigger_Level & "/" & f.vd.Trigger_Gain)
@@ -238,17 +242,18 @@ Public Class WindowTests
         If RunElsewhere() Then Return
         Dim program As Thread = Nothing
         Dim window As Form = StartProgram("VectorPro.exe", New String() {}, program, "Form1")
+        Assert.True(Pump(Function() Item(window, "lvpConnected").ToolTipText <> ""))
         window.Invoke(New MethodInvoker(AddressOf Item(window, "butExit").PerformClick))
         Assert.True(program.Join(20000))
         Assert.Equal("1", New VectorData.cFileIni().GetIniKeyValue(Folder & "/VectorPro.ini", "Main", "StartPanel"))
     End Sub
 
     Private Declare Function XOpenDisplay Lib "libX11.so.6" (ByVal name As IntPtr) As IntPtr
-    Private Declare Function XDefaultRootWindow Lib "libX11.so.6" (ByVal display As IntPtr) As IntPtr
-    Private Declare Function XSelectInput Lib "libX11.so.6" (ByVal display As IntPtr, ByVal window As IntPtr, ByVal mask As IntPtr) As Integer
-    Private Declare Function XInternAtom Lib "libX11.so.6" (ByVal display As IntPtr, ByVal name As String, ByVal onlyIfExists As Boolean) As IntPtr
-    Private Declare Function XPending Lib "libX11.so.6" (ByVal display As IntPtr) As Integer
-    Private Declare Function XNextEvent Lib "libX11.so.6" (ByVal display As IntPtr, ByVal e As IntPtr) As Integer
+    Private Declare Function XDefaultRootWindow Lib "libX11.so.6" (ByVal d As IntPtr) As IntPtr
+    Private Declare Function XSelectInput Lib "libX11.so.6" (ByVal d As IntPtr, ByVal w As IntPtr, ByVal mask As IntPtr) As Integer
+    Private Declare Function XInternAtom Lib "libX11.so.6" (ByVal d As IntPtr, ByVal name As String, ByVal exists As Boolean) As IntPtr
+    Private Declare Function XPending Lib "libX11.so.6" (ByVal d As IntPtr) As Integer
+    Private Declare Function XNextEvent Lib "libX11.so.6" (ByVal d As IntPtr, ByVal e As IntPtr) As Integer
 
     ''' <summary>
     ''' The borderless window is minimized by its button and dragged by its tool strip. Both are
