@@ -164,9 +164,10 @@ Public Class WindowTests
     End Sub
 
     ''' <summary>
-    ''' The engine's window is shown in the mode vpProcess.ini chooses. The mode's own command goes
-    ''' just before the show command; under Mono the SendMessage with which Windows waits for the
-    ''' engine to take each command is plain (the engine's handle is 0), so the show overwrites it.
+    ''' The engine's window is shown in advanced mode, or in the mode vpProcess.ini chooses. The
+    ''' mode's own command goes just before the show command; under Mono the SendMessage with which
+    ''' Windows waits for the engine to take each command is plain (the engine's handle is 0), so
+    ''' the show overwrites it.
     ''' </summary>
     <Fact>
     Public Sub AdvancedModeShowsTheEnginesWindow()
@@ -174,9 +175,14 @@ Public Class WindowTests
         Dim f As VectorPro.Form1 = Started()
         Dim engine As Process = StartEngine(f)
         Try
-            Call New VectorData.cFileIni().WriteIniKeyValue("/Bratetec/vpProcess/vpProcess.ini", "Setup", "ProductionControls", "1")
+            Dim advanced As ToolStripItem = CType(Item(f, "butOptions"), ToolStripDropDownItem).DropDownItems("ShowAdvanceModeToolStripMenuItem")
             Assert.Equal(0, Marshal.ReadInt32(Memory(), 156))
-            CType(Item(f, "butOptions"), ToolStripDropDownItem).DropDownItems("ShowAdvanceModeToolStripMenuItem").PerformClick()
+            advanced.PerformClick()
+            Assert.True(Pump(Function() Marshal.ReadInt32(Memory(), 156) = 1, 5))
+            f.vd.Engine_Hide()
+            Assert.True(Pump(Function() Marshal.ReadInt32(Memory(), 156) = 0, 5))
+            Call New VectorData.cFileIni().WriteIniKeyValue("/Bratetec/vpProcess/vpProcess.ini", "Setup", "ProductionControls", "1")
+            advanced.PerformClick()
             Assert.True(Pump(Function() Marshal.ReadInt32(Memory(), 156) = 1, 5))
         Finally
             Finish(f, engine)
