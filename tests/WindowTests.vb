@@ -6,9 +6,7 @@ Imports Xunit
 
 ''' <summary>
 ''' The main window's views, zoom, engine modes, connection indicator, exit and window handling.
-''' The engine's jobs begin behind the licence check: the test does what Engine_Start does once the
-''' check has passed (maps the memory, starts the engine and keeps its process) with the engine
-''' stand-in, after Form1's start-up timer has run.
+''' The engine's jobs begin behind the licence check, with the engine stand-in.
 ''' </summary>
 Public Class WindowTests
     Private Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" (ByVal f As IntPtr, ByVal a As IntPtr, ByVal p As Integer, ByVal h As Integer, ByVal l As Integer, ByVal name As String) As IntPtr
@@ -44,7 +42,7 @@ Public Class WindowTests
         Return String.Join(" ", New String() {"panInstruction", "panPractice", "panFitting", "grdAnal", "profileFitting", "panImpactFitting"}.Where(Function(n) Find(f, n).Visible))
     End Function
 
-    ''' <summary>Form1 as the start makes it, past its start-up timer (the engine not installed).</summary>
+    ''' <summary>Form1 as the start makes it, past its start-up timer, which would meet the licence check with the engine installed.</summary>
     Private Shared Function Started() As VectorPro.Form1
         Dim f As New VectorPro.Form1
         f.Show()
@@ -76,10 +74,7 @@ Public Class WindowTests
         Assert.True(Pump(Function() Find(f, "lShotCnt").Text = "1"))
     End Sub
 
-    ''' <summary>
-    ''' Ends the engine by the exit command, which leaves it not connected in the memory, and
-    ''' uninstalls it: another start of the program would meet the licence check.
-    ''' </summary>
+    ''' <summary>Ends the engine by its exit command and uninstalls it (see Started).</summary>
     Private Shared Sub Finish(ByVal f As VectorPro.Form1, ByVal engine As Process)
         f.vd.Engine_ShutDown()
         If Not engine.WaitForExit(5000) Then engine.Kill()
