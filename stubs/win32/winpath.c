@@ -21,3 +21,26 @@ static FILE *open_with(const char *name, const char *path, const char *mode)
 
 FILE *fopen(const char *path, const char *mode) { return open_with("fopen", path, mode); }
 FILE *fopen64(const char *path, const char *mode) { return open_with("fopen64", path, mode); }
+
+#include <stdlib.h>
+
+/* A program started by a path such as StartupPath & "\vpWizard.exe" is run by the runtime with
+ * that path, from which it takes its folder (for its DLLs and .config): each argument that names
+ * an existing file by a path with backslashes is given mapped. */
+int execve(const char *path, char *const argv[], char *const envp[])
+{
+    int (*real)(const char *, char *const[], char *const[]) = (int (*)(const char *, char *const[], char *const[]))dlsym(RTLD_NEXT, "execve");
+    size_t n = 0;
+    while (argv[n]) n++;
+    char *args[n + 1];
+    struct stat st;
+    for (size_t i = 0; i <= n; i++) {
+        args[i] = argv[i];
+        if (i < n && strchr(argv[i], '\\')) {
+            char *mapped = malloc(4096);
+            win_path(argv[i], mapped, 4096);
+            if (stat(mapped, &st) == 0) args[i] = mapped;
+        }
+    }
+    return real(path, args, envp);
+}
