@@ -34,12 +34,10 @@ Public Class MediaTests
     End Function
 
     ''' <summary>
-    ''' Starts the program with no engine installed (its start would ask for it and the licence
-    ''' check refuses) and lets the start-up timer run; with the camera in use, the camera is chosen
-    ''' in the device settings that the start asks for.
+    ''' Starts the program and lets its start-up timer run; with the camera in use, the camera is
+    ''' chosen in the device settings that the start asks for.
     ''' </summary>
     Private Sub Start(Optional ByVal camera As Boolean = False)
-        If Directory.Exists(EngineFolder) Then Directory.Delete(EngineFolder, True)
         If camera Then
             Call New VectorData.cFileIni().WriteIniKeyValue(Folder & "/VectorPro.ini", "Camera", "Use", "True")
             Call New VectorData.cFileIni().WriteIniKeyValue(Folder & "/VectorPro.ini", "video", "PreRoll", "1")
