@@ -32,11 +32,7 @@ Public Class EngineLinkTests
         engine.WaitForExit()
         Assert.True(engine.ExitCode = 0, errors)
 
-        Dim limit As Date = Now.AddSeconds(10)
-        Do While status = 0 And Now < limit
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
+        Pump(Function() status <> 0, 10)
         Assert.Equal(305, status) ' VP_OPS_VPRO_CONNECTED
         Assert.Equal(level & "/" & gain, vd.Trigger_Level & "/" & vd.Trigger_Gain)
         ' Each engine restart maps the memory again: what is in it stays.
@@ -59,31 +55,18 @@ Public Class EngineLinkTests
         AddHandler vd.StatusUpdate, Sub(msg As Double, twoClick As Boolean) seen.Add(msg & " " & twoClick & If(msg = 303, " " & vd.BallSpeedFPS & " " & vd.BallVerticalAngle & " " & vd.BallSideAngle & " " & vd.BallBackSpin & " " & vd.BallSideSpin & " " & vd.FlightCarryDRyds & " " & vd.FlightCarryOLydsTxt, ""))
         vd.StartFileMapping(5414900)
 
-        Dim folder As String = "/Bratetec/vpProcess/"
-        IO.Directory.CreateDirectory(folder)
-        For Each f As String In New String() {"vpProcess.exe", "vpProcess.exe.config", "libkernel32.so", "libuser32.so"}
-            IO.File.Copy(f, folder & f, True)
-        Next
-        Dim start As New ProcessStartInfo("mono", folder & "vpProcess.exe")
-        start.UseShellExecute = False
-        start.WorkingDirectory = folder
-        start.RedirectStandardInput = True
-        Dim engine As Process = Process.Start(start)
+        Dim engine As Process = RunEngine()
         Dim shots()() As Double = {New Double() {220, 12, 2, 3000, -600}, New Double() {150, 18, -3, 6500, 400}, New Double() {90, 14, 0, 5000, 0}}
         For Each s As Double() In shots
             engine.StandardInput.WriteLine(String.Join(" ", s))
         Next
         engine.StandardInput.Close()
-        Dim limit As Date = Now.AddSeconds(30)
-        Do While seen.Count < 7 And Now < limit
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
+        Pump(Function() seen.Count >= 7, 30)
         ' The engine's exit command, as Engine_ShutDown writes it.
         Marshal.WriteInt32(MapViewOfFile(CreateFileMapping(New IntPtr(-1), IntPtr.Zero, 4, 0, 5414900, "VectorProIF"), 2, 0, 0, 0), 0, &H1001)
         If Not engine.WaitForExit(5000) Then engine.Kill()
         ' Installed, the engine would meet the licence check at the program's next start.
-        IO.File.Delete(folder & "vpProcess.exe")
+        IO.File.Delete(EngineFolder & "vpProcess.exe")
 
         Dim expected As New List(Of String) From {"305 False"}
         For Each s As Double() In shots

@@ -10,8 +10,11 @@ Public Class MainWindowTests
         Dim program As Thread = Nothing
         Dim window As Form = StartProgram("VectorPro.exe", New String() {}, program, "Form1")
         Assert.Equal("VectorPro.Form1", window.GetType().FullName)
-        ' Load has run by the time the form shows, and the window lives on past the start-up timers.
-        Thread.Sleep(10000)
+        ' Load has run by the time the form shows; past the start-up timer, the connection timer
+        ' finds no engine, and the window lives on.
+        Dim connected As ToolStripItem = CType(Find(window, "ts"), ToolStrip).Items("lvpConnected")
+        Assert.True(SpinWait.SpinUntil(Function() connected.ToolTipText <> "", 30000))
+        Assert.Equal("VectorPro Not Connected!", connected.ToolTipText)
         Assert.True(program.IsAlive)
         Assert.True(Find(window, "panInstruction").Visible)
         Assert.Equal("Select Student ...", Find(window, "lCustName").Text)

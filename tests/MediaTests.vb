@@ -10,7 +10,6 @@ Imports Xunit
 ''' licence check.
 ''' </summary>
 Public Class MediaTests
-    Private Const EngineFolder As String = "/Bratetec/vpProcess/"
     Private w As VectorPro.Form1
     Private program As Thread
     Private engine As Process
@@ -45,7 +44,9 @@ Public Class MediaTests
         End If
         w = CType(StartProgram("VectorPro.exe", New String() {}, program, "Form1"), VectorPro.Form1)
         If camera Then Assert.True(Until(20, Function() CType(Find(w, "CVideo"), cVideo.cVideo).LiveVideoRunning))
-        Thread.Sleep(If(camera, 1000, 8000))
+        ' The start-up timer has run once the connection indicator has been set.
+        Dim connected As ToolStripItem = CType(Find(w, "ts"), ToolStrip).Items("lvpConnected")
+        Assert.True(Until(30, Function() connected.ToolTipText <> ""))
     End Sub
 
     Private Shared Sub ChooseCamera()
@@ -58,11 +59,7 @@ Public Class MediaTests
     ''' <summary>Past the licence check: the memory mapped as Engine_Start maps it, the engine run from its folder.</summary>
     Private Sub LinkEngine()
         w.Invoke(Sub() w.vd.StartFileMapping(5414900))
-        Directory.CreateDirectory(EngineFolder)
-        For Each f As String In New String() {"vpProcess.exe", "vpProcess.exe.config", "libkernel32.so", "libuser32.so"}
-            File.Copy(f, EngineFolder & f, True)
-        Next
-        engine = Process.Start(New ProcessStartInfo("mono", EngineFolder & "vpProcess.exe") With {.UseShellExecute = False, .WorkingDirectory = EngineFolder, .RedirectStandardInput = True})
+        engine = RunEngine()
     End Sub
 
     Private Sub StopEngine()

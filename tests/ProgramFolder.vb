@@ -12,6 +12,7 @@ Imports System.Threading
 ''' </summary>
 Public Module ProgramFolder
     Public ReadOnly Folder As String = "/Bratetec/VectorPro"
+    Public Const EngineFolder As String = "/Bratetec/vpProcess/"
 
     ''' <summary>
     ''' In the test runner: lays the program out, runs the calling test in the child process, fails
@@ -89,6 +90,28 @@ Public Module ProgramFolder
     Public Sub Click(ByVal c As Control)
         GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
+
+    ''' <summary>Lets messages and timers run until done, for up to the given seconds.</summary>
+    Public Function Pump(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
+        Dim limit As Date = Now.AddSeconds(seconds)
+        Do Until done() OrElse Now > limit
+            Application.DoEvents()
+            Thread.Sleep(20)
+        Loop
+        Return done()
+    End Function
+
+    ''' <summary>
+    ''' The engine stand-in installed in its folder and started there, taking shots on its standard
+    ''' input: what Engine_Start starts after the licence check (the caller maps the memory).
+    ''' </summary>
+    Public Function RunEngine() As Process
+        Directory.CreateDirectory(EngineFolder)
+        For Each name As String In New String() {"vpProcess.exe", "vpProcess.exe.config", "libkernel32.so", "libuser32.so"}
+            File.Copy(AppDomain.CurrentDomain.BaseDirectory & name, EngineFolder & name, True)
+        Next
+        Return Process.Start(New ProcessStartInfo("mono", EngineFolder & "vpProcess.exe") With {.UseShellExecute = False, .WorkingDirectory = EngineFolder, .RedirectStandardInput = True})
+    End Function
 
     ''' <summary>The child process: runs the test named by its arguments.</summary>
     Public Sub Main(ByVal args() As String)

@@ -14,15 +14,6 @@ Imports Xunit
 Public Class SettingsTests
     Private Shared ReadOnly Ini As New VectorData.cFileIni()
 
-    Private Shared Function Pump(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
-        Dim limit As Date = Now.AddSeconds(seconds)
-        Do Until done() OrElse Now > limit
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Return done()
-    End Function
-
     Private Shared Function Shown() As VectorPro.Form1
         Dim f As New VectorPro.Form1
         f.Show()
@@ -115,12 +106,7 @@ Public Class SettingsTests
         Dim connected As ToolStripItem = CType(Find(main, "ts"), ToolStrip).Items("lvpConnected")
         Assert.True(Pump(Function() connected.ToolTipText <> ""))
         main.vd.StartFileMapping(5414900)
-        Dim engineFolder As String = "/Bratetec/vpProcess/"
-        Directory.CreateDirectory(engineFolder)
-        For Each name As String In New String() {"vpProcess.exe", "vpProcess.exe.config", "libkernel32.so", "libuser32.so"}
-            File.Copy(name, engineFolder & name, True)
-        Next
-        Dim engine As Process = Process.Start(New ProcessStartInfo("mono", engineFolder & "vpProcess.exe") With {.UseShellExecute = False, .WorkingDirectory = engineFolder, .RedirectStandardInput = True})
+        Dim engine As Process = RunEngine()
         Try
             engine.StandardInput.WriteLine("220 12 2 3000 -600")
             Dim list As ListBox = Find(messages, "lmsg")
@@ -140,7 +126,7 @@ Public Class SettingsTests
         End Try
         Assert.Equal("Metric 1000 21.1 1013.00", Read("Weather", "Units", "Altitude", "Temperature", "Barometer"))
         Assert.Equal("Meters KPH LE", Read("Setup", "DistanceDisplay", "SpeedDisplay", "PerformanceIndex"))
-        Assert.Equal("Left-handed", Ini.GetIniKeyValue(engineFolder & "vpProcess.ini", "Setup", "Handed"))
+        Assert.Equal("Left-handed", Ini.GetIniKeyValue(EngineFolder & "vpProcess.ini", "Setup", "Handed"))
 
         ' The engine flies the ball in the weather given in English units.
         Dim carry, carryOL, total, totalOL, roll, apex, time, expected As Double
@@ -261,7 +247,6 @@ Public Class SettingsTests
     <Fact>
     Public Sub JapaneseIsShownWhenEnabledAndChosen()
         If RunElsewhere() Then Return
-        Dim engineFolder As String = "/Bratetec/vpProcess/"
         Directory.CreateDirectory(engineFolder)
         File.WriteAllText(engineFolder & "vpProcess.ini", "[Setup]" & vbLf & "Language=Japanese" & vbLf)
         File.WriteAllText(engineFolder & "certificates.ini", "[Languages]" & vbLf & "Japanese=Enabled" & vbLf)

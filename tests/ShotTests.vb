@@ -26,7 +26,7 @@ Public Class ShotTests
     Private Shared Function MainWindow() As VectorPro.Form1
         Dim f As New VectorPro.Form1()
         f.Show()
-        Pump(8)
+        Pump(30, Function() CType(Find(f, "ts"), ToolStrip).Items("lvpConnected").ToolTipText <> "")
         Return f
     End Function
 
@@ -36,13 +36,7 @@ Public Class ShotTests
     ''' </summary>
     Private Shared Sub Shoot(ByVal f As VectorPro.Form1, ByVal ParamArray shots() As String)
         f.vd.StartFileMapping(5414900)
-        Dim folder As String = "/Bratetec/vpProcess/"
-        Directory.CreateDirectory(folder)
-        For Each name As String In New String() {"vpProcess.exe", "vpProcess.exe.config", "libkernel32.so", "libuser32.so"}
-            File.Copy(AppDomain.CurrentDomain.BaseDirectory & name, folder & name, True)
-        Next
-        Dim start As New ProcessStartInfo("mono", folder & "vpProcess.exe") With {.UseShellExecute = False, .WorkingDirectory = folder, .RedirectStandardInput = True}
-        Dim engine As Process = Process.Start(start)
+        Dim engine As Process = RunEngine()
         engine.StandardInput.Write(String.Join(vbLf, shots) & vbLf)
         engine.StandardInput.Close()
         Dim count As String = CStr(f.CurrentShortNbr + shots.Count(Function(s) Val(s) > 0))

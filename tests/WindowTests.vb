@@ -12,16 +12,6 @@ Public Class WindowTests
     Private Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" (ByVal f As IntPtr, ByVal a As IntPtr, ByVal p As Integer, ByVal h As Integer, ByVal l As Integer, ByVal name As String) As IntPtr
     Private Declare Function MapViewOfFile Lib "kernel32" (ByVal m As IntPtr, ByVal a As UInteger, ByVal h As UInteger, ByVal l As UInteger, ByVal n As UInteger) As IntPtr
 
-    ''' <summary>Lets messages and timers run until done, for up to the given seconds.</summary>
-    Private Shared Function Pump(ByVal done As Func(Of Boolean), Optional ByVal seconds As Integer = 20) As Boolean
-        Dim limit As Date = Now.AddSeconds(seconds)
-        Do Until done() OrElse Now > limit
-            Application.DoEvents()
-            Thread.Sleep(20)
-        Loop
-        Return done()
-    End Function
-
     Private Shared Function Item(ByVal f As Form, ByVal name As String) As ToolStripItem
         Return CType(Find(f, "ts"), ToolStrip).Items(name)
     End Function
@@ -56,13 +46,7 @@ Public Class WindowTests
         Dim up As Boolean
         AddHandler f.vd.StatusUpdate, Sub(msg As Double, twoClick As Boolean) up = up Or msg = 305
         f.vd.StartFileMapping(5414900)
-        Dim folder As String = "/Bratetec/vpProcess/"
-        IO.Directory.CreateDirectory(folder)
-        For Each name As String In New String() {"vpProcess.exe", "vpProcess.exe.config", "libkernel32.so", "libuser32.so"}
-            IO.File.Copy(name, folder & name, True)
-        Next
-        Dim start As New ProcessStartInfo("mono", folder & "vpProcess.exe") With {.UseShellExecute = False, .WorkingDirectory = folder, .RedirectStandardInput = True}
-        Dim engine As Process = Process.Start(start)
+        Dim engine As Process = RunEngine()
         ' Engine_Start keeps the process it started: vData sends commands only to a running engine.
         GetType(VectorData.vData).GetField("p", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(f.vd, engine)
         Assert.True(Pump(Function() up))
