@@ -19,23 +19,6 @@ Public Class DatabaseTests
         command.Connection.Close()
     End Sub
 
-    ''' <summary>Each row's columns joined by "|".</summary>
-    Private Shared Function Rows(ByVal file As String, ByVal sql As String) As String()
-        Dim command As New OleDb.OleDbCommand(sql, Connect(file))
-        command.Connection.Open()
-        Dim reader As OleDb.OleDbDataReader = command.ExecuteReader(CommandBehavior.Default)
-        Dim found As New List(Of String)
-        While reader.Read()
-            Dim values As New List(Of String)
-            For i As Integer = 0 To reader.FieldCount - 1
-                values.Add(reader(i).ToString())
-            Next
-            found.Add(String.Join("|", values))
-        End While
-        command.Connection.Close()
-        Return found.ToArray()
-    End Function
-
     <Fact>
     Public Sub AStudentSavedGetsItsIdentityAndIsFoundByPartOfTheName()
         Dim folder As String = IO.Path.Combine(IO.Path.GetTempPath(), "DatabaseTests")

@@ -8,8 +8,6 @@ Imports Xunit
 ''' registered message "vpMsg" that the engine broadcasts. A child process plays the engine.
 ''' </summary>
 Public Class EngineLinkTests
-    Private Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" (ByVal hFile As IntPtr, ByVal lpAttributes As IntPtr, ByVal flProtect As Integer, ByVal sizeHigh As Integer, ByVal sizeLow As Integer, ByVal lpName As String) As IntPtr
-    Private Declare Function MapViewOfFile Lib "kernel32" (ByVal hMapping As IntPtr, ByVal access As UInteger, ByVal offHigh As UInteger, ByVal offLow As UInteger, ByVal bytes As UInteger) As IntPtr
     Private Declare Function RegisterWindowMessage Lib "user32" Alias "RegisterWindowMessageA" (ByVal name As String) As Integer
     Private Declare Function PostMessage Lib "user32" Alias "PostMessageA" (ByVal hWnd As IntPtr, ByVal msg As Integer, ByVal wParam As IntPtr, ByVal lParam As IntPtr) As Integer
 
@@ -63,7 +61,7 @@ Public Class EngineLinkTests
         engine.StandardInput.Close()
         Pump(Function() seen.Count >= 7, 30)
         ' The engine's exit command, as Engine_ShutDown writes it.
-        Marshal.WriteInt32(MapViewOfFile(CreateFileMapping(New IntPtr(-1), IntPtr.Zero, 4, 0, 5414900, "VectorProIF"), 2, 0, 0, 0), 0, &H1001)
+        Marshal.WriteInt32(EngineMemory(), 0, &H1001)
         If Not engine.WaitForExit(5000) Then engine.Kill()
         ' Installed, the engine would meet the licence check at the program's next start.
         IO.File.Delete(EngineFolder & "vpProcess.exe")
@@ -85,7 +83,7 @@ Public Class EngineLinkTests
 
     ''' <summary>The engine, in the child process: sets the trigger it is given, then says it is connected.</summary>
     Public Sub Engine()
-        Dim view As IntPtr = MapViewOfFile(CreateFileMapping(New IntPtr(-1), IntPtr.Zero, 4, 0, 5414900, "VectorProIF"), 2, 0, 0, 0)
+        Dim view As IntPtr = EngineMemory()
         Assert.Equal(&H101C, Marshal.ReadInt32(view, 0)) ' cmd: VP_CMD_SET_TRIGGER
         Marshal.WriteInt32(view, 460, Marshal.ReadInt32(view, 8)) ' Trigger_Level = Param1
         Marshal.WriteInt32(view, 464, Marshal.ReadInt32(view, 12)) ' Trigger_Gain = Param2

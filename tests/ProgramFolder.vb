@@ -13,6 +13,8 @@ Imports System.Threading
 Public Module ProgramFolder
     Public ReadOnly Folder As String = "/Bratetec/VectorPro"
     Public Const EngineFolder As String = "/Bratetec/vpProcess/"
+    Private Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" (ByVal hFile As IntPtr, ByVal lpAttributes As IntPtr, ByVal flProtect As Integer, ByVal sizeHigh As Integer, ByVal sizeLow As Integer, ByVal lpName As String) As IntPtr
+    Private Declare Function MapViewOfFile Lib "kernel32" (ByVal hMapping As IntPtr, ByVal access As UInteger, ByVal offHigh As UInteger, ByVal offLow As UInteger, ByVal bytes As UInteger) As IntPtr
 
     ''' <summary>
     ''' In the test runner: lays the program out, runs the calling test in the child process, fails
@@ -111,6 +113,24 @@ Public Module ProgramFolder
             File.Copy(AppDomain.CurrentDomain.BaseDirectory & name, EngineFolder & name, True)
         Next
         Return Process.Start(New ProcessStartInfo("mono", EngineFolder & "vpProcess.exe") With {.UseShellExecute = False, .WorkingDirectory = EngineFolder, .RedirectStandardInput = True})
+    End Function
+
+    ''' <summary>Each row of a query on the database file, its columns joined by "|".</summary>
+    Public Function Rows(ByVal file As String, ByVal sql As String) As String()
+        Dim command As New OleDb.OleDbCommand(sql, New OleDb.OleDbConnection("Data Source=" & file))
+        command.Connection.Open()
+        Dim reader As OleDb.OleDbDataReader = command.ExecuteReader(CommandBehavior.Default)
+        Dim found As New List(Of String)
+        While reader.Read()
+            found.Add(String.Join("|", Enumerable.Range(0, reader.FieldCount).Select(Function(i) reader(i).ToString())))
+        End While
+        command.Connection.Close()
+        Return found.ToArray()
+    End Function
+
+    ''' <summary>The engine's shared memory "VectorProIF" as the engine maps it: the command fields at 0, its own from 144.</summary>
+    Public Function EngineMemory() As IntPtr
+        Return MapViewOfFile(CreateFileMapping(New IntPtr(-1), IntPtr.Zero, 4, 0, 5414900, "VectorProIF"), 2, 0, 0, 0)
     End Function
 
     ''' <summary>The child process: runs the test named by its arguments.</summary>

@@ -14,19 +14,11 @@ Public Class ShotTests
     Private Declare Function symlink Lib "libc" (ByVal target As String, ByVal name As String) As Integer
     Private Declare Function read Lib "libc" (ByVal fd As Integer, ByVal buffer() As Byte, ByVal count As IntPtr) As IntPtr
 
-    Private Shared Sub Pump(ByVal seconds As Double, Optional ByVal done As Func(Of Boolean) = Nothing)
-        Dim until As Date = Date.Now.AddSeconds(seconds)
-        While Date.Now < until AndAlso (done Is Nothing OrElse Not done())
-            Application.DoEvents()
-            Threading.Thread.Sleep(10)
-        End While
-    End Sub
-
     ''' <summary>Form1 as the start creates it, past its start-up timer.</summary>
     Private Shared Function MainWindow() As VectorPro.Form1
         Dim f As New VectorPro.Form1()
         f.Show()
-        Pump(30, Function() CType(Find(f, "ts"), ToolStrip).Items("lvpConnected").ToolTipText <> "")
+        Pump(Function() CType(Find(f, "ts"), ToolStrip).Items("lvpConnected").ToolTipText <> "", 30)
         Return f
     End Function
 
@@ -40,22 +32,14 @@ Public Class ShotTests
         engine.StandardInput.Write(String.Join(vbLf, shots) & vbLf)
         engine.StandardInput.Close()
         Dim count As String = CStr(f.CurrentShortNbr + shots.Count(Function(s) Val(s) > 0))
-        Pump(10 + 5 * shots.Length, Function() Find(f, "lShotMaxCnt").Text = count)
+        Pump(Function() Find(f, "lShotMaxCnt").Text = count, 10 + 5 * shots.Length)
         f.vd.Engine_ShutDown()
         If Not engine.WaitForExit(5000) Then engine.Kill()
     End Sub
 
     ''' <summary>The anonymous shots in the database, each as its columns joined by "|".</summary>
     Private Shared Function Saved(ByVal columns As String) As List(Of String)
-        Dim c As New OleDb.OleDbCommand("SELECT " & columns & " FROM tShotData WHERE fk_tCustomer = -1 ORDER BY ID", New OleDb.OleDbConnection("Data Source=" & Folder & "/v.mdb"))
-        c.Connection.Open()
-        Dim r As OleDb.OleDbDataReader = c.ExecuteReader(CommandBehavior.Default)
-        Dim rows As New List(Of String)
-        While r.Read()
-            rows.Add(String.Join("|", Enumerable.Range(0, r.FieldCount).Select(Function(i) r(i).ToString())))
-        End While
-        c.Connection.Close()
-        Return rows
+        Return Rows(Folder & "/v.mdb", "SELECT " & columns & " FROM tShotData WHERE fk_tCustomer = -1 ORDER BY ID").ToList()
     End Function
 
     ''' <summary>Whether a flight is drawn (in yellow) in a profile's side view.</summary>

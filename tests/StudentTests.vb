@@ -17,15 +17,7 @@ Public Class StudentTests
 
     ''' <summary>The rows of a query on the program's database, columns joined by "|", rows by ";".</summary>
     Private Shared Function Query(ByVal sql As String) As String
-        Dim command As New OleDb.OleDbCommand(sql, New OleDb.OleDbConnection("Data Source=" & Folder & "/v.mdb"))
-        command.Connection.Open()
-        Dim reader As OleDb.OleDbDataReader = command.ExecuteReader(CommandBehavior.Default)
-        Dim found As New List(Of String)
-        While reader.Read()
-            found.Add(String.Join("|", Enumerable.Range(0, reader.FieldCount).Select(Function(i) reader(i).ToString())))
-        End While
-        command.Connection.Close()
-        Return String.Join(";", found)
+        Return String.Join(";", Rows(Folder & "/v.mdb", sql))
     End Function
 
     ''' <summary>Runs action on the next dialog that WinForms itself shows (a message box, a file dialog), on its thread.</summary>

@@ -9,9 +9,6 @@ Imports Xunit
 ''' The engine's jobs begin behind the licence check, with the engine stand-in.
 ''' </summary>
 Public Class WindowTests
-    Private Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" (ByVal f As IntPtr, ByVal a As IntPtr, ByVal p As Integer, ByVal h As Integer, ByVal l As Integer, ByVal name As String) As IntPtr
-    Private Declare Function MapViewOfFile Lib "kernel32" (ByVal m As IntPtr, ByVal a As UInteger, ByVal h As UInteger, ByVal l As UInteger, ByVal n As UInteger) As IntPtr
-
     Private Shared Function Item(ByVal f As Form, ByVal name As String) As ToolStripItem
         Return CType(Find(f, "ts"), ToolStrip).Items(name)
     End Function
@@ -64,11 +61,6 @@ Public Class WindowTests
         If Not engine.WaitForExit(5000) Then engine.Kill()
         IO.Directory.Delete("/Bratetec/vpProcess", True)
     End Sub
-
-    ''' <summary>The engine's memory: the command fields at 0, its own from 144.</summary>
-    Private Shared Function Memory() As IntPtr
-        Return MapViewOfFile(CreateFileMapping(New IntPtr(-1), IntPtr.Zero, 4, 0, 5414900, "VectorProIF"), 2, 0, 0, 0)
-    End Function
 
     Private Shared Function Query(ByVal sql As String) As Object
         Dim command As New OleDb.OleDbCommand(sql, New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Folder & "/v.mdb"))
@@ -126,7 +118,7 @@ Public Class WindowTests
             Click(Find(f, "picMag"))
             Assert.Equal(New Rectangle(f.Width - 712, f.Height - 585, 712, 585), ball.Bounds)
             Dim id As Object = Query("SELECT ID FROM tShotData WHERE fk_tCustomer = -1")
-            Dim asked As String = Marshal.PtrToStringAnsi(Memory() + 16, 128).TrimEnd(" "c, ChrW(0))
+            Dim asked As String = Marshal.PtrToStringAnsi(EngineMemory() + 16, 128).TrimEnd(" "c, ChrW(0))
             Assert.Equal(Folder & "\StudentFiles\TestShots\" & Format(Now, "yyMMdd_") & id & "pv.bmp", asked)
             Assert.True(IO.File.Exists(asked))
             ' The user's two clicks on the image: the same shot, another back spin.
@@ -155,14 +147,14 @@ Public Class WindowTests
         Dim engine As Process = StartEngine(f)
         Try
             Dim advanced As ToolStripItem = CType(Item(f, "butOptions"), ToolStripDropDownItem).DropDownItems("ShowAdvanceModeToolStripMenuItem")
-            Assert.Equal(0, Marshal.ReadInt32(Memory(), 156))
+            Assert.Equal(0, Marshal.ReadInt32(EngineMemory(), 156))
             advanced.PerformClick()
-            Assert.True(Pump(Function() Marshal.ReadInt32(Memory(), 156) = 1, 5))
+            Assert.True(Pump(Function() Marshal.ReadInt32(EngineMemory(), 156) = 1, 5))
             f.vd.Engine_Hide()
-            Assert.True(Pump(Function() Marshal.ReadInt32(Memory(), 156) = 0, 5))
+            Assert.True(Pump(Function() Marshal.ReadInt32(EngineMemory(), 156) = 0, 5))
             Call New VectorData.cFileIni().WriteIniKeyValue("/Bratetec/vpProcess/vpProcess.ini", "Setup", "ProductionControls", "1")
             advanced.PerformClick()
-            Assert.True(Pump(Function() Marshal.ReadInt32(Memory(), 156) = 1, 5))
+            Assert.True(Pump(Function() Marshal.ReadInt32(EngineMemory(), 156) = 1, 5))
         Finally
             Finish(f, engine)
         End Try
