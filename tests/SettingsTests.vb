@@ -107,10 +107,13 @@ Public Class SettingsTests
         Assert.True(Pump(Function() connected.ToolTipText <> ""))
         main.vd.StartFileMapping(5414900)
         Dim engine As Process = RunEngine()
+        Dim grid As C1FlexGrid = Find(main, "grdShot")
+        Dim flightTime As Object = Nothing
         Try
             engine.StandardInput.WriteLine("220 12 2 3000 -600")
             Dim list As ListBox = Find(messages, "lmsg")
-            Assert.True(Pump(Function() list.Items.Count = 2))
+            Assert.True(Pump(Function() list.Items.Count = 2 AndAlso grid.Rows.Count > 1))
+            flightTime = grid.GetData(grid.Rows.Count - 1, "FlightTime")
             Assert.Equal(New Object() {"Tee Off", "Analysis Complete"}, list.Items.Cast(Of Object)())
             Click(Find(messages, "butClear"))
             Assert.Equal(0, list.Items.Count)
@@ -138,10 +141,12 @@ Public Class SettingsTests
         main.vd.GetFlight(carry, carryOL, total, totalOL, roll, apex, time)
         Assert.Equal(expected, carry)
 
-        Dim grid As C1FlexGrid = Find(main, "grdShot")
         Dim row As Integer = grid.Rows.Count - 1
         Assert.Equal("KPH", Find(main, "lSpeed").Text)
         Assert.Equal("241.4 12", Format(grid.GetData(row, "BallSpeed"), "0.0") & " " & grid.GetData(row, "LaunchAngle"))
+        ' The rows are made again from the shots kept, flight time too.
+        Assert.True(flightTime > 0)
+        Assert.Equal(flightTime, grid.GetData(row, "FlightTime"))
     End Sub
 
     <Fact>

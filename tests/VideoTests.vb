@@ -109,6 +109,27 @@ Public Class VideoTests
         Assert.InRange(position, 2, 9)
     End Sub
 
+    ' With no device file yet, the camera's start asks for the device settings, whose Test shows
+    ' the chosen camera's live picture on the screen (its frames' green, not the control's black).
+    <Fact>
+    Public Sub TestInTheDeviceSettingsShowsTheLivePicture()
+        If RunElsewhere() Then Return
+        Dim cv As cVideo.cVideo = CType(Host(New cVideo.cVideo()), cVideo.cVideo)
+        Dim green As Integer = -1
+        WhenShown("frmDeviceSettings", Sub(f)
+                                           Dim settings As cVideo.frmDeviceSettings = CType(f, cVideo.frmDeviceSettings)
+                                           settings.cboDevice.SelectedIndex = 0
+                                           settings.butTest.PerformClick()
+                                           Pump(1.5)
+                                           Dim seen As New Bitmap(settings.icPrev.Width, settings.icPrev.Height)
+                                           Graphics.FromImage(seen).CopyFromScreen(settings.icPrev.PointToScreen(Point.Empty), Point.Empty, seen.Size)
+                                           green = Enumerable.Range(0, seen.Height).Count(Function(y) seen.GetPixel(seen.Width \ 2, y).ToArgb() = Color.FromArgb(24, 72, 40).ToArgb())
+                                           settings.cmdCancel.PerformClick()
+                                       End Sub)
+        cv.init()
+        Assert.True(green > 100, green & " green pixels")
+    End Sub
+
     Private Shared Sub Drag(ByVal viewer As Control, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)
         For Each e As String In {"OnMouseDown", "OnMouseMove", "OnMouseUp"}
             Dim at As Boolean = e = "OnMouseDown"

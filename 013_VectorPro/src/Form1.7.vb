@@ -226,6 +226,7 @@ Partial Public Class Form1
                     sShotData(Val(lShotCnt.Text)).ballspeed = CStr(Val(vd.BallSpeedFPS))
                     sShotData(Val(lShotCnt.Text)).carryDist = vd.FlightCarryDRft
                     sShotData(Val(lShotCnt.Text)).carryOffline = vd.FlightCarryOLft
+                    sShotData(Val(lShotCnt.Text)).flightTime = vd.FlightFlightTime
 
                     sShotData(Val(lShotCnt.Text)).clubspeed = CStr(testD)
                     sShotData(Val(lShotCnt.Text)).clubspeed_Calculated = IIf(Club_Sensor.DataReady_Lazer = False, True, False)

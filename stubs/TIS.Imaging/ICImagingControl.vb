@@ -239,7 +239,9 @@ Public Class ICImagingControl
 
     Private Function DrawFrame(ByVal n As Integer, ByVal taken As Date, ByVal font As Font) As Bitmap
         Dim w As Integer = frameSize.Width, h As Integer = frameSize.Height
-        Dim frame As New Bitmap(w, h, PixelFormat.Format24bppRgb)
+        ' 32 bits a pixel: under Mono (libgdiplus) a 24-bit image drawn over the whole of a
+        ' double-buffered control leaves it black. The clip keeps 24 (Keep).
+        Dim frame As New Bitmap(w, h, PixelFormat.Format32bppRgb)
         Using g As Graphics = Graphics.FromImage(frame), shaft As New Pen(Color.Silver, h / 100.0F)
             g.SmoothingMode = Drawing2D.SmoothingMode.AntiAlias
             g.Clear(Color.FromArgb(24, 72, 40))
