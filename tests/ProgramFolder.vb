@@ -115,6 +115,22 @@ Public Module ProgramFolder
         Return Process.Start(New ProcessStartInfo("mono", EngineFolder & "vpProcess.exe") With {.UseShellExecute = False, .WorkingDirectory = EngineFolder, .RedirectStandardInput = True})
     End Function
 
+    ''' <summary>
+    ''' Form1 as the start makes it, on this thread, past its start-up timer (which sets the
+    ''' connection indicator, and would meet the licence check with the engine installed).
+    ''' </summary>
+    Public Function MainWindow() As VectorPro.Form1
+        Dim f As New VectorPro.Form1()
+        f.Show()
+        Xunit.Assert.True(Pump(Function() CType(Find(f, "ts"), ToolStrip).Items("lvpConnected").ToolTipText <> ""))
+        Return f
+    End Function
+
+    ''' <summary>The rows of a query on the program's database, columns joined by "|", rows by ";".</summary>
+    Public Function Query(ByVal sql As String) As String
+        Return String.Join(";", Rows(Folder & "/v.mdb", sql))
+    End Function
+
     ''' <summary>Each row of a query on the database file, its columns joined by "|".</summary>
     Public Function Rows(ByVal file As String, ByVal sql As String) As String()
         Dim command As New OleDb.OleDbCommand(sql, New OleDb.OleDbConnection("Data Source=" & file))

@@ -101,10 +101,8 @@ Public Class SettingsTests
     Public Sub PreferencesSendTheWeatherAndShowTheShotsInNewUnitsAfterTheMessageWindowListedThem()
         If RunElsewhere() Then Return
         Ini.WriteIniKeyValue(Folder & "/VectorPro.ini", "Startup", "ShowMainMsg", "1")
-        Dim main As VectorPro.Form1 = Shown()
+        Dim main As VectorPro.Form1 = MainWindow()
         Dim messages As Form = Open("frmDMsg")
-        Dim connected As ToolStripItem = CType(Find(main, "ts"), ToolStrip).Items("lvpConnected")
-        Assert.True(Pump(Function() connected.ToolTipText <> ""))
         main.vd.StartFileMapping(5414900)
         Dim engine As Process = RunEngine()
         Dim grid As C1FlexGrid = Find(main, "grdShot")

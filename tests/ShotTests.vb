@@ -14,14 +14,6 @@ Public Class ShotTests
     Private Declare Function symlink Lib "libc" (ByVal target As String, ByVal name As String) As Integer
     Private Declare Function read Lib "libc" (ByVal fd As Integer, ByVal buffer() As Byte, ByVal count As IntPtr) As IntPtr
 
-    ''' <summary>Form1 as the start creates it, past its start-up timer.</summary>
-    Private Shared Function MainWindow() As VectorPro.Form1
-        Dim f As New VectorPro.Form1()
-        f.Show()
-        Pump(Function() CType(Find(f, "ts"), ToolStrip).Items("lvpConnected").ToolTipText <> "", 30)
-        Return f
-    End Function
-
     ''' <summary>
     ''' Behind the licence check, as Engine_Start goes on after it: the memory mapped and the engine
     ''' stand-in run from its folder with these shots, until the window has taken those with a ball.

@@ -15,11 +15,6 @@ Public Class StudentTests
         Return f
     End Function
 
-    ''' <summary>The rows of a query on the program's database, columns joined by "|", rows by ";".</summary>
-    Private Shared Function Query(ByVal sql As String) As String
-        Return String.Join(";", Rows(Folder & "/v.mdb", sql))
-    End Function
-
     ''' <summary>Runs action on the next dialog that WinForms itself shows (a message box, a file dialog), on its thread.</summary>
     Private Shared Sub WhenBoxShown(ByVal action As Action(Of Form))
         Dim waiter As New Thread(Sub()

@@ -29,15 +29,6 @@ Public Class WindowTests
         Return String.Join(" ", New String() {"panInstruction", "panPractice", "panFitting", "grdAnal", "profileFitting", "panImpactFitting"}.Where(Function(n) Find(f, n).Visible))
     End Function
 
-    ''' <summary>Form1 as the start makes it, past its start-up timer, which would meet the licence check with the engine installed.</summary>
-    Private Shared Function Started() As VectorPro.Form1
-        Dim f As New VectorPro.Form1
-        f.Show()
-        Dim connected As ToolStripItem = Item(f, "lvpConnected")
-        Assert.True(Pump(Function() connected.ToolTipText <> ""))
-        Return f
-    End Function
-
     ''' <summary>What Engine_Start does after the licence check, with the engine stand-in.</summary>
     Private Shared Function StartEngine(ByVal f As VectorPro.Form1) As Process
         Dim up As Boolean
@@ -61,13 +52,6 @@ Public Class WindowTests
         If Not engine.WaitForExit(5000) Then engine.Kill()
         IO.Directory.Delete("/Bratetec/vpProcess", True)
     End Sub
-
-    Private Shared Function Query(ByVal sql As String) As Object
-        Dim command As New OleDb.OleDbCommand(sql, New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & Folder & "/v.mdb"))
-        command.Connection.Open()
-        Query = command.ExecuteScalar()
-        command.Connection.Close()
-    End Function
 
     <Fact>
     Public Sub TheNavigatorsAndEnterShowTheViewsTheConfigurationAllows()
@@ -110,14 +94,14 @@ Public Class WindowTests
     <Fact>
     Public Sub TheZoomAsksTheEngineForTheShotsImageWhoseTwoClickAnalysisUpdatesTheShot()
         If RunElsewhere() Then Return
-        Dim f As VectorPro.Form1 = Started()
+        Dim f As VectorPro.Form1 = MainWindow()
         Dim engine As Process = StartEngine(f)
         Try
             Shoot(f, engine)
             Dim ball As Control = Find(f, "panPicBall")
             Click(Find(f, "picMag"))
             Assert.Equal(New Rectangle(f.Width - 712, f.Height - 585, 712, 585), ball.Bounds)
-            Dim id As Object = Query("SELECT ID FROM tShotData WHERE fk_tCustomer = -1")
+            Dim id As String = Query("SELECT ID FROM tShotData WHERE fk_tCustomer = -1")
             Dim asked As String = Marshal.PtrToStringAnsi(EngineMemory() + 16, 128).TrimEnd(" "c, ChrW(0))
             Assert.Equal(Folder & "\StudentFiles\TestShots\" & Format(Now, "yyMMdd_") & id & "pv.bmp", asked)
             Assert.True(IO.File.Exists(asked))
@@ -125,7 +109,7 @@ Public Class WindowTests
             engine.StandardInput.WriteLine("220 12 2 2500 -600")
             Assert.True(Pump(Function() Find(f, "lBackSpin").Text = "2500"))
             Assert.Equal("1", Find(f, "lShotCnt").Text)
-            Assert.Equal("2500", Query("SELECT Back_Spin FROM tShotData WHERE fk_tCustomer = -1").ToString())
+            Assert.Equal("2500", Query("SELECT Back_Spin FROM tShotData WHERE fk_tCustomer = -1"))
             Click(Find(f, "picMagSmall"))
             Assert.Equal(New Rectangle(857, 639, 160, 120), ball.Bounds)
             Assert.True(Find(f, "picBall").Visible)
@@ -143,7 +127,7 @@ Public Class WindowTests
     <Fact>
     Public Sub AdvancedModeShowsTheEnginesWindow()
         If RunElsewhere() Then Return
-        Dim f As VectorPro.Form1 = Started()
+        Dim f As VectorPro.Form1 = MainWindow()
         Dim engine As Process = StartEngine(f)
         Try
             Dim advanced As ToolStripItem = CType(Item(f, "butOptions"), ToolStripDropDownItem).DropDownItems("ShowAdvanceModeToolStripMenuItem")
@@ -163,7 +147,7 @@ Public Class WindowTests
     <Fact>
     Public Sub TheIndicatorShowsTheConnectionAndTheDefaultTriggerIsOfferedOnce()
         If RunElsewhere() Then Return
-        Dim f As VectorPro.Form1 = Started()
+        Dim f As VectorPro.Form1 = MainWindow()
         Dim connected As ToolStripItem = Item(f, "lvpConnected")
         Assert.Equal("VectorPro Not Connected!", connected.ToolTipText)
         Dim engine As Process = StartEngine(f)
@@ -193,11 +177,11 @@ Public Class WindowTests
     <Fact>
     Public Sub ExitKeepsTheSettingsAndTheAnnotationDropsTheAnonymousShotsAndStopsTheEngine()
         If RunElsewhere() Then Return
-        Dim f As VectorPro.Form1 = Started()
+        Dim f As VectorPro.Form1 = MainWindow()
         Dim engine As Process = StartEngine(f)
         Try
             Shoot(f, engine)
-            Dim id As Object = Query("SELECT ID FROM tShotData WHERE fk_tCustomer = -1")
+            Dim id As String = Query("SELECT ID FROM tShotData WHERE fk_tCustomer = -1")
             Click(Find(f, "picDrawLine"))
             Go(Find(f, "picNav"), True)
             Item(f, "butExit").PerformClick()
