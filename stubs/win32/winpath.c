@@ -11,6 +11,7 @@
 #include <errno.h>
 #include <stdarg.h>
 #include <stdio.h>
+#include <stdlib.h>
 #include <sys/ioctl.h>
 #include <unistd.h>
 #include "winpath.h"
@@ -28,8 +29,6 @@ static FILE *open_with(const char *name, const char *path, const char *mode)
 
 FILE *fopen(const char *path, const char *mode) { return open_with("fopen", path, mode); }
 FILE *fopen64(const char *path, const char *mode) { return open_with("fopen64", path, mode); }
-
-#include <stdlib.h>
 
 /* A program started by a path such as StartupPath & "\vpWizard.exe" is run by the runtime with
  * that path, from which it takes its folder (for its DLLs and .config): each argument that names
