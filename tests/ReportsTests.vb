@@ -168,6 +168,8 @@ Public Class ReportsTests
         Assert.Contains("232.3", text)
         Assert.DoesNotContain("226.5", text)
         Assert.True(summary.Sum(Function(p) GraphDots(p.Image)) > 0)
+        ' The graph of the groups is drawn on the chosen unit's scale (yards, the default).
+        Assert.Equal(cShotSummary.cShotSummary.Distance_Unit_Measurement.Yards, CType(rep.Controls.Find("cs", True)(0), cShotSummary.cShotSummary).DistanceUnit)
 
         Dim shots As List(Of Page) = Report(rep, "picShotReport")
         HasHeaderAndFooter(shots, "Shot Report")

@@ -1165,7 +1165,7 @@ Public Class cReports
                                     ' applies the same hides and moves to both grids for this.
                                     grdShotSubTotal.SetData(imgCount + 1, i2, grdShot.GetData(i, i2))
                                 Next
-                                cs.DistanceUnit = Distance_Unit_Measurement.Feet
+                                cs.DistanceUnit = UnitMeasurementDist
                                 cs.AvgCarry(imgCount) = grdShot.GetData(i, "Carry")
                                 cs.AvgCarryStdev(imgCount) = grdShot.GetData(i, "CarryStd")
                                 cs.AvgTotal(imgCount) = grdShot.GetData(i, "Total")
