@@ -756,7 +756,7 @@ Public Class cReports
                 ' Dir returns an empty string for a missing file, so a missing logo bitmap is
                 ' skipped instead of raising.
                 If Len(Dir(Application.StartupPath & "\images\VectorPro logo.bmp")) > 0 Then
-                    Dim myImage As New Bitmap(Bitmap.FromFile(Application.StartupPath & "\images\VectorPro logo.bmp"), 133, 24)
+                    Dim myImage As Bitmap = ScaledImage(Application.StartupPath & "\images\VectorPro logo.bmp", 133, 24)
                     .RenderDirectImage(225, 200, myImage)
                 End If
 
@@ -867,18 +867,18 @@ Public Class cReports
                         ' them at 5/6 of the normal size: 380 x 83 against 456 x 100, and 380 x 35
                         ' against 456 x 42 for the scale. Positions are the same in both modes.
                         If Test_Mode = True Then
-                            Dim picTopView As New Bitmap(Bitmap.FromFile("C:\Projects\VectorPro\bin\Images\TopView.bmp"), 380, 83)
-                            Dim picSideView As New Bitmap(Bitmap.FromFile("C:\Projects\VectorPro\bin\Images\SideView.bmp"), 380, 83)
-                            Dim picRule As New Bitmap(Bitmap.FromFile("C:\Projects\VectorPro\bin\Images\scalelg.bmp"), 380, 35)
+                            Dim picTopView As Bitmap = ScaledImage("C:\Projects\VectorPro\bin\Images\TopView.bmp", 380, 83)
+                            Dim picSideView As Bitmap = ScaledImage("C:\Projects\VectorPro\bin\Images\SideView.bmp", 380, 83)
+                            Dim picRule As Bitmap = ScaledImage("C:\Projects\VectorPro\bin\Images\scalelg.bmp", 380, 35)
                             .RenderDirectImage(167, 53, picTopView)
                             .RenderDirectImage(167, 75, picRule)
                             .RenderDirectImage(167, 84, picSideView)
                         Else
-                            ' Bitmap.FromFile raises if a view image is missing. The catch below
-                            ' then shows a message, and EndDoc is not reached.
-                            Dim picTopView As New Bitmap(Bitmap.FromFile(Application.StartupPath & "\Images\TopView.bmp"), 456, 100)
-                            Dim picSideView As New Bitmap(Bitmap.FromFile(Application.StartupPath & "\Images\SideView.bmp"), 456, 100)
-                            Dim picRule As New Bitmap(Bitmap.FromFile(Application.StartupPath & "\Images\scalelg.bmp"), 456, 42)
+                            ' Bitmap.FromFile raises if a view image is missing. ShowGrid's handler
+                            ' then ends the document and shows a message, and no preview opens.
+                            Dim picTopView As Bitmap = ScaledImage(Application.StartupPath & "\Images\TopView.bmp", 456, 100)
+                            Dim picSideView As Bitmap = ScaledImage(Application.StartupPath & "\Images\SideView.bmp", 456, 100)
+                            Dim picRule As Bitmap = ScaledImage(Application.StartupPath & "\Images\scalelg.bmp", 456, 42)
                             .RenderDirectImage(167, 53, picTopView)
                             .RenderDirectImage(167, 75, picRule)
                             .RenderDirectImage(167, 84, picSideView)
@@ -1107,7 +1107,7 @@ Public Class cReports
                         ' from the Images folder under the startup path, which is the folder set
                         ' as cs.imagePath in New because Windows paths ignore case. It is scaled
                         ' to 798 x 304.
-                        Dim myImage As New Bitmap(Bitmap.FromFile(Application.StartupPath & "\Images\Graph.bmp"), 798, 304)
+                        Dim myImage As Bitmap = ScaledImage(Application.StartupPath & "\Images\Graph.bmp", 798, 304)
                         .RenderBlockText(" ")
                         .RenderBlockImage(myImage)
                     Case 4
@@ -1215,7 +1215,7 @@ Public Class cReports
 
                         cs.GraphPoints()
 
-                        Dim myImage2 As New Bitmap(Bitmap.FromFile(Application.StartupPath & "\Images\Graph.bmp"), 945, 315)
+                        Dim myImage2 As Bitmap = ScaledImage(Application.StartupPath & "\Images\Graph.bmp", 945, 315)
                         .RenderBlockText(" ")
                         .RenderBlockImage(myImage2)
                     Case 5
@@ -1310,9 +1310,22 @@ Public Class cReports
                 .EndDoc()
             End With
         Catch ex As Exception
+            ' Built from ShowGrid (no event arguments): its handler ends the document and shows the
+            ' error, and no preview opens. A rebuild from the preview ends the document here.
+            If IsNothing(e) Then Throw
+            doc.EndDoc()
             MsgBox("Error Print MakeDoc: " & ex.Message & vbCrLf & vbCrLf & ex.StackTrace)
         End Try
     End Sub
+    ''' <summary>
+    ''' The image file scaled to width x height. The file's image is released at once, so the file is
+    ''' not held open (Graph.bmp is written again by the next report).
+    ''' </summary>
+    Private Function ScaledImage(ByVal file As String, ByVal width As Integer, ByVal height As Integer) As Bitmap
+        Using img As Image = Bitmap.FromFile(file)
+            Return New Bitmap(img, width, height)
+        End Using
+    End Function
     ''' <summary>
     ''' Zeroes plot data slots 0 to 199 in cs; point colors are left as they were set.
     ''' </summary>
