@@ -681,7 +681,7 @@ Public Class cReports
                     Case 4
                         strH = Label7.Text & IIf(CultureInfo.CurrentUICulture.Name <> "ja-JP", " Report", "")
                     Case 5
-                        strH = Label8.Text & IIf(CultureInfo.CurrentUICulture.Name <> "ja-JP", "Report", "")
+                        strH = Label8.Text & IIf(CultureInfo.CurrentUICulture.Name <> "ja-JP", " Report", "")
                     Case 6
                         strH = Label6.Text & IIf(CultureInfo.CurrentUICulture.Name <> "ja-JP", " Report", "")
                 End Select
@@ -949,10 +949,9 @@ Public Class cReports
                                 ' the shot count.
                                 Dim TotNbr As Integer = grdShot.Rows.Count - 1
                                 Dim Russ As Double = 0
-                                Dim IndexU As Integer = 0
-                                ' Strict > keeps the first row on a tie. Because the search starts
-                                ' from 0, if no ShotScore is above 0 then IndexU stays 0 and the
-                                ' Best column reads row 0, the header row.
+                                Dim IndexU As Integer = 1
+                                ' Strict > keeps the first row on a tie, so if no ShotScore is
+                                ' above 0 the Best column reads the first shot.
                                 For ii As Integer = 1 To TotNbr
                                     If grdShot.GetData(ii, "ShotScore") > Russ Then
                                         Russ = grdShot.GetData(ii, "ShotScore")
@@ -975,11 +974,11 @@ Public Class cReports
                                 Next
 
                                 Russ = 0
-                                IndexU = 0
+                                IndexU = 1
                                 For ii As Integer = 1 To TotNbr
                                     ' The Long column uses the same search on Carry. The first
-                                    ' longest carry wins ties, and row 0 is read when no carry is
-                                    ' above 0.
+                                    ' longest carry wins ties, and the first shot is read when no
+                                    ' carry is above 0.
                                     If grdShot.GetData(ii, "Carry") > Russ Then
                                         Russ = grdShot.GetData(ii, "Carry")
                                         IndexU = ii
