@@ -53,7 +53,7 @@ Public Class DatabaseTests
         FileCopy(Folder & "/vtemp.mdb", Folder & "/v_BakAuto.mdb")
         Dim bak As String = Folder & "/v_BakAuto.mdb"
         Execute(bak, "INSERT INTO tCustomer (ID, Name, Address, City, StateProvince, Zip, Phone, Email, Hand) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?)", 7, "Ann Lee", "1 Main St", "Ojai", "CA", "93023", "555-0100", "ann@example.com", "Right-handed")
-        Execute(bak, "INSERT INTO tShotData (fk_tCustomer, SessionName, Driver, Shot_Nbr, Ball_Speed, Total_OffLine) VALUES (?, ?, ?, ?, ?, ?)", 7, "01/02/2020 Full Swing", "Driver", 1, "150.2", "3")
+        Execute(bak, "INSERT INTO tShotData (fk_tCustomer, SessionName, Driver, Shot_Nbr, Ball_Speed, Total_OffLine, Date_Created) VALUES (?, ?, ?, ?, ?, ?, ?)", 7, "01/02/2020 Full Swing", "Driver", 1, "150.2", "3", DBNull.Value)
         Execute(bak, "INSERT INTO tShotData (fk_tCustomer, SessionName, Driver, Shot_Nbr, Ball_Speed, Total_OffLine) VALUES (?, ?, ?, ?, ?, ?)", 62, "old demo", "Driver", 1, "140", "1")
         Execute(bak, "INSERT INTO Company (CompanyName, Address, City, State, Zip, Phone, Email, Contact, Fax, PracticePath, LogoPath) VALUES (?, ?, ?, ?, ?, ?, ?, ?, ?, ?, ?)", "Golf Co", "", "", "", "", "", "", "", "", "", "")
         Execute(bak, "DELETE FROM lkuSkill")
@@ -63,7 +63,7 @@ Public Class DatabaseTests
             Execute(bak, "INSERT INTO lkuItem (Item, Club) VALUES (?, ?)", pair.Split("|"c))
         Next
         Execute(bak, "INSERT INTO lkuItem (Item) VALUES (?)", "Putters")
-        Execute(Folder & "/vtemp.mdb", "INSERT INTO tShotData (fk_tCustomer, SessionName, Driver, Shot_Nbr, Ball_Speed) VALUES (?, ?, ?, ?, ?)", 62, "new demo", "Driver", 1, "160")
+        Execute(Folder & "/vtemp.mdb", "INSERT INTO tShotData (fk_tCustomer, SessionName, Driver, Shot_Nbr, Ball_Speed, Date_Created) VALUES (?, ?, ?, ?, ?, ?)", 62, "new demo", "Driver", 1, "160", DBNull.Value)
         Execute(Folder & "/vAdd.mdb", "INSERT INTO lkuItem (Item, Club) VALUES (?, ?)", "Woods", "5 Wood")
         Execute(Folder & "/vAdd.mdb", "INSERT INTO lkuItem (Item, Club) VALUES (?, ?)", "Hybrids", "4 Hybrid")
         Execute(Folder & "/vRemove.mdb", "INSERT INTO lkuItem (Item, Club) VALUES (?, ?)", "Irons", "5 Iron")
@@ -76,6 +76,8 @@ Public Class DatabaseTests
         Dim v As String = Folder & "/v.mdb"
         Assert.Equal({"7|Ann Lee|Right-handed"}, Rows(v, "SELECT ID, Name, Hand FROM tCustomer"))
         Assert.Equal({"7|01/02/2020 Full Swing|150.2", "62|new demo|160"}, Rows(v, "SELECT fk_tCustomer, SessionName, Ball_Speed FROM tShotData ORDER BY ID"))
+        ' A shot with no date, the backup's or a demo shot, is copied with no date.
+        Assert.Equal({"7", "62"}, Rows(v, "SELECT fk_tCustomer FROM tShotData WHERE Date_Created Is Null ORDER BY ID"))
         Assert.Equal({"Golf Co"}, Rows(v, "SELECT CompanyName FROM Company"))
         Assert.Equal({"Old Activity"}, Rows(v, "SELECT Skill FROM lkuSkill"))
         Assert.Equal({"Woods|3 Wood|1000", "Woods|5 Wood|1000", "Woods|Driver|1000", "Irons|7 Iron|2000", "Hybrids|4 Hybrid|1000000"}, Rows(v, "SELECT Item, Club, ItemSeqNbr FROM lkuItem ORDER BY ID"))

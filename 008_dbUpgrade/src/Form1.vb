@@ -321,11 +321,12 @@ Public Class Form1
                 dbCmd2 = New System.Data.OleDb.OleDbCommand("", dbCon2)
                 For j = 0 To iCount - 1
                     ' Parameters are positional and follow SelectSql's column order. A null Int32
-                    ' becomes 0; every other null type becomes "".
+                    ' becomes 0 and a null text ""; a null of any other type (a date, a double)
+                    ' stays null.
                     If dbReader.GetFieldType(j).ToString = "System.Int32" Then
                         dbCmd2.Parameters.AddWithValue("?", IIf(IsDBNull(dbReader(j)), 0, dbReader(j)))
                     Else
-                        dbCmd2.Parameters.AddWithValue("?", IIf(IsDBNull(dbReader(j)), "", dbReader(j)))
+                        dbCmd2.Parameters.AddWithValue("?", IIf(IsDBNull(dbReader(j)) And dbReader.GetFieldType(j) Is GetType(String), "", dbReader(j)))
                     End If
                     ' One ? per column; with three columns this ends as "INSERT INTO t (a, b, c)
                     ' values (?, ?, ?);".
@@ -435,6 +436,10 @@ Public Class Form1
             End If
 
         Catch ex As Exception
+            ' A failed row leaves the backup and v.mdb open; they are closed before the message.
+            If Not IsNothing(dbReader) Then dbReader.Close()
+            If Not IsNothing(dbCon) Then dbCon.Close()
+            If Not IsNothing(dbCon2) Then dbCon2.Close()
             MsgBox("ExecuteInsertSelectSQL Error: " & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & ex.StackTrace)
 
         End Try
@@ -469,8 +474,8 @@ Public Class Form1
                 ' The command is reused per row, so old parameters are cleared first.
                 dbCmd2.Parameters.Clear()
                 For iField As Integer = 0 To dbReader.FieldCount - 1
-                    ' Here every null becomes "", Int32 columns included.
-                    dbCmd2.Parameters.AddWithValue("?", IIf(IsDBNull(dbReader(iField)), "", dbReader(iField)))
+                    ' A null text becomes ""; a null of any other type stays null.
+                    dbCmd2.Parameters.AddWithValue("?", IIf(IsDBNull(dbReader(iField)) And dbReader.GetFieldType(iField) Is GetType(String), "", dbReader(iField)))
                 Next
                 If dbCmd2.Connection.State = ConnectionState.Closed Then dbCmd2.Connection.Open()
                 iCount = dbCmd2.ExecuteNonQuery
@@ -527,7 +532,8 @@ Public Class Form1
                 i = dbCmd2.ExecuteNonQuery
             End If
         End While
-
+        dbReader.Close()
+        cnn.Close()
 
     End Sub
     Private Sub AddItemSeqNbrs()
