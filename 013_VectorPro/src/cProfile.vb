@@ -176,10 +176,15 @@ Public Class VectorProfile
             End Try
 
 
-            ' The caller owns the returned bitmap and is responsible for disposing it.
-            PicImage = New Bitmap(fs)
-
-            fs.Close()
+            ' The caller owns the returned bitmap and is responsible for disposing it. It is a copy
+            ' of the loaded one, so it no longer needs the stream, which is closed also on error.
+            Try
+                Using loaded As New Bitmap(fs)
+                    PicImage = New Bitmap(loaded)
+                End Using
+            Finally
+                fs.Close()
+            End Try
 
             Return PicImage
 
