@@ -113,13 +113,17 @@ Public Class StudentTests
         Dim u As Form = WaitForForm("frmUser")
         Assert.Equal(1, CType(Find(u, "tabMain"), TabControl).SelectedIndex)
         Dim skills As TreeView = Find(u, "TreeSkill")
+        Dim clubs As TreeView = Find(u, "treeItem")
+        ' With no activity or club selected yet, Delete Category, New Item and Delete change nothing.
+        For Each m As MenuItem In {skills.ContextMenu.MenuItems(1), clubs.ContextMenu.MenuItems(1), clubs.ContextMenu.MenuItems(2)}
+            m.PerformClick()
+        Next
         skills.SelectedNode = skills.Nodes(0)
         skills.ContextMenu.MenuItems(0).PerformClick() ' New Category
         Click(Find(u, "butOkActivity"))
         Assert.Equal("Chipping;Full Swing;New Category;Putting", Query("SELECT Skill FROM lkuSkill ORDER BY ID"))
         Assert.Equal(2, CType(Find(u, "tabMain"), TabControl).SelectedIndex)
 
-        Dim clubs As TreeView = Find(u, "treeItem")
         clubs.SelectedNode = clubs.Nodes(1).Nodes(1) ' Irons\7 Iron
         clubs.ContextMenu.MenuItems(1).PerformClick() ' New Item
         clubs.SelectedNode = clubs.Nodes(1).Nodes(3)

@@ -764,6 +764,7 @@ Public Class frmUser
     Dim ans As Integer
     Dim objNode As System.Windows.Forms.TreeNode
     objNode = treeItem.SelectedNode
+    If IsNothing(objNode) Then Exit Sub
 
     ' A node with no parent is a category; anything else is a club.
     If IsNothing(objNode.Parent) Then
@@ -794,6 +795,7 @@ Public Class frmUser
 
     Dim objNode As System.Windows.Forms.TreeNode
     objNode = TreeSkill.SelectedNode
+    If IsNothing(objNode) Then Exit Sub
 
     ans = MsgBox("Delete Category: " & objNode.Text, MsgBoxStyle.YesNo, "Delete Category")
 
@@ -803,6 +805,7 @@ Public Class frmUser
   Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
 
     Dim objNode As System.Windows.Forms.TreeNode = treeItem.SelectedNode
+    If IsNothing(objNode) Then Exit Sub
 
     ' Clubs sit one level under a category, so adding from a club adds a sibling named after its
     ' category, e.g. "New Irons".
