@@ -115,7 +115,7 @@ Public Class VideoTests
     Public Sub TestInTheDeviceSettingsShowsTheLivePicture()
         If RunElsewhere() Then Return
         Dim cv As cVideo.cVideo = CType(Host(New cVideo.cVideo()), cVideo.cVideo)
-        Dim green As Integer = -1
+        Dim green As Integer = -1, rate As Single
         WhenShown("frmDeviceSettings", Sub(f)
                                            Dim settings As cVideo.frmDeviceSettings = CType(f, cVideo.frmDeviceSettings)
                                            settings.cboDevice.SelectedIndex = 0
@@ -124,10 +124,15 @@ Public Class VideoTests
                                            Dim seen As New Bitmap(settings.icPrev.Width, settings.icPrev.Height)
                                            Graphics.FromImage(seen).CopyFromScreen(settings.icPrev.PointToScreen(Point.Empty), Point.Empty, seen.Size)
                                            green = Enumerable.Range(0, seen.Height).Count(Function(y) seen.GetPixel(seen.Width \ 2, y).ToArgb() = Color.FromArgb(24, 72, 40).ToArgb())
+                                           ' A fractional rate that the camera offers, chosen where a comma is the decimal sign.
+                                           Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                                           settings.cboFrameRate.SelectedItem = Str(7.5)
+                                           rate = settings.icPrev.DeviceFrameRate
                                            settings.cmdCancel.PerformClick()
                                        End Sub)
         cv.init()
         Assert.True(green > 100, green & " green pixels")
+        Assert.Equal(7.5F, rate)
     End Sub
 
     Private Shared Sub Drag(ByVal viewer As Control, ByVal x1 As Integer, ByVal y1 As Integer, ByVal x2 As Integer, ByVal y2 As Integer)

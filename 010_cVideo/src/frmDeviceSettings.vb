@@ -203,8 +203,7 @@ Public Class frmDeviceSettings
         I = 0
 
         Me.Cursor = Cursors.WaitCursor
-        ' Any error jumps to the label below, which only restores the cursor; the error itself is
-        ' not shown.
+        ' Any error jumps to the label below, which restores the cursor and shows the error.
         On Error GoTo err_Renamed
         ' If a saved device.xml exists, the main form stops live video and resets its device file
         ' before the device changes here.
@@ -240,6 +239,7 @@ Public Class frmDeviceSettings
         Exit Sub
 err_Renamed:
         Me.Cursor = Cursors.Default
+        MsgBox("Device cboDevice SelectIndexChanged Error: " & Err.Description)
 
     End Sub
 
@@ -303,7 +303,7 @@ err_Renamed:
             ' Val returns 0 for "n/a" and other non-numeric text, so only real rates reach the
             ' device.
             If Val(cboFrameRate.Text) > 0 Then
-                icPrev.DeviceFrameRate = CDbl(cboFrameRate.Text)
+                icPrev.DeviceFrameRate = Val(cboFrameRate.Text)
             End If
 
         Catch ex As Exception
@@ -479,7 +479,7 @@ err_Renamed:
                 strMaxFrameRate = "0"
                 For Each FrameRate In icPrev.DeviceFrameRates
                     ' Str puts a leading space before positive numbers, e.g. Str(30) gives " 30";
-                    ' Val and CDbl accept it when the text is read back.
+                    ' Val accepts it when the text is read back.
                     cboFrameRate.Items.Add(Str(FrameRate))
 
                     'We want to select the maximum allowed frame rate as the default

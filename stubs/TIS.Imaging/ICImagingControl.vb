@@ -169,7 +169,7 @@ Public Class ICImagingControl
         End Get
     End Property
 
-    Public ReadOnly Property DeviceFrameRates As Single() = {15, 30}
+    Public ReadOnly Property DeviceFrameRates As Single() = {7.5, 15, 30}
 
     Public Property DeviceFrameRate As Single
         Get
