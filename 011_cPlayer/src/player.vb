@@ -389,10 +389,8 @@ Public Class player
     End Sub
     Public Sub LoadAnnotation(Optional ByVal fileName As String = "")
         Try
-            ' Existing annotations are cleared first, so the window is left empty even when the
-            ' dialog is cancelled or the load fails.
-            clear_window_Click()
-
+            ' Existing annotations are cleared just before a file is loaded, so a cancelled dialog
+            ' keeps them; a load that fails leaves the window empty.
             'create file dialogbox
             Dim fileDlg As New OpenFileDialog
             'create new AnnCodecs object
@@ -403,10 +401,12 @@ Public Class player
 
                 'if user choose file to open 
                 If (fileDlg.ShowDialog() = DialogResult.OK) Then
+                    clear_window_Click()
                     'open annotation file
                     objAnnCodecs.Load(fileDlg.FileName, automation.Container, 1)
                 End If
             Else
+                clear_window_Click()
                 'open annotation file
                 objAnnCodecs.Load(fileName, automation.Container, 1)
             End If

@@ -58,7 +58,7 @@ Public Class frmCompany
         Exit Sub
 fail:
         MsgBox("Error Updating Company Information." & vbNewLine & vbNewLine & Err.Description, , "Error")
-        Resume Next
+        conx.Close()
     End Sub
 
     Private Function chkStr(ByVal txt As String) As String

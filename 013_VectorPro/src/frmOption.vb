@@ -403,7 +403,7 @@ Public Class frmOption
 
         Try
             ' Disabled while the ini is written and the engine is notified, so repeated clicks
-            ' cannot overlap. Only a SystemException is caught, and the catch re-enables the box.
+            ' cannot overlap. Only a SystemException is caught; the catch re-enables the box and shows it.
             chkDisableTarget.Enabled = False
 
             If fLoading = False Then
@@ -426,6 +426,7 @@ Public Class frmOption
         Catch ex As SystemException
 
             chkDisableTarget.Enabled = True
+            MsgBox("Error: " & ex.Message)
 
         End Try
 

@@ -134,13 +134,13 @@ Public Class frmUser
 
       Dim Hand As String = ""
       While dr.Read
-        txtName.Text = dr("Name")
-        txtAddr.Text = dr("Address")
-        txtCity.Text = dr("city")
-        cmbState.Text = dr("StateProvince")
-        txtZip.Text = dr("zip")
-        txtPhone.Text = dr("phone")
-        txtEmail.Text = dr("email")
+        txtName.Text = dr("Name").ToString
+        txtAddr.Text = dr("Address").ToString
+        txtCity.Text = dr("city").ToString
+        cmbState.Text = dr("StateProvince").ToString
+        txtZip.Text = dr("zip").ToString
+        txtPhone.Text = dr("phone").ToString
+        txtEmail.Text = dr("email").ToString
 
         ' A null hand, or any value other than the two English texts, shows as right-handed.
         If Not dr.IsDBNull(dr.GetOrdinal("hand")) Then
@@ -243,6 +243,7 @@ Public Class frmUser
     fMain.resetDisplay(True, True)
 
     fMain.ViewingSavedSession = True
+    Dim C26 As OleDb.OleDbConnection = Nothing
     Try
       Dim SkillName As String = ""
       Dim ItemName As String = ""
@@ -270,7 +271,6 @@ Public Class frmUser
       fMain.uName = txtName.Text
 
       'Get the connection strings to the database
-      Dim C26 As OleDb.OleDbConnection
       C26 = New OleDb.OleDbConnection( _
                           "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & _
                           System.Windows.Forms.Application.StartupPath & _
@@ -416,6 +416,8 @@ Public Class frmUser
       fMain.txtItem.SelectionLength = 0
 
     Catch ex As System.Exception
+      ' Closing the connection also closes a reader left open by the failed row.
+      If Not IsNothing(C26) Then C26.Close()
       ' The cursor is reset before the message so the box appears with a normal pointer.
       Me.Cursor = Cursors.Default
       MsgBox("Error: " & ex.Message & vbCrLf & ex.StackTrace, , "View Error...")
