@@ -14,6 +14,15 @@ Public Class ShotTests
     Private Declare Function symlink Lib "libc" (ByVal target As String, ByVal name As String) As Integer
     Private Declare Function read Lib "libc" (ByVal fd As Integer, ByVal buffer() As Byte, ByVal count As IntPtr) As IntPtr
 
+    ''' <summary>A pseudo-terminal standing in for the COM port of that name in the program's folder: its other end.</summary>
+    Private Shared Function Port(ByVal name As String) As Integer
+        Dim fd As Integer = posix_openpt(&H902) ' read and write, not the controlling terminal, no waiting
+        grantpt(fd)
+        unlockpt(fd)
+        symlink(Runtime.InteropServices.Marshal.PtrToStringAnsi(ptsname(fd)), Folder & "/" & name)
+        Return fd
+    End Function
+
     ''' <summary>
     ''' Behind the licence check, as Engine_Start goes on after it: the memory mapped and the engine
     ''' stand-in run from its folder with these shots, until the window has taken those with a ball.
@@ -211,18 +220,19 @@ Public Class ShotTests
         Dim ini As New VectorData.cFileIni()
         ini.WriteIniKeyValue(Folder & "/VectorPro.ini", "Setup", "Serial", "True")
         ini.WriteIniKeyValue(Folder & "/VectorPro.ini", "Setup", "Port", "Com2")
-        Dim port As Integer = posix_openpt(&H902) ' read and write, not the controlling terminal, no waiting
-        grantpt(port)
-        unlockpt(port)
-        symlink(Runtime.InteropServices.Marshal.PtrToStringAnsi(ptsname(port)), Folder & "/COM2")
+        Dim com2 As Integer = Port("COM2")
         Dim f As VectorPro.Form1 = MainWindow()
-        Shoot(f, "150 12 -3.25 3000 -600")
-        ' STX, ft/s, launch, side angle, back and side spin in rev/s, the sum's low and high byte, CR.
-        Dim body As String = Chr(2) & "150.012.00-03.250050.0-010.0"
-        Dim sum As Integer = body.Sum(Function(c) AscW(c))
+        Shoot(f, "150 12 -3.25 3000 -600", "198.5 14.75 2.75 2900 -480")
+        ' STX, ft/s, launch, side angle, back and side spin in rev/s, the sum's low and high byte, CR;
+        ' the second shot's low byte is above 127.
+        Dim expected As String = ""
+        For Each body As String In {Chr(2) & "150.012.00-03.250050.0-010.0", Chr(2) & "198.514.75002.750048.3-008.0"}
+            Dim sum As Integer = body.Sum(Function(c) AscW(c))
+            expected &= body & ChrW(sum Mod 256) & ChrW(sum \ 256) & vbCr
+        Next
         Dim packet(99) As Byte
-        Dim n As Integer = Math.Max(read(port, packet, New IntPtr(100)).ToInt32(), 0)
-        Assert.Equal(body & Chr(sum Mod 256) & Chr(sum \ 256) & vbCr, Text.Encoding.ASCII.GetString(packet, 0, n))
+        Dim n As Integer = Math.Max(read(com2, packet, New IntPtr(100)).ToInt32(), 0)
+        Assert.Equal(expected, Text.Encoding.GetEncoding(28591).GetString(packet, 0, n))
     End Sub
 
     <Fact>

@@ -580,7 +580,7 @@ Imports SetJ
             HighDecPack = Int(SumCheck / 256)
             lowDecPack = Int(((SumCheck / 256) - HighDecPack) * 256)
             ' Trailer order is low byte, high byte, then carriage return (Chr(13)).
-            MesePacket = MesePacket + Chr(lowDecPack) + Chr(HighDecPack) + Chr(13)
+            MesePacket = MesePacket + ChrW(lowDecPack) + ChrW(HighDecPack) + Chr(13)
 
             'Save COM Parameters
             SendPort.PortName = ComPortLinks
@@ -591,11 +591,17 @@ Imports SetJ
             SendPort.Parity = Parity.None
             SendPort.DataBits = 8
             SendPort.StopBits = StopBits.One
+            ' Latin-1 sends each character as the byte of its code, so a checksum byte above 127
+            ' goes out as it is.
+            SendPort.Encoding = System.Text.Encoding.GetEncoding(28591)
             SendPort.Open()
 
             If SendPort.IsOpen Then
-                SendPort.Write(MesePacket)
-                SendPort.Close()
+                Try
+                    SendPort.Write(MesePacket)
+                Finally
+                    SendPort.Close()
+                End Try
             End If
 
         Catch ex As Exception
