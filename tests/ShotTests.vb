@@ -13,6 +13,7 @@ Public Class ShotTests
     Private Declare Function ptsname Lib "libc" (ByVal fd As Integer) As IntPtr
     Private Declare Function symlink Lib "libc" (ByVal target As String, ByVal name As String) As Integer
     Private Declare Function read Lib "libc" (ByVal fd As Integer, ByVal buffer() As Byte, ByVal count As IntPtr) As IntPtr
+    Private Declare Function write Lib "libc" (ByVal fd As Integer, ByVal buffer() As Byte, ByVal count As IntPtr) As IntPtr
 
     ''' <summary>A pseudo-terminal standing in for the COM port of that name in the program's folder: its other end.</summary>
     Private Shared Function Port(ByVal name As String) As Integer
@@ -22,6 +23,23 @@ Public Class ShotTests
         symlink(Runtime.InteropServices.Marshal.PtrToStringAnsi(ptsname(fd)), Folder & "/" & name)
         Return fd
     End Function
+
+    ''' <summary>
+    ''' A club sensor's device sends these bytes on the port named, which the sensor opens as its setter
+    ''' does (its names are Windows' ones, which Mono's port list never holds), and the port reports them
+    ''' (Mono's SerialPort raises no DataReceived). Behind ClubSensor's licence check, as a passed check
+    ''' leaves it.
+    ''' </summary>
+    Private Shared Sub Send(ByVal sensor As ClubSensor.ClubSensor, ByVal portField As String, ByVal name As String, ByVal baud As Integer, ByVal bytes() As Byte)
+        Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+        Dim fd As Integer = Port(name)
+        Dim sp As IO.Ports.SerialPort = sensor.GetType().GetProperty(portField, Hidden).GetValue(sensor)
+        Assert.True(sensor.GetType().GetMethod("SetComPort", Hidden).Invoke(sensor, New Object() {sp, name, baud}))
+        sensor.GetType().GetField("SecurityPassed", Hidden).SetValue(sensor, True)
+        write(fd, bytes, New IntPtr(bytes.Length))
+        Pump(Function() sp.BytesToRead = bytes.Length, 5)
+        sensor.GetType().GetMethod(portField & "_DataReceived", Hidden).Invoke(sensor, New Object() {sp, Nothing})
+    End Sub
 
     ''' <summary>
     ''' Behind the licence check, as Engine_Start goes on after it: the memory mapped and the engine
@@ -239,12 +257,13 @@ Public Class ShotTests
     Public Sub AClubSpeedFromTheLaserSensorIsTheShotsClubSpeed()
         If RunElsewhere() Then Return
         Dim f As VectorPro.Form1 = MainWindow()
-        ' The sensor as its parser leaves a reading of 140 ft/s after the licence check. The port
-        ' can't be had before it: its setter opens only names in Windows' form (COM4), and the check
-        ' drops the data.
+        ' The laser's frame: four hex digits of 0.5636 us ticks over its 4 inch gate, then CR; 4224
+        ' ticks are 140 ft/s. The reading is kept until the shot's tee-off, however slowly the engine
+        ' stand-in starts.
         Dim sensor As ClubSensor.ClubSensor = f.GetType().GetProperty("Club_Sensor", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(f)
-        sensor.GetType().GetField("Club_Speed_LazerFPS", BindingFlags.NonPublic Or BindingFlags.Instance).SetValue(sensor, 140.04)
-        sensor.DataReady_Lazer = True
+        sensor.Set_Tmr_Reset_DataReady_Delay = 60000
+        Send(sensor, "sp_Lazer", "COM4", 19200, Text.Encoding.ASCII.GetBytes("           1080" & vbCr))
+        Assert.True(sensor.DataReady_Lazer)
         Shoot(f, "220 12 2 3000 -600")
         Assert.Equal("140", Saved("Club_Speed")(0))
         Assert.Equal(140 * 3600 / 5280, CType(Find(f, "grdShot"), C1FlexGrid).GetData(2, "ClubSpeed"), 6)
@@ -252,5 +271,24 @@ Public Class ShotTests
         Assert.Equal(Find(f, "lBallSpeed").ForeColor, Find(f, "lClubSpeed").ForeColor)
         ' A reading serves one shot.
         Assert.False(sensor.DataReady_Lazer)
+    End Sub
+
+    <Fact>
+    Public Sub TheGolfTekAndTheSensorMatAreReadFromTheStartOfTheirFrames()
+        If RunElsewhere() Then Return
+        Dim sensor As New ClubSensor.ClubSensor()
+        Dim seen As New List(Of String)
+        AddHandler sensor.ClubData, Sub(ready As Boolean, msg As String, kind As ClubSensor.ClubSensor.Sensor) seen.Add(kind & " " & ready)
+        ' GolfTek: 'g', format, -, club 103 mph (the byte of 'g'), carry, faces, path, tempo, impact
+        ' point, club 151 ft/s, ball 220 ft/s, hand, checksum, CR.
+        sensor.Set_Sensor = ClubSensor.ClubSensor.Sensor.GolfTek
+        Send(sensor, "sp_GolfTek", "COM5", 9600, New Byte() {103, 1, 0, 103, 200, 0, 133, 0, 0, 44, 1, 50, 151, 220, 0, 0, 76, 13})
+        Assert.Equal({"1 True", "151", "220"}, {seen.Last(), CStr(sensor.ClubSpeedGolfTekFPS), CStr(sensor.BallSpeedGolfTekFPS)})
+        ' The mat: 'g', format, -, -, ball ft/s in four digits, direction, angle in two, checksum, CR.
+        ' Two frames waiting, the second with a checksum that is the byte of 'g': the last is read.
+        sensor.Set_Sensor = ClubSensor.ClubSensor.Sensor.BrateTec_Sensor_Mat
+        Dim frames As String = "g" & ChrW(1) & ChrW(0) & ChrW(0) & "1425+31" & ChrW(57) & vbCr & "g" & ChrW(1) & ChrW(0) & ChrW(0) & "1500-05g" & vbCr
+        Send(sensor, "sp", "COM6", 9600, Text.Encoding.ASCII.GetBytes(frames))
+        Assert.Equal({"2 True", "150", "Pull", "5"}, {seen.Last(), CStr(sensor.BallSpeedMatSensorFPS), sensor.Ball_Direction_MatSensor, CStr(sensor.Ball_Angle_MatSensor)})
     End Sub
 End Class

@@ -387,12 +387,13 @@ EntryPoint:="SendMessage")> _
 	End Property
 
 	''' <summary>
-	''' Returns False on any exception, for example a missing or busy port. If the port is
-	''' already open, assigning PortName throws, so the port is not reopened.
+	''' Returns False on any exception, for example a missing or busy port. A port already open
+	''' is closed first (PortName can't be assigned while it is open), so it can be switched.
 	''' </summary>
 	Private Function SetComPort(ByRef sp1 As SerialPort, ByVal COMPort As String, Optional ByVal BaudRate As Integer = 9600) As Boolean
 		' Perform port initialization
 		Try
+			If sp1.IsOpen Then sp1.Close()
 			sp1.PortName = COMPort
 			sp1.BaudRate = BaudRate
 			sp1.Parity = Parity.None
@@ -446,7 +447,7 @@ EntryPoint:="SendMessage")> _
 			Next
 			If ports_installed = True Then
 				COMPort_SensorMat = UCase(Value)
-				SetComPort(sp, COMPort_SensorMat, 9600)
+				If Not SetComPort(sp, COMPort_SensorMat, 9600) Then COMPort_SensorMat = ""
 			Else
 				COMPort_SensorMat = ""
 			End If
@@ -470,7 +471,7 @@ EntryPoint:="SendMessage")> _
 				COMPort_Lazer = UCase(Value)
 				' The laser runs at 19200 baud. The threshold below makes DataReceived wait
 				' for 16 bytes.
-				SetComPort(sp_Lazer, COMPort_Lazer, 19200)
+				If Not SetComPort(sp_Lazer, COMPort_Lazer, 19200) Then COMPort_Lazer = ""
 
 				'***** Added 04 SEP 2006
 				sp_Lazer.ReceivedBytesThreshold = 16
@@ -496,7 +497,7 @@ EntryPoint:="SendMessage")> _
 			Next
 			If ports_installed = True Then
 				COMPort_GolfTek = UCase(Value)
-				SetComPort(sp_GolfTek, COMPort_GolfTek)
+				If Not SetComPort(sp_GolfTek, COMPort_GolfTek) Then COMPort_GolfTek = ""
 			Else
 				COMPort_GolfTek = ""
 			End If
@@ -535,7 +536,7 @@ EntryPoint:="SendMessage")> _
 	Private Sub sp_DataReceived(ByVal sender As Object, ByVal e As System.IO.Ports.SerialDataReceivedEventArgs) Handles sp.DataReceived
 
 		'#Region "READ AND PROCESS Swing MAT DATA"
-		If (sp.BytesToRead = 13) Then
+		If (sp.BytesToRead >= 13) Then
 			Call Process_SensorMat_Data()
 			If TmrResetDataReady.Enabled = False Then
 				TmrResetDataReady.Enabled = True
@@ -745,14 +746,15 @@ EntryPoint:="SendMessage")> _
 		Dim ReadRawData(BufferSize) As Byte
 		nbrOfBytes = sp.BytesToRead
 
-		' ReadRawData has indices 0 to 100. GolfTekByteStart ends at the last 'g' seen, and
-		' every field below is read at a fixed offset from it.
+		' ReadRawData has indices 0 to 100. GolfTekByteStart ends at the last 'g' that a whole
+		' 13-byte frame follows (a data byte may be a 'g' too), and every field below is read at a
+		' fixed offset from it.
 		For i = 1 To nbrOfBytes
 			' Store byte value in Raw Data array starting at 0
 			ReadRawData(i - 1) = sp.ReadByte
 
 			' Look for SOT byte (ASCII 'g')
-			If (ReadRawData(i - 1) = 103) Then
+			If (ReadRawData(i - 1) = 103) And (i + 12 <= nbrOfBytes) Then
 				' We've found the SOT byte, so store it's array index
 				GolfTekByteStart = i - 1
 			End If
@@ -842,7 +844,7 @@ EntryPoint:="SendMessage")> _
 		A3 = ReadRawData(HBOfBytes + 2)
 		A4 = ReadRawData(HBOfBytes + 3)
 		'Hex value is all of the four bytes put together
-		HexValue = Convert.ToInt32((CStr((Chr(A1) & Chr(A2) & Chr(A3) & Chr(A4))), 16))
+		HexValue = Convert.ToInt32(CStr(Chr(A1) & Chr(A2) & Chr(A3) & Chr(A4)), 16)
 		'TP = 4 / ( ( Tick1*256 + Tick2 ) * 5.636*10^-7 )
 		TP = CDbl(((4 / (HexValue * (5.636 * (10 ^ -7))))))
 		TP = CDbl(Format$(CDbl(TP / 12), "0.0"))
@@ -877,8 +879,8 @@ EntryPoint:="SendMessage")> _
 			' Store byte value in Raw Data array starting at 0
 			ReadRawData(i - 1) = sp_GolfTek.ReadByte
 
-			' Look for SOT byte (ASCII 'g')
-			If (ReadRawData(i - 1) = 103) Then
+			' Look for SOT byte (ASCII 'g') that a whole 18-byte frame follows
+			If (ReadRawData(i - 1) = 103) And (i + 17 <= nbrOfBytes) Then
 				' We've found the SOT byte, so store it's array index
 				GolfTekByteStart = i - 1
 
