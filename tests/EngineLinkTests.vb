@@ -33,6 +33,11 @@ Public Class EngineLinkTests
         Pump(Function() status <> 0, 10)
         Assert.Equal(305, status) ' VP_OPS_VPRO_CONNECTED
         Assert.Equal(level & "/" & gain, vd.Trigger_Level & "/" & vd.Trigger_Gain)
+        ' A command written after the engine has changed its fields since vData last read them
+        ' leaves them as the engine wrote them.
+        Marshal.WriteInt32(EngineMemory(), 160, 0) ' connected: no
+        vd.SetMicroPhoneSensitivity(level, gain, False)
+        Assert.Equal(0, Marshal.ReadInt32(EngineMemory(), 160))
         ' Each engine restart maps the memory again: what is in it stays.
         vd.StartFileMapping(5414900)
         Assert.Equal(level & "/" & gain, vd.Trigger_Level & "/" & vd.Trigger_Gain)

@@ -102,6 +102,11 @@ Friend Class VectorProLink
     End Enum
 
     Public Sub VectorProAction(ByVal Command As Cmd, Optional ByVal Param1 As Integer = 0, Optional ByVal Param2 As Integer = 0, Optional ByVal LoadPathFile As String = "")
+        ' The whole structure is written back below, so the analysis process's fields are read
+        ' fresh first; result stays as the caller set it.
+        Dim result As Integer = VectorProMem.result
+        UpdateDataFromvpProcess()
+        VectorProMem.result = result
         VectorProMem.cmd = Command
         VectorProMem.Param1 = Param1
         VectorProMem.Param2 = Param2
@@ -109,8 +114,7 @@ Friend Class VectorProLink
         ' marshaled with. For example, an 8-character path gets 119 spaces and the null. A path
         ' longer than 127 characters makes Space throw.
         VectorProMem.paramStr = CType(LoadPathFile & Space(127 - Len(LoadPathFile)) + vbNullChar, Char())
-        ' Writes the whole structure, not just the command fields, so any field the analysis
-        ' process changed since the last read is replaced with the local values.
+        ' Writes the whole structure: the command fields and the analysis process's as just read.
         Marshal.StructureToPtr(VectorProMem, mFile, True)
     End Sub
 
