@@ -1,4 +1,3 @@
-Imports System.Runtime.InteropServices
 Imports Xunit
 
 ''' <summary>
@@ -6,9 +5,6 @@ Imports Xunit
 ''' left behind without its engine mapping would take the engine's later messages in this one.
 ''' </summary>
 Public Class FlightTests
-    Private Declare Function CreateFileMapping Lib "kernel32" Alias "CreateFileMappingA" (ByVal hFile As IntPtr, ByVal lpAttributes As IntPtr, ByVal flProtect As Integer, ByVal sizeHigh As Integer, ByVal sizeLow As Integer, ByVal lpName As String) As IntPtr
-    Private Declare Function MapViewOfFile Lib "kernel32" (ByVal hMapping As IntPtr, ByVal access As UInteger, ByVal offHigh As UInteger, ByVal offLow As UInteger, ByVal bytes As UInteger) As IntPtr
-
     ''' <summary>Of the red pixels in an image: the top row, the rightmost column and the top row in it.</summary>
     Private Function RedExtent(ByVal img As Bitmap) As Integer()
         Dim r() As Integer = {Integer.MaxValue, -1, -1}
@@ -67,22 +63,19 @@ Public Class FlightTests
     End Sub
 
     <Fact>
-    Public Sub VDataWorksOutTheClubFromTheShotInSharedMemory()
+    Public Sub VDataWorksOutTheClubFromTheShotGivenIt()
         If RunElsewhere() Then Return
-        ' The engine's shot: 244.9 ft/s, 10.9 degrees up, 2 degrees right, 2,686 rpm back spin, 300 rpm side spin.
-        Dim view As IntPtr = MapViewOfFile(CreateFileMapping(New IntPtr(-1), IntPtr.Zero, 4, 0, 5414900, "VectorProIF"), 2, 0, 0, 0)
-        Dim shot() As Double = {244.9, 0, 10.9, 2, 0, 0, 2686, 300}
-        Marshal.Copy(shot, 0, view + 232, shot.Length)
+        ' The shot given: 244.9 ft/s, 10.9 degrees up, 2,686 rpm back spin, 300 rpm side spin, 2 degrees
+        ' right (no engine has written one).
         Dim vd As New VectorData.vData()
-        vd.StartFileMapping(5414900)
         Dim club As Double = -1
-        vd.GetClubInformation(0, 0, 0, 0, 0, club)
+        vd.GetClubInformation(244.9, 10.9, 2686, 300, 2, club)
         ' A smash of about 1.45 and a face lofted above the launch.
         Assert.InRange(CDbl(vd.ClubSpeedMPH), 110, 120)
         Assert.InRange(CDbl(vd.ClubEffectiveLoft), 11, 16)
         ' The laser's club speed is kept: 150 ft/s is 102.3 mph.
         club = 150
-        vd.GetClubInformation(0, 0, 0, 0, 0, club)
+        vd.GetClubInformation(244.9, 10.9, 2686, 300, 2, club)
         Assert.Equal("102.3", vd.ClubSpeedMPH)
     End Sub
 

@@ -895,7 +895,7 @@ Imports SetJ
                    ByRef Club_SpeedFPS As Double)
         ' Fills PTI, LE, EffectiveLoft, AttackAngle, Club_FaceAngle and SwingPath, which the Club
         ' and Analysis properties then read.
-        asGetShotAnalysis(vMem.VectorProMem.SpeedFPS, vMem.VectorProMem.VAngle, vMem.VectorProMem.BackSpin, vMem.VectorProMem.SideSpin, vMem.VectorProMem.SAngle, Club_SpeedFPS, PTI, LE, _
+        asGetShotAnalysis(BallSpeedFPS, BallLaunchAngle, BackSpin, SideSpin, SideAngle, Club_SpeedFPS, PTI, LE, _
                             EffectiveLoft, AttackAngle, Club_FaceAngle, SwingPath)
         ClubSpeed_FPS = Club_SpeedFPS
 
