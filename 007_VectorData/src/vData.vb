@@ -1662,6 +1662,7 @@ Imports SetJ
                 End If
 
             End If
+            Return True
         End If
 
     End Function
