@@ -32,8 +32,12 @@ Public Class ImpactTests
         Assert.False(LineNear(img, 379, 147))
         Assert.Equal("12", Find(v, "lLoft").Text)
         Assert.Equal("3 Down", Find(v, "lAttackAngle").Text)
-        Assert.Equal("-2" & vbCrLf & "Inside to Out", Find(v, "lPath").Text)
+        Assert.Equal("-2°" & vbCrLf & "Inside to Out", Find(v, "lPath").Text)
         Assert.Equal("-1.5" & vbCrLf & "Closed face", Find(v, "lClubFaceAngle").Text)
         Assert.Equal("4 Push", Find(v, "lBallPath").Text)
+        ' In Japanese a ball path within half a degree of straight is labelled as centred too.
+        v.Show_Japanese = True
+        v.BallPath = "0.3"
+        Assert.Equal("Center", Find(v, "lBallPath").Text)
     End Sub
 End Class

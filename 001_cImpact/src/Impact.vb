@@ -190,13 +190,13 @@ Public Class Impact
                 Case ShowData.NumbersAndText
                     Dim f As Double = Val(value)
                     If f < 0 Then
-                        lPath.Text = value & vbCrLf & IIf(Not Jpn, "Inside to Out", My.Resources.ResourceJPN.InSideToOut)
+                        lPath.Text = value & My.Resources.Resource1.Degree & vbCrLf & IIf(Not Jpn, "Inside to Out", My.Resources.ResourceJPN.InSideToOut)
                         lClubPathLarge.Text = lPath.Text
                     ElseIf f > 0 Then
                         lPath.Text = value & My.Resources.Resource1.Degree & vbCrLf & IIf(Not Jpn, "Outside to In", My.Resources.ResourceJPN.OutSideToIn)
                         lClubPathLarge.Text = lPath.Text
                     Else
-                        lPath.Text = value & vbCrLf & IIf(Not Jpn, "Straight", My.Resources.ResourceJPN.Straight)
+                        lPath.Text = value & My.Resources.Resource1.Degree & vbCrLf & IIf(Not Jpn, "Straight", My.Resources.ResourceJPN.Straight)
                         lClubPathLarge.Text = lPath.Text
                     End If
             End Select
@@ -293,7 +293,7 @@ Public Class Impact
                 lBallPath.Text = value & IIf(Not Jpn, " Push", " " & My.Resources.ResourceJPN.Push)
                 lBallPathLarge.Text = lBallPath.Text
             Else
-                lBallPath.Text = IIf(Not Jpn, "Center", " " & My.Resources.ResourceJPN.Push)
+                lBallPath.Text = IIf(Not Jpn, "Center", My.Resources.ResourceJPN.Center)
                 lBallPathLarge.Text = lBallPath.Text
             End If
         End Set
@@ -400,16 +400,16 @@ Public Class Impact
         Dim P As New Pen(Color.GreenYellow, 2)
         Dim B2 As New SolidBrush(Color.GreenYellow)
         If Size_Mode = 0 Then
-            ' Tag holds the negated input, so f is the sign the caller passed in. In this layout a
-            ' negative f picks the Closed image.
+            ' Tag holds the negated input, so f is the sign the caller passed in. As in the large
+            ' layout and the text labels, a positive f picks the Closed image and a negative one Open.
             Dim f As Double = -1 * Val(lClubFaceAngle.Tag)
-            If f < 0 Then
+            If f > 0 Then
                 If Use_DriverImage Then
                     Show_Club_Image(Images.Driver_Closed)
                 Else
                     Show_Club_Image(Images.Iron_Closed)
                 End If
-            ElseIf f > 0 Then
+            ElseIf f < 0 Then
                 If Use_DriverImage Then
                     Show_Club_Image(Images.Driver_Open)
                 Else
@@ -443,8 +443,7 @@ Public Class Impact
             g2.DrawLine(P, X + 4, Y, xPosClubR, yPosClubR)
             g2.Dispose()
         Else
-            ' In this layout a negative f picks the Open image and a positive one Closed, the
-            ' reverse of the small layout.
+            ' As in the small layout, a negative f picks the Open image and a positive one Closed.
             Dim f As Double = -1 * Val(lClubFaceAngle.Tag)
             If f < 0 Then
                 If Use_DriverImage Then
@@ -484,6 +483,7 @@ Public Class Impact
             g2.Dispose()
         End If
         P.Dispose()
+        B2.Dispose()
     End Sub
     Sub Reset()
         ' Each value is then set to "---", and DrawLines redraws with all angles at 0, which picks
