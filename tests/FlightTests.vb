@@ -105,5 +105,12 @@ Public Class FlightTests
         Dim top() As Integer = RedExtent(p.picTop.Image)
         Assert.True(carryOL > 10)
         Assert.InRange(top(2), carryOL + 66.5 - 2, carryOL + 66.5 + 2)
+        ' Cleared while the working folder holds no file, the views still go back to the bare bases.
+        Dim here As String = Environment.CurrentDirectory
+        Environment.CurrentDirectory = IO.Directory.CreateDirectory(IO.Path.Combine(IO.Path.GetTempPath(), IO.Path.GetRandomFileName())).FullName
+        p.clearProfile()
+        IO.Directory.Delete(Environment.CurrentDirectory)
+        Environment.CurrentDirectory = here
+        Assert.Equal(-1, RedExtent(p.picTop.Image)(1))
     End Sub
 End Class

@@ -97,21 +97,26 @@ Public Class profile
    Public Sub SetBaseImages(Optional ByVal TopViewPath As String = "", Optional ByVal SideViewPath As String = "")
 
       ' Base images are loaded only when both paths are empty. Otherwise each view is replaced
-      ' only if its file exists, so a missing file keeps the previous image.
+      ' only if its file exists, so a missing file keeps the previous image. A replaced image is
+      ' disposed, which frees its file.
       If Len(TopViewPath) = 0 And Len(SideViewPath) = 0 Then
 
-         If Len(Dir(TopViewPath)) > 0 Then
+         If Len(Dir(gImageBasePathName + "\TopViewBase.bmp")) > 0 Then
+            If Not IsNothing(gPicTopView) Then gPicTopView.Dispose()
             gPicTopView = Image.FromFile(gImageBasePathName + "\TopViewBase.bmp")
          End If
-         If Len(Dir(SideViewPath)) > 0 Then
+         If Len(Dir(gImageBasePathName + "\SideViewBase.bmp")) > 0 Then
+            If Not IsNothing(gPicSideView) Then gPicSideView.Dispose()
             gPicSideView = Image.FromFile(gImageBasePathName + "\SideViewBase.bmp")
          End If
 
       Else
          If Len(Dir(TopViewPath)) > 0 Then
+            If Not IsNothing(gPicTopView) Then gPicTopView.Dispose()
             gPicTopView = Image.FromFile(TopViewPath)
          End If
          If Len(Dir(SideViewPath)) > 0 Then
+            If Not IsNothing(gPicSideView) Then gPicSideView.Dispose()
 
             gPicSideView = Image.FromFile(SideViewPath)
 
@@ -302,8 +307,13 @@ Public Class profile
          Catch
             memStream = New FileStream(picPath, FileMode.Open)
          End Try
-         prevPic = New Bitmap(memStream)
-         memStream.Close()
+         Try
+            Using loaded As New Bitmap(memStream)
+               prevPic = New Bitmap(loaded)
+            End Using
+         Finally
+            memStream.Close()
+         End Try
 
          Return prevPic
 
