@@ -197,9 +197,15 @@ Public Class cShotSummary
     End Property
     Public Property AvgTotalOffline(ByVal ptr As Integer) As Double
         Get
+            If ptr > MaxPoints - 1 Then
+                ptr = MaxPoints - 1
+            End If
             Return Avg_Total_OffLine(ptr)
         End Get
         Set(ByVal Value As Double)
+            If ptr > MaxPoints - 1 Then
+                ptr = MaxPoints - 1
+            End If
             Avg_Total_OffLine(ptr) = Value
         End Set
     End Property
@@ -242,6 +248,9 @@ Public Class cShotSummary
             Return Avg_OffLine_Stdev(ptr)
         End Get
         Set(ByVal Value As Double)
+            If ptr > MaxPoints - 1 Then
+                ptr = MaxPoints - 1
+            End If
             Avg_OffLine_Stdev(ptr) = Value
         End Set
 
@@ -265,6 +274,7 @@ Public Class cShotSummary
         Me.ShowGraphImage()
 
         ' Get rid of the Graphic object on the form.
+        Me.gGraph.Dispose()
         Me.gGraph = Nothing
     End Sub
 
@@ -325,6 +335,7 @@ Public Class cShotSummary
         End Get
         Set(ByVal Value As String)
             BaseImageFT = Value
+            If Distance_Unit = "Feet" Then BaseImage = Value
         End Set
     End Property
     Public Property SetBaseImageMT() As String
@@ -333,6 +344,7 @@ Public Class cShotSummary
         End Get
         Set(ByVal Value As String)
             BaseImageMT = Value
+            If Distance_Unit = "Meters" Then BaseImage = Value
         End Set
     End Property
     Public Property SetBaseImageYD() As String
@@ -341,6 +353,7 @@ Public Class cShotSummary
         End Get
         Set(ByVal Value As String)
             BaseImageYD = Value
+            If Distance_Unit = "Yards" Then BaseImage = Value
         End Set
     End Property
     Public Property OutPutImageFileName() As String
@@ -356,8 +369,8 @@ Public Class cShotSummary
             Me.picGraph.Image = Nothing
         End If
 
-        If Len(Dir(Image_Path & "\Graph.bmp")) > 0 Then
-            Me.picGraph.Image = LoadImage(Image_Path & "\Graph.bmp")
+        If Len(Dir(Image_Path & "\" & OutPut_ImageFileName)) > 0 Then
+            Me.picGraph.Image = LoadImage(Image_Path & "\" & OutPut_ImageFileName)
 
         End If
 
@@ -378,9 +391,13 @@ Public Class cShotSummary
                 str_fs = New FileStream(picPath, FileMode.Open)
 
             End Try
-            bm = New Bitmap(str_fs)
-
-            str_fs.Close()
+            Try
+                Using loaded As New Bitmap(str_fs)
+                    bm = New Bitmap(loaded)
+                End Using
+            Finally
+                str_fs.Close()
+            End Try
             Return bm
         Else
         End If
@@ -414,6 +431,7 @@ Public Class cShotSummary
         ' Plot all known points.
         Do While t < MaxPoints And Val(CStr(Avg_Carry(t))) > 0
 
+            If Not IsNothing(br) Then br.Dispose()
             br = New SolidBrush(Me.CarryColor(t))
             Dim penCarryColor As New Pen(Me.CarryColor(t), 2)
             Dim Margin As Integer = 0
@@ -448,16 +466,17 @@ Public Class cShotSummary
             If Avg_Total(t) > 0 Then
                 Dim Xr As Integer
                 Dim Yr As Integer
-                Xr = CType(System.Math.Floor((CDbl(ConvertToFeet(Avg_Total(t)) * gGraph.Width) / ConvertToFeet(MaxDistance)) - e - 27), Int32)
+                Xr = CType(System.Math.Floor((CDbl(ConvertToFeet(Avg_Total(t)) * gGraph.Width) / ConvertToFeet(MaxDistance)) - off - 27), Int32)
 
-                Yr = CType(System.Math.Floor((gGraph.Height / 2) + Val(ConvertToFeet(CStr(Avg_Total_OffLine(t))) * gGraph.Height) / ConvertToFeet(MaxWidth)) - e - 11, Int32)
+                Yr = CType(System.Math.Floor((gGraph.Height / 2) + Val(ConvertToFeet(CStr(Avg_Total_OffLine(t))) * gGraph.Height) / ConvertToFeet(MaxWidth)) - off - 11, Int32)
 
                 grPlot.DrawEllipse(penCarryColor, CType(Xr, Single), CType(Yr, Single), CType(PlotSizeTotal, Single), CType(PlotSizeTotal, Single))
-                ' Runs from the carry dot centre to the point (Xr, Yr + e).
-                grPlot.DrawLine(penCarryColor, X + e, Y + e, Xr, Yr + e)
+                ' Runs from the carry dot centre to the left of the ring, (Xr, Yr + off).
+                grPlot.DrawLine(penCarryColor, X + e, Y + e, Xr, Yr + off)
 
             End If
 
+            penCarryColor.Dispose()
             t = t + 1
         Loop
         grPlot.Dispose()
