@@ -148,7 +148,9 @@ Public Class cPractice
                 Dim igc As Drawing.Graphics = Drawing.Graphics.FromImage(img)
 
                 igc.DrawImage(maxx, 0, 0, img.Width + 1, img.Height + 1)
-                igc.DrawImage(System.Drawing.Image.FromFile(Me.StartupPath & "\images\frame.gif"), 0, 0, img.Width + 1, img.Height + 1)
+                Using frame As System.Drawing.Image = System.Drawing.Image.FromFile(Me.StartupPath & "\images\frame.gif")
+                    igc.DrawImage(frame, 0, 0, img.Width + 1, img.Height + 1)
+                End Using
 
                 maxx.Dispose()
                 maxx = Nothing
@@ -481,6 +483,7 @@ Public Class cPractice
             showPracticeImage(CurrentMonitor)
 
         Catch ex As Exception
+            If Not IsNothing(gPic) Then gPic.Dispose()
             MsgBox("Practice GetPlotData Error: " & vbCrLf & vbCrLf & ex.Message & vbCrLf & vbCrLf & ex.StackTrace)
         End Try
 
@@ -509,8 +512,13 @@ Public Class cPractice
             End Try
 
 
-            bm = New System.Drawing.Bitmap(f)
-            f.Close()
+            Try
+                Using loaded As New System.Drawing.Bitmap(f)
+                    bm = New System.Drawing.Bitmap(loaded)
+                End Using
+            Finally
+                f.Close()
+            End Try
             Return bm
         Else
             Return Nothing
@@ -780,13 +788,13 @@ Public Class cPractice
         Dim isChanged As Boolean = False
 
         If FlagPosX <> Val(sposx) Then
-            FlagPosX = CInt(sposx)
+            FlagPosX = CInt(Val(sposx))
             isChanged = True
 
         End If
 
         If FlagPosY <> Val(sposy) Then
-            FlagPosY = CInt(sposy)
+            FlagPosY = CInt(Val(sposy))
             isChanged = True
 
         End If
