@@ -54,6 +54,8 @@ Public Class ShotTests
     <Fact>
     Public Sub AShotFromTheEngineIsSavedShownPlottedAndItsFilesCopied()
         If RunElsewhere() Then Return
+        ' The video folder is there already, without the anonymous shots' folder in it.
+        Directory.CreateDirectory(Folder & "/StudentFiles")
         Dim f As VectorPro.Form1 = MainWindow()
         ' With no student the shots are anonymous; one where no ball was seen is not counted.
         Shoot(f, "220 12 2 3000 -600", "0 0 0 0 0", "150 18 -3 6500 400")

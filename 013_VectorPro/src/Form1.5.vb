@@ -74,12 +74,14 @@ Partial Public Class Form1
     Private Sub vpCaptureBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles vpCaptureBackgroundWorker.DoWork
     End Sub
     ''' <summary>
-    ''' Runs off the UI thread. TestShots is created only together with a new video folder. Any
+    ''' Runs off the UI thread. The video folder and its TestShots are created when missing. Any
     ''' files already in TestShots are deleted on every start.
     ''' </summary>
     Private Sub SetDirCleanupBackgroundWorker_DoWork(ByVal sender As System.Object, ByVal e As System.ComponentModel.DoWorkEventArgs) Handles SetDirCleanupBackgroundWorker.DoWork
         If Len(Dir(CVideo.VideoPath, FileAttribute.Directory)) = 0 Then
             MkDir(CVideo.VideoPath)
+        End If
+        If Len(Dir(CVideo.VideoPath & "\TestShots", FileAttribute.Directory)) = 0 Then
             MkDir(CVideo.VideoPath & "\TestShots")
         End If
         If Len(Dir(Application.StartupPath & "\StudentFiles", FileAttribute.Directory)) = 0 Then
