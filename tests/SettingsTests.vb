@@ -259,6 +259,8 @@ Public Class SettingsTests
         Assert.Equal(japanese.GetString("PracticeRange"), CType(Find(main, "cp"), cPractice.cPractice).PracticeRangeTitle)
         Assert.True(CType(Find(main, "vImpact1"), cImpact.Impact).Show_Japanese)
         Assert.Equal(Color.Goldenrod, Find(main, "lClubSpeed").ForeColor)
+        ' With no units in VectorPro.ini, speeds are in miles an hour, named in Japanese.
+        Assert.Equal(japanese.GetString("MPH"), Find(main, "lSpeed").Text)
         Menu(main, "PreferencesToolStripMenuItem").PerformClick()
         Dim options As Form = Open("frmOption")
         Assert.Equal("Japanese", Find(options, "cmbLang").Text)

@@ -193,12 +193,12 @@ Err_Handler:
         Dim tmpYardsText As String = ""
         Dim tmpMPHText As String = ""
 
-        ' In ja-JP the defaults are the Japanese unit texts. In every other culture they are the
-        ' codes "Yards" and "MPH".
+        ' In every culture the defaults are the codes "Yards" and "MPH", which the unit selects
+        ' match; in ja-JP lSpeed then shows the code's Japanese text.
         Select Case Globalization.CultureInfo.CurrentUICulture.Name
             Case "ja-JP"
-                tmpYardsText = My.Resources.JapaneseRes.yards
-                tmpMPHText = My.Resources.JapaneseRes.MPH
+                tmpYardsText = "Yards"
+                tmpMPHText = "MPH"
             Case Else
                 tmpYardsText = "Yards"
                 tmpMPHText = "MPH"
