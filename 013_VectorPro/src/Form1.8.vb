@@ -101,6 +101,10 @@ Partial Public Class Form1
 
 
             If Not loadingDataFlag Then
+                ' Existing subtotal rows are cleared first so that rebuilding them does not add a
+                ' second set.
+                .Subtotal(AggregateEnum.Clear)
+
                 'Add average subtotals
                 For S = 4 To 18
                     ' Averages columns 4 to 18 at subtotal level 0, grouped on column 1.
