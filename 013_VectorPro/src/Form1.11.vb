@@ -360,15 +360,15 @@ Partial Public Class Form1
 
 
     Private Sub Player1_VideoTrackingSelectionChanged(ByVal SelStart As Long, ByVal SelEnd As Long) Handles Player1.VideoTrackingSelectionChanged
-        trkPosition.Value = SelStart
         Dim i As Long
-        ' The track bar spans only the length of the selection, starting at 0. A selection that
-        ' ends before it starts gives a range of 0 to 0.
+        ' The track bar spans the selection, from its start, as the player's positions do. A
+        ' selection that ends before it starts gives a range of its start alone.
         i = SelEnd - SelStart
         If i < 0 Then
             i = 0
         End If
-        trkPosition.SetRange(0, Int(i))
+        trkPosition.SetRange(SelStart, SelStart + Int(i))
+        trkPosition.Value = SelStart
     End Sub
 
     Private Sub trkPosition_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trkPosition.Scroll
