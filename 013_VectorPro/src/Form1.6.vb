@@ -182,8 +182,8 @@ Err_Handler:
     End Function
 
     Private Function getFileName() As String
-        ' The name is made of year, month, day and seconds only, with no hours or minutes.
-        getFileName = Trim(Format(Now, "yyMMddss")) & ".avi"
+        ' The name is made of year, month, day, hours, minutes and seconds.
+        getFileName = Trim(Format(Now, "yyMMddHHmmss")) & ".avi"
     End Function
 
     ''' <summary>
