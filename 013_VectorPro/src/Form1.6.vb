@@ -312,9 +312,14 @@ Err_Handler:
             End Try
 
 
-            ' Make the Bitmap.
-            result = New Bitmap(original)
-            original.Close()
+            ' Make the Bitmap, a copy that no longer needs the stream.
+            Try
+                Using loaded As New Bitmap(original)
+                    result = New Bitmap(loaded)
+                End Using
+            Finally
+                original.Close()
+            End Try
 
             Return result
 
