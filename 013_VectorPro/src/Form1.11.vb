@@ -311,6 +311,7 @@ Partial Public Class Form1
             grdShot.SaveExcel(Application.StartupPath & "\shot.xls", "Sheet1", FileFlags.IncludeFixedCells)
             Help.ShowHelp(Me, Application.StartupPath & "\shot.xls")
         Catch ex As Exception
+            MsgBox("Error SaveExcel: " & ex.Message)
         End Try
     End Sub
     '*********************************** tExcel Click end
@@ -460,7 +461,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub picNavSm_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picNavSm.MouseMove
-        If e.X < picNav.Width / 2 Then
+        If e.X < picNavSm.Width / 2 Then
             picNavSm.Image = ImageNavSm.Images(2)
             ' Tag records which half was hovered. picNavSm_Click reads it to pick the direction.
             picNavSm.Tag = "Left"

@@ -112,6 +112,7 @@ Partial Public Class Form1
                         lStatus.SendToBack()
                     End If
                     If IsNothing(picBall.Image) = False Then
+                        picBall.Image.Dispose()
                         picBall.Image = Nothing
                     End If
                     picBall.Image = GetPicImage(vpProcessPath & "\vpComp.bmp")
@@ -296,6 +297,10 @@ Partial Public Class Form1
                     ' and the overlay image is loaded.
                     Call Threading.Thread.Sleep(1000)
                     CopyVpProcessFiles(weHave) ' handle wiz video file copy also
+                    If IsNothing(picBall.Image) = False Then
+                        picBall.Image.Dispose()
+                        picBall.Image = Nothing
+                    End If
                     picBall.Image = GetPicImage(vpProcessPath & "\vpCompOverlay.bmp")
                     If currVisual = 1 Then
                         lStatus.SendToBack()

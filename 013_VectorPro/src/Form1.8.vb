@@ -246,17 +246,17 @@ Partial Public Class Form1
         Dim degreesToRotate As Integer
 
         Select Case saNbr
-            ' Side angle is clamped at 30 degrees either way, which stops the gauge at 221 or 53.
+            ' Side angle is clamped at 30 degrees either way, which stops the gauge at 227 or 47.
             Case Is <= -30
-                degreesToRotate = 221
+                degreesToRotate = 227
             Case Is >= 30
-                degreesToRotate = 53
-            Case 0 To 29.9
+                degreesToRotate = 47
+            Case 0 To 30
                 ' Three gauge degrees per degree of side angle, counting down from 137 at zero: 10
                 ' gives 137 - 30 = 107, and 29.9 gives 47.3, stored as 47 because assigning to
                 ' Integer rounds.
                 degreesToRotate = 137 - saNbr * 15 / 5
-            Case -29.9 To 0
+            Case -30 To 0
                 ' Mirror of the positive range, counting up from 137: -10 gives 167, and -29.9
                 ' gives 226.7, stored as 227.
                 degreesToRotate = Math.Abs(saNbr * 15 / 5) + 137
@@ -391,9 +391,12 @@ Partial Public Class Form1
         ' recID identifies the database record. The grid row and the files are removed only after
         ' this delete has run.
         Command.Parameters.AddWithValue("@id", sShotData(shot).recID)
-        Command.Connection.Open()
-        RowsAffected = Command.ExecuteNonQuery
-        cnn4.Close()
+        Try
+            Command.Connection.Open()
+            RowsAffected = Command.ExecuteNonQuery
+        Finally
+            cnn4.Close()
+        End Try
 
 
         'Delete the row from the flexgrid

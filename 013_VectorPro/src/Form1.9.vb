@@ -23,7 +23,7 @@ Partial Public Class Form1
           ByVal TotalDistance As String, ByVal TotalOffLine As String, ByRef AnnotationVideoName As String, ByRef AnnotationFlagName As String, ByVal EffectiveLaunch As String, _
           ByVal Roll As String, ByVal DescendingAngle As String, Optional ByVal UpdateFlag As Boolean = False)
 
-
+        Dim cn As System.Data.OleDb.OleDbConnection = Nothing
         Try
 
             Dim BallFileName As String
@@ -44,7 +44,7 @@ Partial Public Class Form1
             End If
 
 
-            Dim cn As System.Data.OleDb.OleDbConnection = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & _
+            cn = New OleDb.OleDbConnection("Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & _
                                                                                      Application.StartupPath & "\v.mdb; " & _
                                                                                     "Persist Security Info=False; Password=YOUR_DB_PASSWORD;User ID=Admin;" & _
                                                                                     " Jet OLEDB:System Database=" & Application.StartupPath & "\System.mdw;" & _
@@ -147,18 +147,19 @@ Partial Public Class Form1
                 recCnt = cmd.ExecuteNonQuery()
                 cn.Close()
 
-                ' The names are rebuilt from today's date and the existing ID, but the file
-                ' columns in the database are not updated in this branch.
-                BallFileName = Trim(Format(Now, "yyMMdd_" & sShotData(Val(ShotNbr)).recID.ToString)) & ".avi"
-                BallImageName = Trim(Format(Now, "yyMMdd_" & sShotData(Val(ShotNbr)).recID.ToString)) & ".bmp" 'extension changed 10/1/2015
+                ' The names are those the shot's files were stored under, which the file columns
+                ' in the database already hold.
+                BallFileName = Mid(sShotData(Val(ShotNbr)).videoFile, InStrRev(sShotData(Val(ShotNbr)).videoFile, "\") + 1)
+                BallImageName = Mid(sShotData(Val(ShotNbr)).BallFile, InStrRev(sShotData(Val(ShotNbr)).BallFile, "\") + 1)
                 VideoFileName = BallFileName
-                AnnotationVideoName = Trim(Format(Now, "yyMMdd_" & sShotData(Val(ShotNbr)).recID.ToString)) & "V.ann"
-                AnnotationFlagName = Trim(Format(Now, "yyMMdd_" & sShotData(Val(ShotNbr)).recID.ToString)) & "F.ann"
+                AnnotationVideoName = sShotData(Val(ShotNbr)).AnnotationVideoFile
+                AnnotationFlagName = sShotData(Val(ShotNbr)).AnnotationFlagFile
 
                 Return
             End If
 
         Catch ex As Exception
+            If cn IsNot Nothing Then cn.Close()
             MsgBox("Data Update " & vbCrLf & ex.Message & vbCrLf & ex.StackTrace)
         End Try
     End Sub
@@ -538,6 +539,7 @@ Partial Public Class Form1
 
             If oldsw <> sShotData(shtcnt).Item Then
                 newsw = 1
+                oldsw = sShotData(shtcnt).Item
             End If
 
             If shtcnt = CurrentShortNbr - 1 Or CurrentShortNbr = 1 Then
