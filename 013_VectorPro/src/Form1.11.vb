@@ -311,6 +311,7 @@ Partial Public Class Form1
             grdShot.SaveExcel(Application.StartupPath & "\shot.xls", "Sheet1", FileFlags.IncludeFixedCells)
             Help.ShowHelp(Me, Application.StartupPath & "\shot.xls")
         Catch ex As Exception
+            MsgBox("Error SaveExcel: " & ex.Message)
         End Try
     End Sub
     '*********************************** tExcel Click end
@@ -360,15 +361,15 @@ Partial Public Class Form1
 
 
     Private Sub Player1_VideoTrackingSelectionChanged(ByVal SelStart As Long, ByVal SelEnd As Long) Handles Player1.VideoTrackingSelectionChanged
-        trkPosition.Value = SelStart
         Dim i As Long
-        ' The track bar spans only the length of the selection, starting at 0. A selection that
-        ' ends before it starts gives a range of 0 to 0.
+        ' The track bar spans the selection, from its start, as the player's positions do. A
+        ' selection that ends before it starts gives a range of its start alone.
         i = SelEnd - SelStart
         If i < 0 Then
             i = 0
         End If
-        trkPosition.SetRange(0, Int(i))
+        trkPosition.SetRange(SelStart, SelStart + Int(i))
+        trkPosition.Value = SelStart
     End Sub
 
     Private Sub trkPosition_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles trkPosition.Scroll
@@ -460,7 +461,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub picNavSm_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles picNavSm.MouseMove
-        If e.X < picNav.Width / 2 Then
+        If e.X < picNavSm.Width / 2 Then
             picNavSm.Image = ImageNavSm.Images(2)
             ' Tag records which half was hovered. picNavSm_Click reads it to pick the direction.
             picNavSm.Tag = "Left"

@@ -182,8 +182,8 @@ Err_Handler:
     End Function
 
     Private Function getFileName() As String
-        ' The name is made of year, month, day and seconds only, with no hours or minutes.
-        getFileName = Trim(Format(Now, "yyMMddss")) & ".avi"
+        ' The name is made of year, month, day, hours, minutes and seconds.
+        getFileName = Trim(Format(Now, "yyMMddHHmmss")) & ".avi"
     End Function
 
     ''' <summary>
@@ -193,12 +193,12 @@ Err_Handler:
         Dim tmpYardsText As String = ""
         Dim tmpMPHText As String = ""
 
-        ' In ja-JP the defaults are the Japanese unit texts. In every other culture they are the
-        ' codes "Yards" and "MPH".
+        ' In every culture the defaults are the codes "Yards" and "MPH", which the unit selects
+        ' match; in ja-JP lSpeed then shows the code's Japanese text.
         Select Case Globalization.CultureInfo.CurrentUICulture.Name
             Case "ja-JP"
-                tmpYardsText = My.Resources.JapaneseRes.yards
-                tmpMPHText = My.Resources.JapaneseRes.MPH
+                tmpYardsText = "Yards"
+                tmpMPHText = "MPH"
             Case Else
                 tmpYardsText = "Yards"
                 tmpMPHText = "MPH"
@@ -312,9 +312,14 @@ Err_Handler:
             End Try
 
 
-            ' Make the Bitmap.
-            result = New Bitmap(original)
-            original.Close()
+            ' Make the Bitmap, a copy that no longer needs the stream.
+            Try
+                Using loaded As New Bitmap(original)
+                    result = New Bitmap(loaded)
+                End Using
+            Finally
+                original.Close()
+            End Try
 
             Return result
 
