@@ -238,8 +238,9 @@ Public Class MediaTests
             Next
             ' The analysis report's what-if table.
             Assert.Contains(anal, texts(1))
-            ' The score card's longest and average carry; the summary's club average, no single shot.
-            Assert.Contains("Long" & vbLf & "Average" & vbLf & "Carry" & vbLf & "0.0" & vbLf & Format(carries.Max(), "0.0") & vbLf & Format(carries.Average(), "0.0"), texts(2))
+            ' The score card's best (no shot has a score: the first), longest and average carry; the
+            ' summary's club average, no single shot.
+            Assert.Contains("Long" & vbLf & "Average" & vbLf & "Carry" & vbLf & Format(carries(0), "0.0") & vbLf & Format(carries.Max(), "0.0") & vbLf & Format(carries.Average(), "0.0"), texts(2))
             Assert.Contains(Format(carries.Average(), "0.0"), texts(3))
             Assert.DoesNotContain(Format(carries(0), "0.0"), texts(3))
         Finally
