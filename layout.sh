@@ -5,7 +5,7 @@
 # Usage: layout.sh [built folder]   (default: the main program's build output)
 set -e
 cd "$(dirname "$0")"
-src=${1:-013_VectorPro/src/bin/Debug/net48}
+src=${1:-VectorPro/bin/Debug/net48}
 dest=/Bratetec/VectorPro
 # The engine is not part of the layout (README: the camera engine): one left by a run goes.
 rm -rf "$dest" /Bratetec/vpProcess

@@ -1,5 +1,5 @@
 ' Stand-in for ADO (the ADODB COM library, which Linux lacks): the Connection and Recordset members
-' that 008_dbUpgrade calls. Compiled into 008 beside stubs/OleDb, on whose connection it runs, so
+' that dbUpgrade calls. Compiled into dbUpgrade beside stubs/OleDb, on whose connection it runs, so
 ' it opens the same SQLite file the same way. A Recordset holds its rows from Open on; Update
 ' writes the fields that were set back to the row, found by its rowid.
 Namespace Global.ADODB

@@ -1,6 +1,6 @@
 -- The database's tables (v.mdb is an SQLite file here; see stubs/OleDb). Text compares without
 -- regard to case, as in Jet; IDs are autonumbers that are never reused. lkuItem's column order
--- counts: 008_dbUpgrade sorts its copies by column number.
+-- counts: dbUpgrade sorts its copies by column number.
 CREATE TABLE tCustomer (ID INTEGER PRIMARY KEY AUTOINCREMENT, Name TEXT COLLATE NOCASE,
   Address TEXT COLLATE NOCASE, City TEXT COLLATE NOCASE, StateProvince TEXT COLLATE NOCASE,
   Zip TEXT COLLATE NOCASE, Phone TEXT COLLATE NOCASE, Email TEXT COLLATE NOCASE, Hand TEXT COLLATE NOCASE);
