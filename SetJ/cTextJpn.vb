@@ -53,8 +53,8 @@ ByVal lParam As Integer) As Integer
     ''' trailing colon, so "Exit" or "Rate" would not match. Captions with no case are left
     ''' unchanged.
     ''' </summary>
-    Private Sub SetJpn(ByVal hWnd As Integer, ByVal StrConv As String)
-        Select Case StrConv
+    Private Sub SetJpn(ByVal hWnd As Integer, ByVal sCaption As String)
+        Select Case sCaption
             Case "Cal OK"
                 SetWindowTextWjpn(hWnd, My.Resources.JPNvpProcess.Cal_OK)
             Case "Composite"
