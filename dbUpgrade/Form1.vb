@@ -520,8 +520,7 @@ Public Class Form1
             club = dbReader(1)
             ' ItemSeqNbr comes back ByRef: an existing item's number, so a new club joins that
             ' item's group, or 1000000 when the item is new.
-            Dim tmpbool As Boolean = ItemAlreadyThere(item, club, ItemSeqNbr, cnn2)
-            If tmpbool = False Then
+            If ItemAlreadyThere(item, club, ItemSeqNbr, cnn2) = False Then
                 dbCmd2 = New System.Data.OleDb.OleDbCommand("INSERT INTO lkuItem (Item, club, ItemSeqNbr) Values(?, ?, ?);", cnn2)
                 dbCmd2.Parameters.AddWithValue("?", item)
                 dbCmd2.Parameters.AddWithValue("?", club)
