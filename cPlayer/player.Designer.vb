@@ -69,7 +69,7 @@ Partial Class player
         Me._viewer.RightAlignImage = False
         Me._viewer.ScaleFactor = 1.0!
         Me._viewer.Size = New System.Drawing.Size(341, 396)
-        Me._viewer.SizeMode = CType(1, LeadTools.WinForms.RasterViewerSizeMode)
+        Me._viewer.SizeMode = LeadTools.WinForms.RasterViewerSizeMode.Fit
         Me._viewer.TabIndex = 55
         Me._viewer.Text = "rasterImageViewer1"
         '

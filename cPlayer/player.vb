@@ -48,7 +48,7 @@ Public Class player
             If aObj.Id = -4 _
                 OrElse aObj.Id = -2 Then
 
-                aPen = New AnnPen(Color.Yellow, New AnnLength(3, CType(6, AnnUnit)))
+                aPen = New AnnPen(Color.Yellow, New AnnLength(3, AnnUnit.Pixel))
                 aObj.Object.Pen = aPen
             End If
 
@@ -148,7 +148,7 @@ Public Class player
         annPicture.TransparentMode = AnnPictureTransparentMode.None
         annPicture.TransparentColor = Color.Black
         annStamp.Picture = annPicture
-        DirectCast(annStamp, AnnRectangleObject).Bounds = New AnnRectangle(0, 0, 50, 50, CType(6, AnnUnit))
+        DirectCast(annStamp, AnnRectangleObject).Bounds = New AnnRectangle(0, 0, 50, 50, AnnUnit.Pixel)
         automation.Container.Objects.Add(annStamp)
         _viewer.Refresh()
 
@@ -375,10 +375,10 @@ Public Class player
                 'if user choose file to save
                 If fileDlg.ShowDialog() = DialogResult.OK Then
                     'save file
-                    objAnnCodecs.Save(fileDlg.FileName, automation.Container, CType(1, AnnCodecsFormat), 1, CType(1, AnnCodecsSavePageMode))
+                    objAnnCodecs.Save(fileDlg.FileName, automation.Container, AnnCodecsFormat.Text, 1, AnnCodecsSavePageMode.Overwrite)
                 End If
             Else
-                objAnnCodecs.Save(fileName, automation.Container, CType(1, AnnCodecsFormat), 1, CType(1, AnnCodecsSavePageMode))
+                objAnnCodecs.Save(fileName, automation.Container, AnnCodecsFormat.Text, 1, AnnCodecsSavePageMode.Overwrite)
             End If
 
         Catch ex As Exception
