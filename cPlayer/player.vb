@@ -148,7 +148,7 @@ Public Class player
         annPicture.TransparentMode = AnnPictureTransparentMode.None
         annPicture.TransparentColor = Color.Black
         annStamp.Picture = annPicture
-        DirectCast(annStamp, AnnRectangleObject).Bounds = New AnnRectangle(0, 0, 50, 50, AnnUnit.Pixel)
+        annStamp.Bounds = New AnnRectangle(0, 0, 50, 50, AnnUnit.Pixel)
         automation.Container.Objects.Add(annStamp)
         _viewer.Refresh()
 
