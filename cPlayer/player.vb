@@ -67,17 +67,17 @@ Public Class player
 
     Private Sub add_callback()
         Dim count As Long = 0
-        Dim count_count As Integer = 0
+        Dim index As Integer = 0
         Try
             count = Me.Player1.VideoProcessors.Count
 
-            For count_count = 0 To (count - 1) - 1
-                If "LEAD Video Callback Filter" = Me.Player1.VideoProcessors.Item(count_count).FriendlyName Then
+            For index = 0 To (count - 1) - 1
+                If "LEAD Video Callback Filter" = Me.Player1.VideoProcessors.Item(index).FriendlyName Then
                     Exit For
                 End If
             Next
 
-            Me.Player1.SelectedVideoProcessors.Add(Me.Player1.VideoProcessors.Item(count_count), -1)
+            Me.Player1.SelectedVideoProcessors.Add(Me.Player1.VideoProcessors.Item(index), -1)
 
             ' This sub-object is used as ILMVCallback. Setting ReceiveProcObj directs the callback
             ' to lmvMyCallBkPlay.
@@ -94,18 +94,18 @@ Public Class player
 
     Private Sub add_deinterlace()
         Dim count As Long = 0
-        Dim count_count As Integer = 0
+        Dim index As Integer = 0
         Try
 
             count = Me.Player1.VideoProcessors.Count
 
-            For count_count = 0 To (count - 1) - 1
-                If "LEAD Video Deinterlace Filter" = Me.Player1.VideoProcessors.Item(count_count).FriendlyName Then
+            For index = 0 To (count - 1) - 1
+                If "LEAD Video Deinterlace Filter" = Me.Player1.VideoProcessors.Item(index).FriendlyName Then
                     Exit For
                 End If
             Next
 
-            Me.Player1.SelectedVideoProcessors.Add(Me.Player1.VideoProcessors.Item(count_count), -1)
+            Me.Player1.SelectedVideoProcessors.Add(Me.Player1.VideoProcessors.Item(index), -1)
 
             LMVDeinterlace = Me.Player1.GetSubObject(512)
             LMVDeinterlace.Enabled = True
