@@ -204,7 +204,7 @@ Public Class frmDeviceSettings
 
         Me.Cursor = Cursors.WaitCursor
         ' Any error jumps to the label below, which restores the cursor and shows the error.
-        On Error GoTo err_Renamed
+        On Error GoTo ErrorHandler
         ' If a saved device.xml exists, the main form stops live video and resets its device file
         ' before the device changes here.
         If Len(Dir(Application.StartupPath & "\device.xml")) > 0 Then
@@ -237,7 +237,7 @@ Public Class frmDeviceSettings
 
         Me.Cursor = Cursors.Default
         Exit Sub
-err_Renamed:
+ErrorHandler:
         Me.Cursor = Cursors.Default
         MsgBox("Device cboDevice SelectIndexChanged Error: " & Err.Description)
 
