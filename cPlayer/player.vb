@@ -48,7 +48,7 @@ Public Class player
             If aObj.Id = -4 _
                 OrElse aObj.Id = -2 Then
 
-                aPen = New AnnPen(Color.Yellow, New AnnLength(3, CType(6, AnnUnit)))
+                aPen = New AnnPen(Color.Yellow, New AnnLength(3, AnnUnit.Pixel))
                 aObj.Object.Pen = aPen
             End If
 
@@ -67,17 +67,17 @@ Public Class player
 
     Private Sub add_callback()
         Dim count As Long = 0
-        Dim count_count As Integer = 0
+        Dim index As Integer = 0
         Try
             count = Me.Player1.VideoProcessors.Count
 
-            For count_count = 0 To (count - 1) - 1
-                If "LEAD Video Callback Filter" = Me.Player1.VideoProcessors.Item(count_count).FriendlyName Then
+            For index = 0 To (count - 1) - 1
+                If "LEAD Video Callback Filter" = Me.Player1.VideoProcessors.Item(index).FriendlyName Then
                     Exit For
                 End If
             Next
 
-            Me.Player1.SelectedVideoProcessors.Add(Me.Player1.VideoProcessors.Item(count_count), -1)
+            Me.Player1.SelectedVideoProcessors.Add(Me.Player1.VideoProcessors.Item(index), -1)
 
             ' This sub-object is used as ILMVCallback. Setting ReceiveProcObj directs the callback
             ' to lmvMyCallBkPlay.
@@ -94,18 +94,18 @@ Public Class player
 
     Private Sub add_deinterlace()
         Dim count As Long = 0
-        Dim count_count As Integer = 0
+        Dim index As Integer = 0
         Try
 
             count = Me.Player1.VideoProcessors.Count
 
-            For count_count = 0 To (count - 1) - 1
-                If "LEAD Video Deinterlace Filter" = Me.Player1.VideoProcessors.Item(count_count).FriendlyName Then
+            For index = 0 To (count - 1) - 1
+                If "LEAD Video Deinterlace Filter" = Me.Player1.VideoProcessors.Item(index).FriendlyName Then
                     Exit For
                 End If
             Next
 
-            Me.Player1.SelectedVideoProcessors.Add(Me.Player1.VideoProcessors.Item(count_count), -1)
+            Me.Player1.SelectedVideoProcessors.Add(Me.Player1.VideoProcessors.Item(index), -1)
 
             LMVDeinterlace = Me.Player1.GetSubObject(512)
             LMVDeinterlace.Enabled = True
@@ -148,7 +148,7 @@ Public Class player
         annPicture.TransparentMode = AnnPictureTransparentMode.None
         annPicture.TransparentColor = Color.Black
         annStamp.Picture = annPicture
-        DirectCast(annStamp, AnnRectangleObject).Bounds = New AnnRectangle(0, 0, 50, 50, CType(6, AnnUnit))
+        annStamp.Bounds = New AnnRectangle(0, 0, 50, 50, AnnUnit.Pixel)
         automation.Container.Objects.Add(annStamp)
         _viewer.Refresh()
 
@@ -375,10 +375,10 @@ Public Class player
                 'if user choose file to save
                 If fileDlg.ShowDialog() = DialogResult.OK Then
                     'save file
-                    objAnnCodecs.Save(fileDlg.FileName, automation.Container, CType(1, AnnCodecsFormat), 1, CType(1, AnnCodecsSavePageMode))
+                    objAnnCodecs.Save(fileDlg.FileName, automation.Container, AnnCodecsFormat.Text, 1, AnnCodecsSavePageMode.Overwrite)
                 End If
             Else
-                objAnnCodecs.Save(fileName, automation.Container, CType(1, AnnCodecsFormat), 1, CType(1, AnnCodecsSavePageMode))
+                objAnnCodecs.Save(fileName, automation.Container, AnnCodecsFormat.Text, 1, AnnCodecsSavePageMode.Overwrite)
             End If
 
         Catch ex As Exception
