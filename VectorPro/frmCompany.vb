@@ -68,7 +68,7 @@ fail:
         chkStr = txt.Replace("'", "''")
     End Function
 
-    Private Sub frmUser_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmCompany_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Dim CurrentDB As OleDb.OleDbConnection
         Dim cmd As OleDb.OleDbCommand
 
