@@ -247,25 +247,25 @@ Public Class frmUser
     Try
       Dim SkillName As String = ""
       Dim ItemName As String = ""
-      Dim strGender As String
+      Dim strHand As String
       If radRightHanded.Checked Then
         Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
-          Case "ja-JP" : strGender = My.Resources.JapaneseRes.RightHanded
+          Case "ja-JP" : strHand = My.Resources.JapaneseRes.RightHanded
           Case Else
-            strGender = "Right-handed"
+            strHand = "Right-handed"
         End Select
       Else
         Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
-          Case "ja-JP" : strGender = My.Resources.JapaneseRes.LeftHanded
+          Case "ja-JP" : strHand = My.Resources.JapaneseRes.LeftHanded
           Case Else
-            strGender = "Left-handed"
+            strHand = "Left-handed"
         End Select
       End If
 
       Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
-        Case "ja-JP" : fMain.lCustName.Text = My.Resources.JapaneseRes.Student & ": " & txtName.Text & "  (" & strGender & ")"
+        Case "ja-JP" : fMain.lCustName.Text = My.Resources.JapaneseRes.Student & ": " & txtName.Text & "  (" & strHand & ")"
         Case Else
-          fMain.lCustName.Text = "Student: " & txtName.Text & "  (" & strGender & ")"
+          fMain.lCustName.Text = "Student: " & txtName.Text & "  (" & strHand & ")"
       End Select
 
       fMain.uName = txtName.Text
@@ -826,7 +826,7 @@ Public Class frmUser
     Dim rowsAffected As Integer
     Dim bEdited As Boolean = False
     Dim Hand As String
-    Dim strGender As String
+    Dim strHand As String
     Dim strsql26 As String
     C26Save = New OleDb.OleDbConnection( _
                         "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & _
@@ -836,18 +836,18 @@ Public Class frmUser
                         System.Windows.Forms.Application.StartupPath & _
                         "\System.mdw; Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
 
-    ' Hand is always stored in English; strGender is only the displayed text and may be Japanese.
+    ' Hand is always stored in English; strHand is only the displayed text and may be Japanese.
     If radRightHanded.Checked = True Then
       Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
-        Case "ja-JP" : strGender = My.Resources.JapaneseRes.RightHanded : Hand = "Right-handed"
+        Case "ja-JP" : strHand = My.Resources.JapaneseRes.RightHanded : Hand = "Right-handed"
         Case Else
-          strGender = "Right-handed" : Hand = "Right-handed"
+          strHand = "Right-handed" : Hand = "Right-handed"
       End Select
     Else
       Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
-        Case "ja-JP" : strGender = My.Resources.JapaneseRes.LeftHanded : Hand = "Left-handed"
+        Case "ja-JP" : strHand = My.Resources.JapaneseRes.LeftHanded : Hand = "Left-handed"
         Case Else
-          strGender = "Left-handed" : Hand = "Left-handed"
+          strHand = "Left-handed" : Hand = "Left-handed"
       End Select
     End If
 
@@ -931,10 +931,10 @@ Public Class frmUser
 
       Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
         Case "ja-JP"
-          fMain.lCustName.Text = My.Resources.JapaneseRes.lCustName2 & txtName.Text & "  (" & strGender & ")"
+          fMain.lCustName.Text = My.Resources.JapaneseRes.lCustName2 & txtName.Text & "  (" & strHand & ")"
           fMain.litem.Text = My.Resources.JapaneseRes.lItem1
         Case Else
-          fMain.lCustName.Text = "Student: " & txtName.Text & "  (" & strGender & ")"
+          fMain.lCustName.Text = "Student: " & txtName.Text & "  (" & strHand & ")"
           fMain.litem.Text = "Select Item ... "
       End Select
 
