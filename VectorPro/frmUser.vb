@@ -775,8 +775,7 @@ Public Class frmUser
       ans = MsgBox("Delete Item: " & objNode.Text, MsgBoxStyle.YesNo, "Delete Item")
     End If
 
-    ' 6 is the Yes result of a YesNo box, and 7 is No.
-    If ans = 6 Then treeItem.Nodes.Remove(objNode)
+    If ans = MsgBoxResult.Yes Then treeItem.Nodes.Remove(objNode)
 
   End Sub
   Private Sub treeItem_AfterLabelEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles treeItem.AfterLabelEdit
@@ -791,8 +790,7 @@ Public Class frmUser
   End Sub
   Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
 
-    ' Starts at 7 (No) until the user answers.
-    Dim ans As Integer = 7
+    Dim ans As Integer = MsgBoxResult.No
     CboItemChangedFlag = True
 
     Dim objNode As System.Windows.Forms.TreeNode
@@ -801,7 +799,7 @@ Public Class frmUser
 
     ans = MsgBox("Delete Category: " & objNode.Text, MsgBoxStyle.YesNo, "Delete Category")
 
-    If ans = 6 Then TreeSkill.Nodes.Remove(objNode)
+    If ans = MsgBoxResult.Yes Then TreeSkill.Nodes.Remove(objNode)
   End Sub
 
   Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
