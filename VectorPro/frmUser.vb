@@ -693,7 +693,6 @@ Public Class frmUser
     Dim objNodeListCollection As TreeNodeCollection
     Dim objNodeCount As Integer
     Dim objNodeText As String
-    Dim Item As String
     Dim rowsAffected As Integer
     Dim strSql As String
 
@@ -717,7 +716,6 @@ Public Class frmUser
     ' equals Nodes.Count.
     itemCnt = TreeSkill.GetNodeCount(True)
     For rootNode = 0 To itemCnt - 1
-      Item = TreeSkill.Nodes.Item(rootNode).Text
       strSql = "INSERT INTO lkuSkill (Skill) values ('" & TreeSkill.Nodes.Item(rootNode).Text.Replace("'", "''") & "')"
       Comm2 = New OleDb.OleDbCommand(strSql, C2)
       rowsAffected = Comm2.ExecuteNonQuery()
