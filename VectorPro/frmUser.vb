@@ -684,7 +684,7 @@ Public Class frmUser
 
   Private Sub SaveTree()
 
-    Dim Skill As String
+    Dim Category As String
     Dim itemCnt As Integer
     Dim rootNode As Integer
     Dim childIdx As Integer
@@ -724,7 +724,7 @@ Public Class frmUser
     'save tree view
     itemCnt = treeItem.GetNodeCount(False)
     For rootNode = 0 To itemCnt - 1
-      Skill = treeItem.Nodes.Item(rootNode).Text
+      Category = treeItem.Nodes.Item(rootNode).Text
 
       objNodeListCollection = treeItem.Nodes.Item(rootNode).Nodes
       objNodeCount = objNodeListCollection.Count
@@ -733,13 +733,13 @@ Public Class frmUser
       If objNodeCount > 0 Then
         For childIdx = 0 To objNodeCount - 1
           objNodeText = objNodeListCollection.Item(childIdx).Text
-          strSql = "INSERT INTO lkuItem (Item, Club) values ('" & Skill.Replace("'", "''") & "','" & objNodeText.Replace("'", "''") & "')"
+          strSql = "INSERT INTO lkuItem (Item, Club) values ('" & Category.Replace("'", "''") & "','" & objNodeText.Replace("'", "''") & "')"
           Comm2 = New OleDb.OleDbCommand(strSql, C2)
           rowsAffected = Comm2.ExecuteNonQuery()
         Next
       Else
         objNodeText = ""
-        strSql = "INSERT INTO lkuItem (Item) values ('" & Skill.Replace("'", "''") & "')"
+        strSql = "INSERT INTO lkuItem (Item) values ('" & Category.Replace("'", "''") & "')"
         Comm2 = New OleDb.OleDbCommand(strSql, C2)
         rowsAffected = Comm2.ExecuteNonQuery()
       End If
