@@ -458,7 +458,7 @@ Public Class frmUser
     Dim comm24 As OleDb.OleDbCommand
     Dim ShotRec As System.Data.OleDb.OleDbDataReader
     Dim strsql26, strVideoPath As String
-    Dim VideoFile As String
+    Dim PreviewFile As String
 
     comm24 = New OleDb.OleDbCommand("SELECT * FROM tshotdata" & _
       " WHERE SessionName = '" & cmbSession.Text.Replace("'", "''") & "' AND fk_tCustomer = " & fMain.uNameID & " order by Shot_Nbr", C26Del)
@@ -474,7 +474,7 @@ Public Class frmUser
 
         ' The preview image name is BallFile up to its first dot plus "pv.bmp", e.g. "shot7.bmp"
         ' gives "shot7pv.bmp".
-        VideoFile = Mid(ShotRec("BallFile"), 1, InStr(ShotRec("BallFile"), ".") - 1) & "pv.bmp"
+        PreviewFile = Mid(ShotRec("BallFile"), 1, InStr(ShotRec("BallFile"), ".") - 1) & "pv.bmp"
 
         If Len(Dir(strVideoPath & "\" & ShotRec("videofile"))) > 0 Then
           Kill(strVideoPath & "\" & ShotRec("videofile"))
@@ -484,8 +484,8 @@ Public Class frmUser
           Kill(strVideoPath & "\" & ShotRec("BallFile"))
         End If
 
-        If Len(Dir(strVideoPath & "\" & VideoFile)) > 0 Then
-          Kill(strVideoPath & "\" & VideoFile)
+        If Len(Dir(strVideoPath & "\" & PreviewFile)) > 0 Then
+          Kill(strVideoPath & "\" & PreviewFile)
         End If
         If Len(Dir(strVideoPath & "\" & ShotRec("AnnotationFlagFile"))) > 0 Then
           Kill(strVideoPath & "\" & ShotRec("AnnotationFlagFile"))
