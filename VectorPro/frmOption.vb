@@ -416,7 +416,7 @@ Public Class frmOption
                 ' The engine re-reads the ini before the action call, so the action sees the new
                 ' value.
                 fMain.vd.Engine_ReadInI()
-                fMain.vd.VectorProAction(4097, 0, 0, "")
+                fMain.vd.VectorProAction(vpCmd.VP_CMD_EXIT, 0, 0, "")
 
             End If
 
