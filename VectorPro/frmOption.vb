@@ -8,7 +8,7 @@ Imports VectorData.vData
 Public Class frmOption
 
     Dim fMain As Form1
-    Dim st As New cFileIni
+    Dim INI As New cFileIni
     Dim vectorINI As String = System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) & "\Bratetec\vpProcess\vpProcess.ini"
     Dim vectorProINI As String = Application.StartupPath & "\VectorPro.ini"
     ''' <summary>
@@ -24,7 +24,7 @@ Public Class frmOption
         ' then counts as a language change when OK is pressed.
         tmpLanguage = fMain.CurrLanguage
         GetIniInfo()
-        Dim tmp As String = st.GetIniKeyValue(vectorProINI, "StartUp", "Intro", "")
+        Dim tmp As String = INI.GetIniKeyValue(vectorProINI, "StartUp", "Intro", "")
         Select Case tmp
             Case "True"
                 chkIntro.Checked = True
@@ -34,7 +34,7 @@ Public Class frmOption
                 chkIntro.Checked = True
         End Select
 
-        tmp = st.GetIniKeyValue(vectorProINI, "StartUp", "ShowWizardMsg", "")
+        tmp = INI.GetIniKeyValue(vectorProINI, "StartUp", "ShowWizardMsg", "")
         Select Case tmp
             Case "True"
                 chkShowWizardMsg.Checked = True
@@ -47,7 +47,7 @@ Public Class frmOption
         ' The key is inverted relative to the checkbox: "1" means unchecked and "0" means checked.
         ' When the key is missing or holds any other value, "1" is written and the engine re-reads
         ' its ini.
-        tmp = st.GetIniKeyValue(vectorINI, "Setup", "StaticCalibrationBotImage", "")
+        tmp = INI.GetIniKeyValue(vectorINI, "Setup", "StaticCalibrationBotImage", "")
         Select Case tmp
             Case "1"
                 chkDisableTarget.Checked = False
@@ -55,7 +55,7 @@ Public Class frmOption
                 chkDisableTarget.Checked = True
             Case Else
                 chkDisableTarget.Checked = False
-                st.WriteIniKeyValue(vectorINI, "Setup", "StaticCalibrationBotImage", "1")
+                INI.WriteIniKeyValue(vectorINI, "Setup", "StaticCalibrationBotImage", "1")
                 fMain.vd.Engine_ReadInI()
         End Select
 
@@ -74,7 +74,7 @@ Public Class frmOption
     Private Sub GetIniInfo()
 
         If fMain.Default_Hand = "Left-handed" Then radLeft.Checked = True Else radRight.Checked = True
-        grpScore.Tag = st.GetIniKeyValue(vectorProINI, "Setup", "PerformanceIndex", "")
+        grpScore.Tag = INI.GetIniKeyValue(vectorProINI, "Setup", "PerformanceIndex", "")
 
         Select Case grpScore.Tag
             Case "None"
@@ -90,7 +90,7 @@ Public Class frmOption
 
         ' When the stored text is unknown, Yards may already be checked from the designer, so no
         ' CheckedChanged fires. The Tag is therefore set explicitly, and OK saves a known value.
-        grpUnits.Tag = st.GetIniKeyValue(vectorProINI, "Setup", "DistanceDisplay", "")
+        grpUnits.Tag = INI.GetIniKeyValue(vectorProINI, "Setup", "DistanceDisplay", "")
 
         Select Case grpUnits.Tag
             Case "Yards"
@@ -105,7 +105,7 @@ Public Class frmOption
         End Select
 
         ' Same rule as distance: unknown text falls back to MPH, and the Tag is set explicitly.
-        panSpeed.Tag = st.GetIniKeyValue(vectorProINI, "Setup", "SpeedDisplay", "")
+        panSpeed.Tag = INI.GetIniKeyValue(vectorProINI, "Setup", "SpeedDisplay", "")
 
 
         Select Case panSpeed.Tag
@@ -122,16 +122,16 @@ Public Class frmOption
                 panSpeed.Tag = "MPH"
         End Select
 
-        Dim tmpUnits As String = st.GetIniKeyValue(vectorProINI, "Weather", "Units", "")
+        Dim tmpUnits As String = INI.GetIniKeyValue(vectorProINI, "Weather", "Units", "")
         ' Any value other than "English", including an empty or missing key, selects Metric. The
         ' stored numbers are shown as they are, because fLoading blocks conversion.
         If tmpUnits = "English" Then radEnglish.Checked = True Else radMetric.Checked = True
-        txtAlt.Text = st.GetIniKeyValue(vectorProINI, "Weather", "Altitude", "")
-        txtTemp.Text = st.GetIniKeyValue(vectorProINI, "Weather", "Temperature", "")
-        txtBar.Text = st.GetIniKeyValue(vectorProINI, "Weather", "Barometer", "")
-        txtHum.Text = st.GetIniKeyValue(vectorProINI, "Weather", "Humidity", "")
-        txtWind.Text = st.GetIniKeyValue(vectorProINI, "Weather", "WindSpeed", "")
-        txtWindir.Text = st.GetIniKeyValue(vectorProINI, "Weather", "WindDir", "")
+        txtAlt.Text = INI.GetIniKeyValue(vectorProINI, "Weather", "Altitude", "")
+        txtTemp.Text = INI.GetIniKeyValue(vectorProINI, "Weather", "Temperature", "")
+        txtBar.Text = INI.GetIniKeyValue(vectorProINI, "Weather", "Barometer", "")
+        txtHum.Text = INI.GetIniKeyValue(vectorProINI, "Weather", "Humidity", "")
+        txtWind.Text = INI.GetIniKeyValue(vectorProINI, "Weather", "WindSpeed", "")
+        txtWindir.Text = INI.GetIniKeyValue(vectorProINI, "Weather", "WindDir", "")
 
         ' Without vpProcess.ini the language list keeps only its designer items, and CurrLanguage
         ' is left unchanged.
@@ -141,13 +141,13 @@ Public Class frmOption
 
         ' Japanese is offered only when certificates.ini exists and its Japanese entry reads
         ' "enabled". In every other case CurrLanguage becomes English.
-        Dim tmpLang As String = st.GetIniKeyValue(vectorINI, "Setup", "Language", "")
+        Dim tmpLang As String = INI.GetIniKeyValue(vectorINI, "Setup", "Language", "")
 
         Dim sti As String = ""
         If Len(tmpLang) > 0 Then
             If LCase(tmpLang) = "japanese" Then
                 If Len(Dir(fMain.vpProcessPath + "\certificates.ini", FileAttribute.Normal)) <> 0 Then
-                    sti = st.GetIniKeyValue(fMain.vpProcessPath + "\certificates.ini", "Languages", "Japanese", "")
+                    sti = INI.GetIniKeyValue(fMain.vpProcessPath + "\certificates.ini", "Languages", "Japanese", "")
                     If LCase(sti) = "enabled" Then
                         cmbLang.Items.Add("Japanese")
                     Else
@@ -158,7 +158,7 @@ Public Class frmOption
                 End If
             Else
                 If Len(Dir(fMain.vpProcessPath + "\certificates.ini", FileAttribute.Normal)) <> 0 Then
-                    sti = st.GetIniKeyValue(fMain.vpProcessPath + "\certificates.ini", "Languages", "Japanese", "")
+                    sti = INI.GetIniKeyValue(fMain.vpProcessPath + "\certificates.ini", "Languages", "Japanese", "")
                     If LCase(sti) = "enabled" Then
                         cmbLang.Items.Add("Japanese")
                     Else
@@ -210,22 +210,22 @@ Public Class frmOption
             End If
         End If
         If radEnglish.Checked = True Then
-            st.WriteIniKeyValue(vectorProINI, "Weather", "Units", "English")
+            INI.WriteIniKeyValue(vectorProINI, "Weather", "Units", "English")
         Else
-            st.WriteIniKeyValue(vectorProINI, "Weather", "Units", "Metric")
+            INI.WriteIniKeyValue(vectorProINI, "Weather", "Units", "Metric")
         End If
 
-        st.WriteIniKeyValue(vectorProINI, "Weather", "Altitude", Trim(txtAlt.Text))
-        st.WriteIniKeyValue(vectorProINI, "Weather", "Humidity", Trim(txtHum.Text))
-        st.WriteIniKeyValue(vectorProINI, "Weather", "Temperature", Trim(txtTemp.Text))
-        st.WriteIniKeyValue(vectorProINI, "Weather", "Barometer", Trim(txtBar.Text))
-        st.WriteIniKeyValue(vectorProINI, "Weather", "WindSpeed", Trim(txtWind.Text))
-        st.WriteIniKeyValue(vectorProINI, "Weather", "WindDir", Trim(txtWindir.Text))
+        INI.WriteIniKeyValue(vectorProINI, "Weather", "Altitude", Trim(txtAlt.Text))
+        INI.WriteIniKeyValue(vectorProINI, "Weather", "Humidity", Trim(txtHum.Text))
+        INI.WriteIniKeyValue(vectorProINI, "Weather", "Temperature", Trim(txtTemp.Text))
+        INI.WriteIniKeyValue(vectorProINI, "Weather", "Barometer", Trim(txtBar.Text))
+        INI.WriteIniKeyValue(vectorProINI, "Weather", "WindSpeed", Trim(txtWind.Text))
+        INI.WriteIniKeyValue(vectorProINI, "Weather", "WindDir", Trim(txtWindir.Text))
         ' Called after all six weather keys have been written.
         fMain.SetWeatherMemory()
-        st.WriteIniKeyValue(vectorProINI, "Setup", "DistanceDisplay", CStr(grpUnits.Tag))
-        st.WriteIniKeyValue(vectorProINI, "Setup", "SpeedDisplay", CStr(panSpeed.Tag))
-        st.WriteIniKeyValue(vectorProINI, "Setup", "PerformanceIndex", CStr(grpScore.Tag))
+        INI.WriteIniKeyValue(vectorProINI, "Setup", "DistanceDisplay", CStr(grpUnits.Tag))
+        INI.WriteIniKeyValue(vectorProINI, "Setup", "SpeedDisplay", CStr(panSpeed.Tag))
+        INI.WriteIniKeyValue(vectorProINI, "Setup", "PerformanceIndex", CStr(grpScore.Tag))
         ' The Tags hold strings, so this compares the new units with the ones in use. A change
         ' resets and reloads the grid, and bReset later repositions it.
         If (grpUnits.Tag <> fMain.distUnit) Or panSpeed.Tag <> fMain.speedUnit Then
@@ -240,7 +240,7 @@ Public Class frmOption
         fMain.lSpeed.Text = CStr(panSpeed.Tag)
 
         ' This path is built from fMain.vpProcessPath, not from vectorINI, which Load reads.
-        st.WriteIniKeyValue(fMain.vpProcessPath + "\vpProcess.ini", "Setup", "Language", cmbLang.Text)
+        INI.WriteIniKeyValue(fMain.vpProcessPath + "\vpProcess.ini", "Setup", "Language", cmbLang.Text)
 
         If tmpLanguage <> fMain.CurrLanguage Then
             If fMain.CurrLanguage = "Japanese" Then
@@ -372,9 +372,9 @@ Public Class frmOption
         If fLoading Then Exit Sub
 
         If chkIntro.Checked Then
-            st.WriteIniKeyValue(Application.StartupPath & "\VectorPro.ini", "StartUp", "Intro", "True")
+            INI.WriteIniKeyValue(Application.StartupPath & "\VectorPro.ini", "StartUp", "Intro", "True")
         Else
-            st.WriteIniKeyValue(Application.StartupPath & "\VectorPro.ini", "StartUp", "Intro", "False")
+            INI.WriteIniKeyValue(Application.StartupPath & "\VectorPro.ini", "StartUp", "Intro", "False")
         End If
     End Sub
 
@@ -393,9 +393,9 @@ Public Class frmOption
         If fLoading Then Exit Sub
 
         If chkShowWizardMsg.Checked Then
-            st.WriteIniKeyValue(Application.StartupPath & "\VectorPro.ini", "StartUp", "ShowWizardMsg", "True")
+            INI.WriteIniKeyValue(Application.StartupPath & "\VectorPro.ini", "StartUp", "ShowWizardMsg", "True")
         Else
-            st.WriteIniKeyValue(Application.StartupPath & "\VectorPro.ini", "StartUp", "ShowWizardMsg", "False")
+            INI.WriteIniKeyValue(Application.StartupPath & "\VectorPro.ini", "StartUp", "ShowWizardMsg", "False")
         End If
     End Sub
 
@@ -409,9 +409,9 @@ Public Class frmOption
             If fLoading = False Then
 
                 If chkDisableTarget.Checked = True Then
-                    st.WriteIniKeyValue(vectorINI, "Setup", "StaticCalibrationBotImage", "0")
+                    INI.WriteIniKeyValue(vectorINI, "Setup", "StaticCalibrationBotImage", "0")
                 Else
-                    st.WriteIniKeyValue(vectorINI, "Setup", "StaticCalibrationBotImage", "1")
+                    INI.WriteIniKeyValue(vectorINI, "Setup", "StaticCalibrationBotImage", "1")
                 End If
                 ' The engine re-reads the ini before the action call, so the action sees the new
                 ' value.
