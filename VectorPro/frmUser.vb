@@ -247,25 +247,25 @@ Public Class frmUser
     Try
       Dim SkillName As String = ""
       Dim ItemName As String = ""
-      Dim strGender As String
+      Dim strHand As String
       If radRightHanded.Checked Then
         Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
-          Case "ja-JP" : strGender = My.Resources.JapaneseRes.RightHanded
+          Case "ja-JP" : strHand = My.Resources.JapaneseRes.RightHanded
           Case Else
-            strGender = "Right-handed"
+            strHand = "Right-handed"
         End Select
       Else
         Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
-          Case "ja-JP" : strGender = My.Resources.JapaneseRes.LeftHanded
+          Case "ja-JP" : strHand = My.Resources.JapaneseRes.LeftHanded
           Case Else
-            strGender = "Left-handed"
+            strHand = "Left-handed"
         End Select
       End If
 
       Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
-        Case "ja-JP" : fMain.lCustName.Text = My.Resources.JapaneseRes.Student & ": " & txtName.Text & "  (" & strGender & ")"
+        Case "ja-JP" : fMain.lCustName.Text = My.Resources.JapaneseRes.Student & ": " & txtName.Text & "  (" & strHand & ")"
         Case Else
-          fMain.lCustName.Text = "Student: " & txtName.Text & "  (" & strGender & ")"
+          fMain.lCustName.Text = "Student: " & txtName.Text & "  (" & strHand & ")"
       End Select
 
       fMain.uName = txtName.Text
@@ -458,7 +458,7 @@ Public Class frmUser
     Dim comm24 As OleDb.OleDbCommand
     Dim ShotRec As System.Data.OleDb.OleDbDataReader
     Dim strsql26, strVideoPath As String
-    Dim VideoFile As String
+    Dim PreviewFile As String
 
     comm24 = New OleDb.OleDbCommand("SELECT * FROM tshotdata" & _
       " WHERE SessionName = '" & cmbSession.Text.Replace("'", "''") & "' AND fk_tCustomer = " & fMain.uNameID & " order by Shot_Nbr", C26Del)
@@ -474,7 +474,7 @@ Public Class frmUser
 
         ' The preview image name is BallFile up to its first dot plus "pv.bmp", e.g. "shot7.bmp"
         ' gives "shot7pv.bmp".
-        VideoFile = Mid(ShotRec("BallFile"), 1, InStr(ShotRec("BallFile"), ".") - 1) & "pv.bmp"
+        PreviewFile = Mid(ShotRec("BallFile"), 1, InStr(ShotRec("BallFile"), ".") - 1) & "pv.bmp"
 
         If Len(Dir(strVideoPath & "\" & ShotRec("videofile"))) > 0 Then
           Kill(strVideoPath & "\" & ShotRec("videofile"))
@@ -484,8 +484,8 @@ Public Class frmUser
           Kill(strVideoPath & "\" & ShotRec("BallFile"))
         End If
 
-        If Len(Dir(strVideoPath & "\" & VideoFile)) > 0 Then
-          Kill(strVideoPath & "\" & VideoFile)
+        If Len(Dir(strVideoPath & "\" & PreviewFile)) > 0 Then
+          Kill(strVideoPath & "\" & PreviewFile)
         End If
         If Len(Dir(strVideoPath & "\" & ShotRec("AnnotationFlagFile"))) > 0 Then
           Kill(strVideoPath & "\" & ShotRec("AnnotationFlagFile"))
@@ -684,7 +684,7 @@ Public Class frmUser
 
   Private Sub SaveTree()
 
-    Dim Skill As String
+    Dim Category As String
     Dim itemCnt As Integer
     Dim rootNode As Integer
     Dim childIdx As Integer
@@ -693,7 +693,6 @@ Public Class frmUser
     Dim objNodeListCollection As TreeNodeCollection
     Dim objNodeCount As Integer
     Dim objNodeText As String
-    Dim Item As String
     Dim rowsAffected As Integer
     Dim strSql As String
 
@@ -717,7 +716,6 @@ Public Class frmUser
     ' equals Nodes.Count.
     itemCnt = TreeSkill.GetNodeCount(True)
     For rootNode = 0 To itemCnt - 1
-      Item = TreeSkill.Nodes.Item(rootNode).Text
       strSql = "INSERT INTO lkuSkill (Skill) values ('" & TreeSkill.Nodes.Item(rootNode).Text.Replace("'", "''") & "')"
       Comm2 = New OleDb.OleDbCommand(strSql, C2)
       rowsAffected = Comm2.ExecuteNonQuery()
@@ -726,7 +724,7 @@ Public Class frmUser
     'save tree view
     itemCnt = treeItem.GetNodeCount(False)
     For rootNode = 0 To itemCnt - 1
-      Skill = treeItem.Nodes.Item(rootNode).Text
+      Category = treeItem.Nodes.Item(rootNode).Text
 
       objNodeListCollection = treeItem.Nodes.Item(rootNode).Nodes
       objNodeCount = objNodeListCollection.Count
@@ -735,13 +733,13 @@ Public Class frmUser
       If objNodeCount > 0 Then
         For childIdx = 0 To objNodeCount - 1
           objNodeText = objNodeListCollection.Item(childIdx).Text
-          strSql = "INSERT INTO lkuItem (Item, Club) values ('" & Skill.Replace("'", "''") & "','" & objNodeText.Replace("'", "''") & "')"
+          strSql = "INSERT INTO lkuItem (Item, Club) values ('" & Category.Replace("'", "''") & "','" & objNodeText.Replace("'", "''") & "')"
           Comm2 = New OleDb.OleDbCommand(strSql, C2)
           rowsAffected = Comm2.ExecuteNonQuery()
         Next
       Else
         objNodeText = ""
-        strSql = "INSERT INTO lkuItem (Item) values ('" & Skill.Replace("'", "''") & "')"
+        strSql = "INSERT INTO lkuItem (Item) values ('" & Category.Replace("'", "''") & "')"
         Comm2 = New OleDb.OleDbCommand(strSql, C2)
         rowsAffected = Comm2.ExecuteNonQuery()
       End If
@@ -775,8 +773,7 @@ Public Class frmUser
       ans = MsgBox("Delete Item: " & objNode.Text, MsgBoxStyle.YesNo, "Delete Item")
     End If
 
-    ' 6 is the Yes result of a YesNo box, and 7 is No.
-    If ans = 6 Then treeItem.Nodes.Remove(objNode)
+    If ans = MsgBoxResult.Yes Then treeItem.Nodes.Remove(objNode)
 
   End Sub
   Private Sub treeItem_AfterLabelEdit(ByVal sender As System.Object, ByVal e As System.Windows.Forms.NodeLabelEditEventArgs) Handles treeItem.AfterLabelEdit
@@ -791,8 +788,7 @@ Public Class frmUser
   End Sub
   Private Sub MenuItem4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem4.Click
 
-    ' Starts at 7 (No) until the user answers.
-    Dim ans As Integer = 7
+    Dim ans As Integer = MsgBoxResult.No
     CboItemChangedFlag = True
 
     Dim objNode As System.Windows.Forms.TreeNode
@@ -801,7 +797,7 @@ Public Class frmUser
 
     ans = MsgBox("Delete Category: " & objNode.Text, MsgBoxStyle.YesNo, "Delete Category")
 
-    If ans = 6 Then TreeSkill.Nodes.Remove(objNode)
+    If ans = MsgBoxResult.Yes Then TreeSkill.Nodes.Remove(objNode)
   End Sub
 
   Private Sub MenuItem6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MenuItem6.Click
@@ -826,7 +822,7 @@ Public Class frmUser
     Dim rowsAffected As Integer
     Dim bEdited As Boolean = False
     Dim Hand As String
-    Dim strGender As String
+    Dim strHand As String
     Dim strsql26 As String
     C26Save = New OleDb.OleDbConnection( _
                         "Provider=Microsoft.Jet.OLEDB.4.0; Data Source=" & _
@@ -836,18 +832,18 @@ Public Class frmUser
                         System.Windows.Forms.Application.StartupPath & _
                         "\System.mdw; Jet OLEDB:Database Password=YOUR_DB_PASSWORD")
 
-    ' Hand is always stored in English; strGender is only the displayed text and may be Japanese.
+    ' Hand is always stored in English; strHand is only the displayed text and may be Japanese.
     If radRightHanded.Checked = True Then
       Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
-        Case "ja-JP" : strGender = My.Resources.JapaneseRes.RightHanded : Hand = "Right-handed"
+        Case "ja-JP" : strHand = My.Resources.JapaneseRes.RightHanded : Hand = "Right-handed"
         Case Else
-          strGender = "Right-handed" : Hand = "Right-handed"
+          strHand = "Right-handed" : Hand = "Right-handed"
       End Select
     Else
       Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
-        Case "ja-JP" : strGender = My.Resources.JapaneseRes.LeftHanded : Hand = "Left-handed"
+        Case "ja-JP" : strHand = My.Resources.JapaneseRes.LeftHanded : Hand = "Left-handed"
         Case Else
-          strGender = "Left-handed" : Hand = "Left-handed"
+          strHand = "Left-handed" : Hand = "Left-handed"
       End Select
     End If
 
@@ -931,10 +927,10 @@ Public Class frmUser
 
       Select Case System.Globalization.CultureInfo.CurrentUICulture.Name
         Case "ja-JP"
-          fMain.lCustName.Text = My.Resources.JapaneseRes.lCustName2 & txtName.Text & "  (" & strGender & ")"
+          fMain.lCustName.Text = My.Resources.JapaneseRes.lCustName2 & txtName.Text & "  (" & strHand & ")"
           fMain.litem.Text = My.Resources.JapaneseRes.lItem1
         Case Else
-          fMain.lCustName.Text = "Student: " & txtName.Text & "  (" & strGender & ")"
+          fMain.lCustName.Text = "Student: " & txtName.Text & "  (" & strHand & ")"
           fMain.litem.Text = "Select Item ... "
       End Select
 
