@@ -948,13 +948,13 @@ Public Class cReports
                                 ' After Clear every row below the header is a shot, so TotNbr is
                                 ' the shot count.
                                 Dim TotNbr As Integer = grdShot.Rows.Count - 1
-                                Dim Russ As Double = 0
+                                Dim MaxNbr As Double = 0
                                 Dim IndexU As Integer = 1
                                 ' Strict > keeps the first row on a tie, so if no ShotScore is
                                 ' above 0 the Best column reads the first shot.
                                 For ii As Integer = 1 To TotNbr
-                                    If grdShot.GetData(ii, "ShotScore") > Russ Then
-                                        Russ = grdShot.GetData(ii, "ShotScore")
+                                    If grdShot.GetData(ii, "ShotScore") > MaxNbr Then
+                                        MaxNbr = grdShot.GetData(ii, "ShotScore")
                                         IndexU = ii
                                     End If
                                 Next
@@ -973,14 +973,14 @@ Public Class cReports
                                     .Cell(i, 2).StyleTableCell.Font = New System.Drawing.Font("Times New Roman", 9, FontStyle.Regular)
                                 Next
 
-                                Russ = 0
+                                MaxNbr = 0
                                 IndexU = 1
                                 For ii As Integer = 1 To TotNbr
                                     ' The Long column uses the same search on Carry. The first
                                     ' longest carry wins ties, and the first shot is read when no
                                     ' carry is above 0.
-                                    If grdShot.GetData(ii, "Carry") > Russ Then
-                                        Russ = grdShot.GetData(ii, "Carry")
+                                    If grdShot.GetData(ii, "Carry") > MaxNbr Then
+                                        MaxNbr = grdShot.GetData(ii, "Carry")
                                         IndexU = ii
                                     End If
                                 Next
@@ -1001,7 +1001,7 @@ Public Class cReports
                                 ' Average
                                 grdShot.Subtotal(C1.Win.C1FlexGrid.AggregateEnum.Clear)
                                 Dim TotNbr2 As Integer = grdShot.Rows.Count - 1
-                                Dim Russ2 As Double = 0
+                                Dim SumNbr As Double = 0
                                 For ii As Integer = 1 To TotNbr2
                                     ' Each value is formatted to one decimal and read back with
                                     ' Val. Empty cells add 0 but still count in the divisor:
@@ -1009,61 +1009,61 @@ Public Class cReports
                                     ' + 0) / 3 = 100.0. Val accepts only a period as the decimal
                                     ' point, so where Format writes a comma the fraction is
                                     ' dropped.
-                                    Russ2 += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("Carry").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("Carry").Index), "0.0")))
+                                    SumNbr += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("Carry").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("Carry").Index), "0.0")))
                                 Next
                                 ' ShowGrid stops when grdShot has no shot rows, so TotNbr2 is at
                                 ' least 1 here.
-                                .Cell(2, 3).RenderText.Text = Format(Russ2 / TotNbr2, "0.0")
+                                .Cell(2, 3).RenderText.Text = Format(SumNbr / TotNbr2, "0.0")
 
-                                Russ2 = 0
+                                SumNbr = 0
                                 For ii As Integer = 1 To TotNbr2
-                                    Russ2 += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("Offline").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("Offline").Index), "0.0")))
+                                    SumNbr += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("Offline").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("Offline").Index), "0.0")))
                                 Next
-                                .Cell(3, 3).RenderText.Text = Format(Russ2 / TotNbr2, "0.0")
+                                .Cell(3, 3).RenderText.Text = Format(SumNbr / TotNbr2, "0.0")
 
-                                Russ2 = 0
+                                SumNbr = 0
                                 For ii As Integer = 1 To TotNbr2
-                                    Russ2 += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("Total").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("Total").Index), "0.0")))
+                                    SumNbr += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("Total").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("Total").Index), "0.0")))
                                 Next
-                                .Cell(4, 3).RenderText.Text = Format(Russ2 / TotNbr2, "0.0")
+                                .Cell(4, 3).RenderText.Text = Format(SumNbr / TotNbr2, "0.0")
 
-                                Russ2 = 0
+                                SumNbr = 0
                                 For ii As Integer = 1 To TotNbr2
-                                    Russ2 += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("BallSpeed").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("BallSpeed").Index), "0.0")))
+                                    SumNbr += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("BallSpeed").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("BallSpeed").Index), "0.0")))
                                 Next
-                                .Cell(5, 3).RenderText.Text = Format(Russ2 / TotNbr2, "0.0")
+                                .Cell(5, 3).RenderText.Text = Format(SumNbr / TotNbr2, "0.0")
 
-                                Russ2 = 0
+                                SumNbr = 0
                                 For ii As Integer = 1 To TotNbr2
-                                    Russ2 += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("LaunchAngle").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("LaunchAngle").Index), "0.0")))
+                                    SumNbr += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("LaunchAngle").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("LaunchAngle").Index), "0.0")))
                                 Next
-                                .Cell(6, 3).RenderText.Text = Format(Russ2 / TotNbr2, "0.0")
+                                .Cell(6, 3).RenderText.Text = Format(SumNbr / TotNbr2, "0.0")
 
-                                Russ2 = 0
+                                SumNbr = 0
                                 For ii As Integer = 1 To TotNbr2
-                                    Russ2 += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("BackSpin").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("BackSpin").Index), "0.0")))
+                                    SumNbr += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("BackSpin").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("BackSpin").Index), "0.0")))
                                 Next
                                 ' Spin averages are cut to whole numbers with Int, which rounds
                                 ' down: 2456.7 gives 2456 and -12.3 gives -13.
-                                .Cell(7, 3).RenderText.Text = Int(Russ2 / TotNbr2)
+                                .Cell(7, 3).RenderText.Text = Int(SumNbr / TotNbr2)
 
-                                Russ2 = 0
+                                SumNbr = 0
                                 For ii As Integer = 1 To TotNbr2
-                                    Russ2 += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("SideSpin").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("SideSpin").Index), "0.0")))
+                                    SumNbr += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("SideSpin").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("SideSpin").Index), "0.0")))
                                 Next
-                                .Cell(8, 3).RenderText.Text = Int(Russ2 / TotNbr2)
+                                .Cell(8, 3).RenderText.Text = Int(SumNbr / TotNbr2)
 
-                                Russ2 = 0
+                                SumNbr = 0
                                 For ii As Integer = 1 To TotNbr2
-                                    Russ2 += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("SideAngle").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("SideAngle").Index), "0.0")))
+                                    SumNbr += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("SideAngle").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("SideAngle").Index), "0.0")))
                                 Next
-                                .Cell(9, 3).RenderText.Text = Format(Russ2 / TotNbr2, "0.0")
+                                .Cell(9, 3).RenderText.Text = Format(SumNbr / TotNbr2, "0.0")
 
-                                Russ2 = 0
+                                SumNbr = 0
                                 For ii As Integer = 1 To TotNbr2
-                                    Russ2 += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("ShotScore").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("ShotScore").Index), "0.0")))
+                                    SumNbr += Val(IIf(IsNothing(grdShot.GetData(ii, grdShot.Cols("ShotScore").Index)), "", Format(grdShot.GetData(ii, grdShot.Cols("ShotScore").Index), "0.0")))
                                 Next
-                                .Cell(10, 3).RenderText.Text = Format(Russ2 / TotNbr2, "0.0")
+                                .Cell(10, 3).RenderText.Text = Format(SumNbr / TotNbr2, "0.0")
                             End With
                         End With
                         With grdShot
