@@ -28,7 +28,7 @@ Public Class cShotSummary
     Private BaseImageFT As String = "GraphBaseFT.bmp"
     Private BaseImageYD As String = "GraphBaseYD.bmp"
     Private BaseImageMT As String = "GraphBaseMT.bmp"
-    Private OutPut_ImageFileName = "Graph.bmp"
+    Private OutPut_ImageFileName As String = "Graph.bmp"
     Private Avg_Carry(MaxPoints) As Double
     Private Avg_Carry_Stdev(MaxPoints) As Double
     Private Avg_Total(MaxPoints) As Double
@@ -358,7 +358,7 @@ Public Class cShotSummary
     End Property
     Public Property OutPutImageFileName() As String
         Get
-            Return CStr(OutPut_ImageFileName)
+            Return OutPut_ImageFileName
         End Get
         Set(ByVal Value As String)
             OutPut_ImageFileName = Value
