@@ -424,9 +424,9 @@ Public Class cShotSummary
         t = 0
 
         Dim br As SolidBrush
-        totalRadius = CType(System.Math.Floor(CDbl((PlotSizeTotal / 2))), Int32)
+        totalRadius = CType(System.Math.Floor(PlotSizeTotal / 2), Int32)
 
-        carryRadius = CType(System.Math.Floor(CDbl((PlotSize / 2))), Int32)
+        carryRadius = CType(System.Math.Floor(PlotSize / 2), Int32)
 
         ' Plot all known points.
         Do While t < MaxPoints And Val(CStr(Avg_Carry(t))) > 0
@@ -439,12 +439,12 @@ Public Class cShotSummary
             ' Left edge of the carry dot. Both values pass through the same unit factor, so only
             ' their ratio counts: yards, carry 170, MaxDistance 340, width 700, PlotSize 20 gives
             ' 170/340*700 = 350, minus 10 and 27 = 313.
-            X = CType(System.Math.Floor((CDbl(ConvertToFeet(Avg_Carry(t)) * gGraph.Width) / ConvertToFeet(MaxDistance)) - carryRadius - 27), Int32)
+            X = CType(System.Math.Floor((ConvertToFeet(Avg_Carry(t)) * gGraph.Width / ConvertToFeet(MaxDistance)) - carryRadius - 27), Int32)
 
             ' Top edge of the carry dot; positive offline moves down from the centre line. Height
             ' 350, MaxWidth 125, offline 12.5, carryRadius 10 gives 175 + 35 - 10 - 11 = 189.
             Y = CType(System.Math.Floor((gGraph.Height / 2) + Val(ConvertToFeet(CStr(Avg_OffLine(t))) * gGraph.Height) / ConvertToFeet(MaxWidth)) - carryRadius - 11, Int32)
-            grPlot.FillEllipse(br, CType(X, Single), CType(Y, Single), CType(PlotSize, Single), CType(PlotSize, Single))
+            grPlot.FillEllipse(br, X, Y, PlotSize, PlotSize)
 
             Dim deviationX As Integer
             Dim deviationY As Integer
@@ -452,8 +452,8 @@ Public Class cShotSummary
             ' The spread ellipse is drawn only when carry stdev is positive; its vertical radius
             ' comes from the offline stdev, so a zero offline stdev draws a flat ellipse.
             If Avg_Carry_Stdev(t) > 0 Then
-                deviationX = System.Math.Floor(CDbl((ConvertToFeet(Avg_Carry_Stdev(t)) * gGraph.Width) / ConvertToFeet(MaxDistance)))
-                deviationY = System.Math.Floor(CDbl((ConvertToFeet(Me.AvgOffLineStdev(t)) * gGraph.Height) / ConvertToFeet(MaxWidth)))
+                deviationX = System.Math.Floor((ConvertToFeet(Avg_Carry_Stdev(t)) * gGraph.Width) / ConvertToFeet(MaxDistance))
+                deviationY = System.Math.Floor((ConvertToFeet(Me.AvgOffLineStdev(t)) * gGraph.Height) / ConvertToFeet(MaxWidth))
 
                 ' X + carryRadius and Y + carryRadius are the dot centre, so the ellipse is centred
                 ' on the dot with full width 2 * deviationX.
@@ -466,11 +466,11 @@ Public Class cShotSummary
             If Avg_Total(t) > 0 Then
                 Dim Xr As Integer
                 Dim Yr As Integer
-                Xr = CType(System.Math.Floor((CDbl(ConvertToFeet(Avg_Total(t)) * gGraph.Width) / ConvertToFeet(MaxDistance)) - totalRadius - 27), Int32)
+                Xr = CType(System.Math.Floor((ConvertToFeet(Avg_Total(t)) * gGraph.Width / ConvertToFeet(MaxDistance)) - totalRadius - 27), Int32)
 
                 Yr = CType(System.Math.Floor((gGraph.Height / 2) + Val(ConvertToFeet(CStr(Avg_Total_OffLine(t))) * gGraph.Height) / ConvertToFeet(MaxWidth)) - totalRadius - 11, Int32)
 
-                grPlot.DrawEllipse(penCarryColor, CType(Xr, Single), CType(Yr, Single), CType(PlotSizeTotal, Single), CType(PlotSizeTotal, Single))
+                grPlot.DrawEllipse(penCarryColor, Xr, Yr, PlotSizeTotal, PlotSizeTotal)
                 ' Runs from the carry dot centre to the left of the ring, (Xr, Yr + totalRadius).
                 grPlot.DrawLine(penCarryColor, X + carryRadius, Y + carryRadius, Xr, Yr + totalRadius)
 
