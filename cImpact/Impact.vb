@@ -16,9 +16,9 @@ Public Class Impact
         TextOnly = 2
     End Enum
     ''' <summary>
-    ''' Holds a ShowData value. The default 2 means TextOnly.
+    ''' Holds a ShowData value.
     ''' </summary>
-    Dim Show_Text As Integer = 2
+    Dim Show_Text As Integer = ShowData.TextOnly
     Private Use_DriverImage As Boolean = True
 
     Public Sub New()
@@ -76,9 +76,8 @@ Public Class Impact
         End Get
         Set(ByVal value As ShowData)
             Show_Text = value
-            ' 2 is ShowData.TextOnly. In that mode the effective launch labels are hidden, and
-            ' every other mode shows them.
-            If Show_Text = 2 Then
+            ' In TextOnly mode the effective launch labels are hidden, and every other mode shows them.
+            If Show_Text = ShowData.TextOnly Then
                 lEffLabel.Visible = False
                 lEffLoft.Visible = False
                 Label7.Visible = False
