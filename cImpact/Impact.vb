@@ -351,17 +351,17 @@ Public Class Impact
     ''' </summary>
     Sub DrawLines()
         Dim Radial, RadialR, RadialL As Double
-        Dim ClubFaceRadialR, ClubFaceRadialL, BallPathRadial, BallRadial As Double
+        Dim ClubFaceRadialR, ClubFaceRadialL, AttackRadial, BallRadial As Double
         Dim b As Integer = 160
         Dim s As Integer = 71
         Dim RadiusMid As Integer = 53
         Dim X As Integer = 299
         Dim Y As Integer = 368
-        Dim M As Double
+        Dim ClubPathRadial As Double
         Dim CenterX As Integer = 299
         Dim CenterY As Integer = 367 - 224
-        Dim xpos, xposR, xposL, xposBallPath, xposBall, xposClubPath, xPosClubR, xPosClubL As Integer
-        Dim ypos, yposR, yposL, yposBallPath, yposBall, yposClubPath, yPosClubR, yPosClubL As Integer
+        Dim xpos, xposR, xposL, xposAttack, xposBall, xposClubPath, xPosClubR, xPosClubL As Integer
+        Dim ypos, yposR, yposL, yposAttack, yposBall, yposClubPath, yPosClubR, yPosClubL As Integer
         ' Degrees become radians. Screen y grows downward, so 360 minus the angle makes a positive
         ' launch point upward. For launch 10: Radial is 350°, xpos = CInt(160 * 0.985 + 299) = 457
         ' and ypos = CInt(160 * -0.174 + 143 + 4) = 119.
@@ -372,8 +372,8 @@ Public Class Impact
         RadialR = (360 - Val(lLoft.Tag) + 88) * Math.PI / 180
         ' Starting from 180 makes the club path line point left from (X, Y). lPath.Tag already
         ' holds the negated input, so this subtracts the stored value.
-        M = (180 + -1 * Val(lPath.Tag)) * Math.PI / 180
-        BallPathRadial = (180 + -1 * Val(lAttackAngle.Tag)) * Math.PI / 180
+        ClubPathRadial = (180 + -1 * Val(lPath.Tag)) * Math.PI / 180
+        AttackRadial = (180 + -1 * Val(lAttackAngle.Tag)) * Math.PI / 180
         BallRadial = (360 - -1 * Val(lBallPath.Tag)) * Math.PI / 180
         ClubFaceRadialL = (360 + Val(lClubFaceAngle.Tag) - 86) * Math.PI / 180
         ClubFaceRadialR = (360 + Val(lClubFaceAngle.Tag) + 88) * Math.PI / 180
@@ -384,8 +384,8 @@ Public Class Impact
         yposL = CInt(s * Math.Sin(RadialL) + CenterY)
         xposR = CInt(s * Math.Cos(RadialR) + CenterX)
         yposR = CInt(s * Math.Sin(RadialR) + CenterY)
-        xposBallPath = CInt(b * Math.Cos(BallPathRadial) + CenterX)
-        yposBallPath = CInt(b * Math.Sin(BallPathRadial) + CenterY)
+        xposAttack = CInt(b * Math.Cos(AttackRadial) + CenterX)
+        yposAttack = CInt(b * Math.Sin(AttackRadial) + CenterY)
         '=============================================================================
         xposBall = CInt(b * Math.Cos(BallRadial) + X)
         yposBall = CInt(b * Math.Sin(BallRadial) + Y)
@@ -393,8 +393,8 @@ Public Class Impact
         yPosClubL = CInt(s * Math.Sin(ClubFaceRadialL) + Y)
         xPosClubR = CInt(s * Math.Cos(ClubFaceRadialR) + X)
         yPosClubR = CInt(s * Math.Sin(ClubFaceRadialR) + Y)
-        xposClubPath = CInt(b * Math.Cos(M) + X)
-        yposClubPath = CInt(b * Math.Sin(M) + Y)
+        xposClubPath = CInt(b * Math.Cos(ClubPathRadial) + X)
+        yposClubPath = CInt(b * Math.Sin(ClubPathRadial) + Y)
         '=============================================================================
         Dim P As New Pen(Color.GreenYellow, 2)
         Dim B2 As New SolidBrush(Color.GreenYellow)
@@ -435,7 +435,7 @@ Public Class Impact
             g2.DrawLine(P, CenterX + 4, CenterY + 4, xpos, ypos)
             g2.DrawLine(P, CenterX + 2, CenterY + 4, xposL, yposL)
             g2.DrawLine(P, CenterX + 4, CenterY + 4, xposR, yposR)
-            g2.DrawLine(P, CenterX + 4, CenterY + 4, xposBallPath, yposBallPath)
+            g2.DrawLine(P, CenterX + 4, CenterY + 4, xposAttack, yposAttack)
             g2.DrawLine(P, X + 4, Y, xposBall, yposBall)
             g2.DrawLine(P, X + 4, Y, xposClubPath, yposClubPath)
             g2.DrawLine(P, X + 2, Y, xPosClubL, yPosClubL)
@@ -474,7 +474,7 @@ Public Class Impact
             g2.DrawLine(P, CenterX + 4, CenterY + 4 - 2, xpos, ypos - 2)
             g2.DrawLine(P, CenterX + 4, CenterY + 4, xposL, yposL)
             g2.DrawLine(P, CenterX + 4, CenterY + 4, xposR + 2, yposR)
-            g2.DrawLine(P, CenterX + 4, CenterY + 2, xposBallPath, yposBallPath + 2)
+            g2.DrawLine(P, CenterX + 4, CenterY + 2, xposAttack, yposAttack + 2)
             g2.DrawLine(P, X + 4, Y + 2, xposBall, yposBall + 1)
             g2.DrawLine(P, X + 4, Y + 1, xposClubPath, yposClubPath + 1)
             g2.DrawLine(P, X + 4, Y + 4, xPosClubL, yPosClubL)
