@@ -770,7 +770,7 @@ Public Class cPractice
         formMin()
     End Sub
 
-    Private Sub Label25_Click(ByVal sender As System.Object, _
+    Private Sub lTitle_Click(ByVal sender As System.Object, _
         ByVal e As System.EventArgs) Handles lTitle.Click
         'not used
 
