@@ -427,7 +427,7 @@ Public Class cPractice
             ' Library parameters are refreshed before the shot is computed, and the trajectory is
             ' read back only after asFlight.
             asUpdateParameters()
-            Dim t As Integer = asFlight(Speed, Launch, Back_Spin, Side_Spin, Side_Angle)
+            asFlight(Speed, Launch, Back_Spin, Side_Spin, Side_Angle)
             getFlightData(cColor)
             ' The label sits at the smallest X and Y drawn so far, offset into viewer coordinates;
             ' XMin and YMin start at 10000 and only ever decrease.
@@ -540,11 +540,9 @@ Public Class cPractice
             ' The drive-range step count bounds the loop for all three arrays. The buffers hold
             ' indexes 0 to 200, and index 0 is skipped.
             MaxStep = asGetTrajectoryDRFt(DistDR, 200)
-            Dim buf As Integer
-            buf = asGetTrajectoryOLFt(DistOL, 200)
+            asGetTrajectoryOLFt(DistOL, 200)
             ReDim yardage(200)
-            Dim t2 As Integer
-            t2 = asGetTrajectoryAltFt(yardage, 200)
+            asGetTrajectoryAltFt(yardage, 200)
 
             For i = 1 To MaxStep
                 offline = DistOL(i)
