@@ -138,22 +138,22 @@ Public Class cPractice
 
                 'to avoide the lock on file, create another image, draw the already lock image on it
                 'remember this is just a workaround
-                Dim maxx As System.Drawing.Image
+                Dim srcImage As System.Drawing.Image
 
-                maxx = Drawing.Image.FromFile(file)
-                ImageWidth = maxx.Width
-                ImageHeight = maxx.Height
+                srcImage = Drawing.Image.FromFile(file)
+                ImageWidth = srcImage.Width
+                ImageHeight = srcImage.Height
 
                 Dim img As New System.Drawing.Bitmap(Me.Width, Me.Height)
                 Dim igc As Drawing.Graphics = Drawing.Graphics.FromImage(img)
 
-                igc.DrawImage(maxx, 0, 0, img.Width + 1, img.Height + 1)
+                igc.DrawImage(srcImage, 0, 0, img.Width + 1, img.Height + 1)
                 Using frame As System.Drawing.Image = System.Drawing.Image.FromFile(Me.StartupPath & "\images\frame.gif")
                     igc.DrawImage(frame, 0, 0, img.Width + 1, img.Height + 1)
                 End Using
 
-                maxx.Dispose()
-                maxx = Nothing
+                srcImage.Dispose()
+                srcImage = Nothing
                 igc.Dispose()
 
                 picOvr.Image = Nothing
@@ -532,7 +532,7 @@ Public Class cPractice
             Dim DistOL(200) As Double
             Dim DistDR(200) As Double
 
-            Dim yardage() As Double
+            Dim DistAlt() As Double
             Dim range As Double
             Dim alt As Double
             Dim offline As Double
@@ -541,22 +541,22 @@ Public Class cPractice
             ' indexes 0 to 200, and index 0 is skipped.
             MaxStep = asGetTrajectoryDRFt(DistDR, 200)
             asGetTrajectoryOLFt(DistOL, 200)
-            ReDim yardage(200)
-            asGetTrajectoryAltFt(yardage, 200)
+            ReDim DistAlt(200)
+            asGetTrajectoryAltFt(DistAlt, 200)
 
             For i = 1 To MaxStep
                 offline = DistOL(i)
                 range = DistDR(i)
 
-                alt = yardage(i)
-                DrawBall2(cColor, range, alt, offline, MaxStep, i)
+                alt = DistAlt(i)
+                DrawBall(cColor, range, alt, offline, MaxStep, i)
             Next i
         Catch ex As Exception
             MsgBox("Error: GetFlightData: " & ex.Message)
         End Try
 
     End Sub
-    Private Sub DrawBall2(ByVal cColor As Color, ByVal x As Double, ByVal y As Double, ByVal ol As Double, ByVal MaxStep As Integer, ByVal curStep As Integer)
+    Private Sub DrawBall(ByVal cColor As Color, ByVal x As Double, ByVal y As Double, ByVal ol As Double, ByVal MaxStep As Integer, ByVal curStep As Integer)
         Try
 
             Dim myBrush As New SolidBrush(cColor)
