@@ -227,7 +227,7 @@ Public Class profile
       End If
 
       ' Computes the flight without plotting. Read the results with GetFlight.
-      Dim trajCounter As Integer = asFlight(BallSpeed, LaunchAngle, BackSpin, SideSpin, SideAngle)
+      asFlight(BallSpeed, LaunchAngle, BackSpin, SideSpin, SideAngle)
 
    End Sub
 
@@ -277,7 +277,7 @@ Public Class profile
 
          End If
 
-         Dim trajCounter As Integer = asFlight(BallSpeed, LaunchAngle, BackSpin, SideSpin, SideAngle)
+         asFlight(BallSpeed, LaunchAngle, BackSpin, SideSpin, SideAngle)
 
          PlotTrajectory(BallColor)
 
