@@ -177,7 +177,7 @@ Public Class profile
    Private Sub PlotTrajectory(ByVal cColor As Color)
       Dim gTopView As Graphics
       Dim gSideView As Graphics
-      Dim penColor As New SolidBrush(cColor)
+      Dim dotBrush As New SolidBrush(cColor)
 
       ' Both base images must already be loaded by SetBaseImages. Dots build up on them until they
       ' are reloaded.
@@ -205,16 +205,16 @@ Public Class profile
          Dim Xdr As Integer = Int(trajDR(i)) * adjDistance + 10
          Dim y As Integer = Int(trajALT(i))
          'draw side view
-         gSideView.FillEllipse(penColor, Xdr, CSng(120 - (y * adjHeight)), 4, 4)
+         gSideView.FillEllipse(dotBrush, Xdr, CSng(120 - (y * adjHeight)), 4, 4)
          ' Offline feet / 3 around the box's vertical centre. Example: 30 ft, height 133 and
          ' offset 0 give 10 + 66.5 = 76.5.
-         gTopView.FillEllipse(penColor, Xdr, CSng((Ydr / 3) + picTop.Height / 2 + adjTopViewHght), 4, 4)
+         gTopView.FillEllipse(dotBrush, Xdr, CSng((Ydr / 3) + picTop.Height / 2 + adjTopViewHght), 4, 4)
       Next
 
 
       gTopView.Dispose()
       gSideView.Dispose()
-      penColor.Dispose()
+      dotBrush.Dispose()
 
    End Sub
 
