@@ -28,10 +28,8 @@ Friend Class frmMsg
 
       ' All device statuses share the id msgPtr; the status code is carried in LParam.
       If m.Msg = msgPtr Then 'teeoff event
-         Dim ptr As IntPtr = m.LParam
-
          ' ToInt32 throws OverflowException on 64-bit if LParam exceeds Int32 range.
-         Select Case ptr.ToInt32
+         Select Case m.LParam.ToInt32
             Case TeeOffEvent
                ptrVD.Status_Update_Msg(VectorProLink.Status.VP_OPS_TEE_OFF)
                ' Insert at 0 keeps newest first; entries accumulate until butClear is pressed.

@@ -1230,9 +1230,7 @@ Imports SetJ
         '            key ( variable)
         'Returns: Value of keyname
         '****
-        Dim KeyValue As String
-        KeyValue = INIReader.GetIniKeyValue(iniFilePath, category, key, "")
-        Return KeyValue
+        Return INIReader.GetIniKeyValue(iniFilePath, category, key, "")
     End Function
 
     Public Function iniSetKeyValue(ByVal iniFilePath As String, ByVal category As String, _
@@ -1245,9 +1243,7 @@ Imports SetJ
         '            value (What to write inikey = value)
         'Returns: Value of written successfully
         '****
-        Dim bStatus As Boolean
-        bStatus = INIReader.WriteIniKeyValue(iniFilePath, category, key, value)
-        Return bStatus
+        Return INIReader.WriteIniKeyValue(iniFilePath, category, key, value)
 
     End Function
 
@@ -1706,10 +1702,9 @@ Imports SetJ
             VectorProAction(vpCmd.VP_CMD_SHOW, 0, 0, "")
             ' 1 is SW_SHOWNORMAL.
             ShowWindow(vp_Hwnd, 1)
-            Dim TempStr As String = "Vector Pro Advanced Mode"
             ' Sets the detached window's title through WM_SETTEXT, using the ANSI form of
             ' SendMessage.
-            SendMessageStr(vp_Hwnd, WM_SETTEXT, 0, TempStr)
+            SendMessageStr(vp_Hwnd, WM_SETTEXT, 0, "Vector Pro Advanced Mode")
 
         End If
 
