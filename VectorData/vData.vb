@@ -1023,7 +1023,7 @@ Imports SetJ
                 ss = "Center"
             End If
 
-            Return CInt(Math.Abs(CInt(tStr))) & " rpm  " & ss
+            Return Math.Abs(CInt(tStr)) & " rpm  " & ss
         End Get
 
 
