@@ -844,10 +844,10 @@ EntryPoint:="SendMessage")> _
 		A3 = ReadRawData(HBOfBytes + 2)
 		A4 = ReadRawData(HBOfBytes + 3)
 		'Hex value is all of the four bytes put together
-		HexValue = Convert.ToInt32(CStr(Chr(A1) & Chr(A2) & Chr(A3) & Chr(A4)), 16)
+		HexValue = Convert.ToInt32(Chr(A1) & Chr(A2) & Chr(A3) & Chr(A4), 16)
 		'TP = 4 / ( ( Tick1*256 + Tick2 ) * 5.636*10^-7 )
-		TP = CDbl(((4 / (HexValue * (5.636 * (10 ^ -7))))))
-		TP = CDbl(Format$(CDbl(TP / 12), "0.0"))
+		TP = 4 / (HexValue * (5.636 * (10 ^ -7)))
+		TP = CDbl(Format$(TP / 12, "0.0"))
 		' Only results strictly between 29 and 250 are stored. Otherwise the previous speed
 		' and flag stay as they were. This sensor never raises ClubData, so readiness is
 		' reported only through Data_Ready_Lazer.
