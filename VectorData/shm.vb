@@ -161,7 +161,7 @@ Friend Class VectorProLink
     ''' <summary>
     ''' True means the poll timer is running.
     ''' </summary>
-    Public Property disable() As Boolean
+    Public Property PollEnabled() As Boolean
         Get
             Return tmrData.Enabled
         End Get

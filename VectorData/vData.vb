@@ -674,10 +674,10 @@ Imports SetJ
     End Property
     Public Property VectorDataActive() As Boolean
         Get
-            Return vMem.disable
+            Return vMem.PollEnabled
         End Get
         Set(ByVal Value As Boolean)
-            vMem.disable = Value
+            vMem.PollEnabled = Value
         End Set
     End Property
     Public ReadOnly Property SerialNumber() As String
