@@ -21,13 +21,13 @@ Friend Class frmMsg
     ''' <summary>
     ''' Until SetRef replaces this, no message id matches, so ptrVD is never used before it is set.
     ''' </summary>
-    Dim msgPtr As Integer = -22
+    Dim msgId As Integer = -22
     Dim ptrVD As VectorProLink
 
    Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
 
-      ' All device statuses share the id msgPtr; the status code is carried in LParam.
-      If m.Msg = msgPtr Then 'teeoff event
+      ' All device statuses share the id msgId; the status code is carried in LParam.
+      If m.Msg = msgId Then 'teeoff event
          ' ToInt32 throws OverflowException on 64-bit if LParam exceeds Int32 range.
          Select Case m.LParam.ToInt32
             Case TeeOffEvent
@@ -75,7 +75,7 @@ Friend Class frmMsg
 
    Friend Sub SetRef(ByVal vd As VectorProLink)
       ptrVD = vd
-      msgPtr = ptrVD.vpMsgPtr
+      msgId = ptrVD.vpMsgId
    End Sub
 
    Private Sub frmMsg_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load

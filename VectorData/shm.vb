@@ -174,7 +174,7 @@ Friend Class VectorProLink
         tmrData.Interval = 100
         ' Any process registering the same string gets the same message id, so both sides must use
         ' "vpMsg". This replaces the -22 field initial value.
-        msgPtr = RegisterWindowMessage("vpMsg")
+        msgId = RegisterWindowMessage("vpMsg")
         Dim inifile As String
         inifile = System.Environment.GetFolderPath(Environment.SpecialFolder.ProgramFiles) + "\Bratetec\VectorPro\VectorPro.ini"
 
@@ -202,11 +202,11 @@ Friend Class VectorProLink
         End If
     End Sub
 
-    Private msgPtr As Integer = -22
+    Private msgId As Integer = -22
     Private WithEvents tmrData As New System.Windows.Forms.Timer()
-    Friend ReadOnly Property vpMsgPtr() As Integer
+    Friend ReadOnly Property vpMsgId() As Integer
         Get
-            Return msgPtr
+            Return msgId
         End Get
     End Property
     Friend showVPMsgs As Boolean = False

@@ -1471,7 +1471,7 @@ Imports SetJ
                 vMem.VectorProMem.result = 0                        ' command accepted!
                 vMem.VectorProAction(Command, Param1, Param2, LoadPathFile)
                 ' SendMessage blocks until the engine window has handled the check message.
-                SendMessage(vp_Hwnd, vMem.vpMsgPtr, 0, vpStatus.VP_COMMAND_CHECK)
+                SendMessage(vp_Hwnd, vMem.vpMsgId, 0, vpStatus.VP_COMMAND_CHECK)
             End If
 
         End If
