@@ -223,7 +223,7 @@ EntryPoint:="SendMessage")> _
 	Private Declare Function RegisterWindowMessage Lib "user32" Alias "RegisterWindowMessageA" (ByVal lpString As String) As Integer
 
 	Private vpPtr As IntPtr
-	Private msgPtr As Integer = 22
+	Private msgId As Integer = 22
 
 	Property SetVPHwnd() As IntPtr
 		Get
@@ -232,15 +232,15 @@ EntryPoint:="SendMessage")> _
 		Set(ByVal Value As IntPtr)
 			vpPtr = Value
 			' The same string yields the same message id in every process. Until this setter
-			' runs, msgPtr keeps its initial value.
-			msgPtr = RegisterWindowMessage("vpMsg")
+			' runs, msgId keeps its initial value.
+			msgId = RegisterWindowMessage("vpMsg")
 		End Set
 	End Property
 
 	Private Sub SendTriggerMsg()
 		' SendMessage is synchronous, so this serial handler waits until the target window has
 		' processed the message.
-		SendMessage(vpPtr, msgPtr, 0, 222)
+		SendMessage(vpPtr, msgId, 0, 222)
 	End Sub
 #End Region
 
