@@ -562,7 +562,7 @@ Imports SetJ
                 strSideSpin = Format(SideSpin / 60, "0000.0")
             End If
             '***********************START OF BALL PACKET**************************
-            Dim MesePacket As String = Chr(2) + strBallSpeed + strLaunchAngle + strSideAngle + strBackFrontSpin + strSideSpin
+            Dim BallPacket As String = Chr(2) + strBallSpeed + strLaunchAngle + strSideAngle + strBackFrontSpin + strSideSpin
 
             SumCheck = 0
             i = 0
@@ -570,8 +570,8 @@ Imports SetJ
             HighDecPack = 0
             ' The checksum is the sum of the character codes of every character so far, including
             ' the leading Chr(2).
-            For i = 1 To Len(MesePacket)
-                SumCheck = SumCheck + Asc(Mid(MesePacket, i, 1))
+            For i = 1 To Len(BallPacket)
+                SumCheck = SumCheck + Asc(Mid(BallPacket, i, 1))
             Next i
 
 
@@ -580,7 +580,7 @@ Imports SetJ
             HighDecPack = Int(SumCheck / 256)
             lowDecPack = Int(((SumCheck / 256) - HighDecPack) * 256)
             ' Trailer order is low byte, high byte, then carriage return (Chr(13)).
-            MesePacket = MesePacket + ChrW(lowDecPack) + ChrW(HighDecPack) + Chr(13)
+            BallPacket = BallPacket + ChrW(lowDecPack) + ChrW(HighDecPack) + Chr(13)
 
             'Save COM Parameters
             SendPort.PortName = ComPortLinks
@@ -598,7 +598,7 @@ Imports SetJ
 
             If SendPort.IsOpen Then
                 Try
-                    SendPort.Write(MesePacket)
+                    SendPort.Write(BallPacket)
                 Finally
                     SendPort.Close()
                 End Try
