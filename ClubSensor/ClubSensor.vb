@@ -984,8 +984,8 @@ EntryPoint:="SendMessage")> _
 		' the reference book:
 		' [1] Jorgensen, T.P. Physics of Golf, 2nd ed. New York: Springer-Verlag,
 		'         1999.
-		Dim LoftAngleofClub As Double = 1.68 'in degrees
-		Dim GolfBallCoeffOfRest As Double = 1.62 'golf ball-steel plate between 1.5 to 1.7
+		Dim BallDiameterInches As Double = 1.68
+		Dim BallMassOunces As Double = 1.62
 		' Spin below 1 is raised to 1. Zero spin would make Bollard_Pull 0, then cs1 0, and
 		' the final division becomes 0 / Sin(0), giving NaN.
 		If bs < 1 Then bs = 1
@@ -1001,31 +1001,31 @@ EntryPoint:="SendMessage")> _
 		Dim m As Double
 		Dim Bollard_Pull As Double
 		Dim c1 As Double
-		Dim Ball_Force As Double
+		Dim Club_Speed As Double
 
 		' 1.68 / 2 / 12 = 0.07.
-		Dim Clubhead_Radius As Double = LoftAngleofClub / 2 / 12
+		Dim Ball_Radius As Double = BallDiameterInches / 2 / 12
 		' 1.62 / 16 / 32.174048 ≈ 0.003147.
-		Ball_Mass_Slugs = GolfBallCoeffOfRest / 16 / 32.174048
+		Ball_Mass_Slugs = BallMassOunces / 16 / 32.174048
 		' Grams to ounces to pounds, then divided by 32.174048. 200 g gives about 0.013705.
 		Club_Mass_Slugs = ClubMass / 28.349 / 16 / 32.174048
-		I = 0.4 * Ball_Mass_Slugs * Clubhead_Radius * Clubhead_Radius
+		I = 0.4 * Ball_Mass_Slugs * Ball_Radius * Ball_Radius
 
 		' sp × 3600 / 5280 turns ft/s into mph. Example: 150 ft/s is 102.27 mph, so m = 1 −
 		' 0.1125 = 0.8875.
 		m = (1 - (0.0011 * (sp * 3600) / 5280))
 		' 0.1047… is 2π / 60, turning rpm into rad/s. 2000 rpm gives 209.44.
 		Ycm = bs * 0.10471975511965967
-		Bollard_Pull = Ycm * I / Clubhead_Radius
+		Bollard_Pull = Ycm * I / Ball_Radius
 		' If Bollard_Pull exceeds the ball term, Sqrt of a negative Double returns NaN rather
 		' than throwing.
 		c1 = Math.Sqrt((Ball_Mass_Slugs * sp * (Ball_Mass_Slugs * sp)) - (Bollard_Pull * Bollard_Pull))
-		cs1 = (1 + m) * Bollard_Pull * ((1 / Club_Mass_Slugs) + (1 / (Ball_Mass_Slugs)) + Clubhead_Radius * Clubhead_Radius / I)
+		cs1 = (1 + m) * Bollard_Pull * ((1 / Club_Mass_Slugs) + (1 / (Ball_Mass_Slugs)) + Ball_Radius * Ball_Radius / I)
 		cs1 = cs1 / (c1 * ((1 / Club_Mass_Slugs) + (1 / Ball_Mass_Slugs)))
 		cs1 = Math.Atan(cs1) * 180 / 3.14159265358979
-		Ball_Force = Bollard_Pull * ((1 / Club_Mass_Slugs) + (1 / Ball_Mass_Slugs) + ((Clubhead_Radius * Clubhead_Radius) / I)) / Math.Sin((cs1 / 180) * 3.14159265358979)
-		bso = Ball_Force * 3600 / 5280
-		be = Ball_Force
+		Club_Speed = Bollard_Pull * ((1 / Club_Mass_Slugs) + (1 / Ball_Mass_Slugs) + ((Ball_Radius * Ball_Radius) / I)) / Math.Sin((cs1 / 180) * 3.14159265358979)
+		bso = Club_Speed * 3600 / 5280
+		be = Club_Speed
 		Return be
 	End Function
 
