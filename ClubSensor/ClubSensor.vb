@@ -990,7 +990,6 @@ EntryPoint:="SendMessage")> _
 		' the final division becomes 0 / Sin(0), giving NaN.
 		If bs < 1 Then bs = 1
 		Dim cs1 As Double = 0.0
-		Dim be As Double = 0.0
 		Dim bso As Double = 0.0
 		Dim aall As Double = 0.0
 		Dim alalt As Double = 0.0
@@ -1025,8 +1024,7 @@ EntryPoint:="SendMessage")> _
 		cs1 = Math.Atan(cs1) * 180 / 3.14159265358979
 		Club_Speed = Bollard_Pull * ((1 / Club_Mass_Slugs) + (1 / Ball_Mass_Slugs) + ((Ball_Radius * Ball_Radius) / I)) / Math.Sin((cs1 / 180) * 3.14159265358979)
 		bso = Club_Speed * 3600 / 5280
-		be = Club_Speed
-		Return be
+		Return Club_Speed
 	End Function
 
 	Public Property Set_Tmr_Reset_DataReady_Delay() As Integer
