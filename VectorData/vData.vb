@@ -694,7 +694,7 @@ Imports SetJ
     Public ReadOnly Property Connected() As Boolean
         Get
             vMem.UpdateDataFromvpProcess()
-            Connected = IIf(vMem.VectorProMem.connected = 1, True, False)
+            Connected = IIf(vMem.VectorProMem.connected = VectorProLink.Connect.VP_CONNECTED, True, False)
         End Get
 
     End Property
