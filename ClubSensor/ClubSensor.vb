@@ -223,7 +223,7 @@ EntryPoint:="SendMessage")> _
 	Private Declare Function RegisterWindowMessage Lib "user32" Alias "RegisterWindowMessageA" (ByVal lpString As String) As Integer
 
 	Private vpPtr As IntPtr
-	Private msgPtr As Integer = 22
+	Private msgId As Integer = 22
 
 	Property SetVPHwnd() As IntPtr
 		Get
@@ -232,15 +232,15 @@ EntryPoint:="SendMessage")> _
 		Set(ByVal Value As IntPtr)
 			vpPtr = Value
 			' The same string yields the same message id in every process. Until this setter
-			' runs, msgPtr keeps its initial value.
-			msgPtr = RegisterWindowMessage("vpMsg")
+			' runs, msgId keeps its initial value.
+			msgId = RegisterWindowMessage("vpMsg")
 		End Set
 	End Property
 
 	Private Sub SendTriggerMsg()
 		' SendMessage is synchronous, so this serial handler waits until the target window has
 		' processed the message.
-		SendMessage(vpPtr, msgPtr, 0, 222)
+		SendMessage(vpPtr, msgId, 0, 222)
 	End Sub
 #End Region
 
@@ -844,10 +844,10 @@ EntryPoint:="SendMessage")> _
 		A3 = ReadRawData(HBOfBytes + 2)
 		A4 = ReadRawData(HBOfBytes + 3)
 		'Hex value is all of the four bytes put together
-		HexValue = Convert.ToInt32(CStr(Chr(A1) & Chr(A2) & Chr(A3) & Chr(A4)), 16)
+		HexValue = Convert.ToInt32(Chr(A1) & Chr(A2) & Chr(A3) & Chr(A4), 16)
 		'TP = 4 / ( ( Tick1*256 + Tick2 ) * 5.636*10^-7 )
-		TP = CDbl(((4 / (HexValue * (5.636 * (10 ^ -7))))))
-		TP = CDbl(Format$(CDbl(TP / 12), "0.0"))
+		TP = 4 / (HexValue * (5.636 * (10 ^ -7)))
+		TP = CDbl(Format$(TP / 12, "0.0"))
 		' Only results strictly between 29 and 250 are stored. Otherwise the previous speed
 		' and flag stay as they were. This sensor never raises ClubData, so readiness is
 		' reported only through Data_Ready_Lazer.
@@ -984,13 +984,12 @@ EntryPoint:="SendMessage")> _
 		' the reference book:
 		' [1] Jorgensen, T.P. Physics of Golf, 2nd ed. New York: Springer-Verlag,
 		'         1999.
-		Dim LoftAngleofClub As Double = 1.68 'in degrees
-		Dim GolfBallCoeffOfRest As Double = 1.62 'golf ball-steel plate between 1.5 to 1.7
+		Dim BallDiameterInches As Double = 1.68
+		Dim BallMassOunces As Double = 1.62
 		' Spin below 1 is raised to 1. Zero spin would make Bollard_Pull 0, then cs1 0, and
 		' the final division becomes 0 / Sin(0), giving NaN.
 		If bs < 1 Then bs = 1
 		Dim cs1 As Double = 0.0
-		Dim be As Double = 0.0
 		Dim bso As Double = 0.0
 		Dim aall As Double = 0.0
 		Dim alalt As Double = 0.0
@@ -1001,32 +1000,31 @@ EntryPoint:="SendMessage")> _
 		Dim m As Double
 		Dim Bollard_Pull As Double
 		Dim c1 As Double
-		Dim Ball_Force As Double
+		Dim Club_Speed As Double
 
 		' 1.68 / 2 / 12 = 0.07.
-		Dim Clubhead_Radius As Double = LoftAngleofClub / 2 / 12
+		Dim Ball_Radius As Double = BallDiameterInches / 2 / 12
 		' 1.62 / 16 / 32.174048 ≈ 0.003147.
-		Ball_Mass_Slugs = GolfBallCoeffOfRest / 16 / 32.174048
+		Ball_Mass_Slugs = BallMassOunces / 16 / 32.174048
 		' Grams to ounces to pounds, then divided by 32.174048. 200 g gives about 0.013705.
 		Club_Mass_Slugs = ClubMass / 28.349 / 16 / 32.174048
-		I = 0.4 * Ball_Mass_Slugs * Clubhead_Radius * Clubhead_Radius
+		I = 0.4 * Ball_Mass_Slugs * Ball_Radius * Ball_Radius
 
 		' sp × 3600 / 5280 turns ft/s into mph. Example: 150 ft/s is 102.27 mph, so m = 1 −
 		' 0.1125 = 0.8875.
 		m = (1 - (0.0011 * (sp * 3600) / 5280))
 		' 0.1047… is 2π / 60, turning rpm into rad/s. 2000 rpm gives 209.44.
 		Ycm = bs * 0.10471975511965967
-		Bollard_Pull = Ycm * I / Clubhead_Radius
+		Bollard_Pull = Ycm * I / Ball_Radius
 		' If Bollard_Pull exceeds the ball term, Sqrt of a negative Double returns NaN rather
 		' than throwing.
 		c1 = Math.Sqrt((Ball_Mass_Slugs * sp * (Ball_Mass_Slugs * sp)) - (Bollard_Pull * Bollard_Pull))
-		cs1 = (1 + m) * Bollard_Pull * ((1 / Club_Mass_Slugs) + (1 / (Ball_Mass_Slugs)) + Clubhead_Radius * Clubhead_Radius / I)
+		cs1 = (1 + m) * Bollard_Pull * ((1 / Club_Mass_Slugs) + (1 / (Ball_Mass_Slugs)) + Ball_Radius * Ball_Radius / I)
 		cs1 = cs1 / (c1 * ((1 / Club_Mass_Slugs) + (1 / Ball_Mass_Slugs)))
 		cs1 = Math.Atan(cs1) * 180 / 3.14159265358979
-		Ball_Force = Bollard_Pull * ((1 / Club_Mass_Slugs) + (1 / Ball_Mass_Slugs) + ((Clubhead_Radius * Clubhead_Radius) / I)) / Math.Sin((cs1 / 180) * 3.14159265358979)
-		bso = Ball_Force * 3600 / 5280
-		be = Ball_Force
-		Return be
+		Club_Speed = Bollard_Pull * ((1 / Club_Mass_Slugs) + (1 / Ball_Mass_Slugs) + ((Ball_Radius * Ball_Radius) / I)) / Math.Sin((cs1 / 180) * 3.14159265358979)
+		bso = Club_Speed * 3600 / 5280
+		Return Club_Speed
 	End Function
 
 	Public Property Set_Tmr_Reset_DataReady_Delay() As Integer

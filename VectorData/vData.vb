@@ -562,7 +562,7 @@ Imports SetJ
                 strSideSpin = Format(SideSpin / 60, "0000.0")
             End If
             '***********************START OF BALL PACKET**************************
-            Dim MesePacket As String = Chr(2) + strBallSpeed + strLaunchAngle + strSideAngle + strBackFrontSpin + strSideSpin
+            Dim BallPacket As String = Chr(2) + strBallSpeed + strLaunchAngle + strSideAngle + strBackFrontSpin + strSideSpin
 
             SumCheck = 0
             i = 0
@@ -570,8 +570,8 @@ Imports SetJ
             HighDecPack = 0
             ' The checksum is the sum of the character codes of every character so far, including
             ' the leading Chr(2).
-            For i = 1 To Len(MesePacket)
-                SumCheck = SumCheck + Asc(Mid(MesePacket, i, 1))
+            For i = 1 To Len(BallPacket)
+                SumCheck = SumCheck + Asc(Mid(BallPacket, i, 1))
             Next i
 
 
@@ -580,7 +580,7 @@ Imports SetJ
             HighDecPack = Int(SumCheck / 256)
             lowDecPack = Int(((SumCheck / 256) - HighDecPack) * 256)
             ' Trailer order is low byte, high byte, then carriage return (Chr(13)).
-            MesePacket = MesePacket + ChrW(lowDecPack) + ChrW(HighDecPack) + Chr(13)
+            BallPacket = BallPacket + ChrW(lowDecPack) + ChrW(HighDecPack) + Chr(13)
 
             'Save COM Parameters
             SendPort.PortName = ComPortLinks
@@ -598,7 +598,7 @@ Imports SetJ
 
             If SendPort.IsOpen Then
                 Try
-                    SendPort.Write(MesePacket)
+                    SendPort.Write(BallPacket)
                 Finally
                     SendPort.Close()
                 End Try
@@ -674,10 +674,10 @@ Imports SetJ
     End Property
     Public Property VectorDataActive() As Boolean
         Get
-            Return vMem.disable
+            Return vMem.PollEnabled
         End Get
         Set(ByVal Value As Boolean)
-            vMem.disable = Value
+            vMem.PollEnabled = Value
         End Set
     End Property
     Public ReadOnly Property SerialNumber() As String
@@ -694,7 +694,7 @@ Imports SetJ
     Public ReadOnly Property Connected() As Boolean
         Get
             vMem.UpdateDataFromvpProcess()
-            Connected = IIf(vMem.VectorProMem.connected = 1, True, False)
+            Connected = IIf(vMem.VectorProMem.connected = VectorProLink.Connect.VP_CONNECTED, True, False)
         End Get
 
     End Property
@@ -1023,7 +1023,7 @@ Imports SetJ
                 ss = "Center"
             End If
 
-            Return CInt(Math.Abs(CInt(tStr))) & " rpm  " & ss
+            Return Math.Abs(CInt(tStr)) & " rpm  " & ss
         End Get
 
 
@@ -1230,9 +1230,7 @@ Imports SetJ
         '            key ( variable)
         'Returns: Value of keyname
         '****
-        Dim KeyValue As String
-        KeyValue = INIReader.GetIniKeyValue(iniFilePath, category, key, "")
-        Return KeyValue
+        Return INIReader.GetIniKeyValue(iniFilePath, category, key, "")
     End Function
 
     Public Function iniSetKeyValue(ByVal iniFilePath As String, ByVal category As String, _
@@ -1245,9 +1243,7 @@ Imports SetJ
         '            value (What to write inikey = value)
         'Returns: Value of written successfully
         '****
-        Dim bStatus As Boolean
-        bStatus = INIReader.WriteIniKeyValue(iniFilePath, category, key, value)
-        Return bStatus
+        Return INIReader.WriteIniKeyValue(iniFilePath, category, key, value)
 
     End Function
 
@@ -1475,7 +1471,7 @@ Imports SetJ
                 vMem.VectorProMem.result = 0                        ' command accepted!
                 vMem.VectorProAction(Command, Param1, Param2, LoadPathFile)
                 ' SendMessage blocks until the engine window has handled the check message.
-                SendMessage(vp_Hwnd, vMem.vpMsgPtr, 0, vpStatus.VP_COMMAND_CHECK)
+                SendMessage(vp_Hwnd, vMem.vpMsgId, 0, vpStatus.VP_COMMAND_CHECK)
             End If
 
         End If
@@ -1706,10 +1702,9 @@ Imports SetJ
             VectorProAction(vpCmd.VP_CMD_SHOW, 0, 0, "")
             ' 1 is SW_SHOWNORMAL.
             ShowWindow(vp_Hwnd, 1)
-            Dim TempStr As String = "Vector Pro Advanced Mode"
             ' Sets the detached window's title through WM_SETTEXT, using the ANSI form of
             ' SendMessage.
-            SendMessageStr(vp_Hwnd, WM_SETTEXT, 0, TempStr)
+            SendMessageStr(vp_Hwnd, WM_SETTEXT, 0, "Vector Pro Advanced Mode")
 
         End If
 
