@@ -4,12 +4,8 @@ Imports C1.Win.C1FlexGrid
 Imports Leadtools
 Imports Leadtools.Codecs
 Imports Leadtools.WinForms
-Imports VectorData.clsDB
 Imports System.Runtime.InteropServices
 Imports System.IO
-Imports CustomExtensions.TimeExtensions
-Imports VectorPro.Utilities
-Imports VectorPro.Statistics
 Imports System.ComponentModel
 Imports System.Windows
 Imports System.Media
