@@ -64,8 +64,8 @@ Partial Public Class Form1
         vd.Language = CurrLanguage
         vd.Engine_Start(vpProcessPath & "\vpProcess.exe", panEngine.Handle)
         ' Blocks the calling thread and polls once a second. It returns only after vp_Status
-        ' differs from 8197, so weather reaches the engine only after that.
-        Do Until vd.vp_Status <> 8197
+        ' differs from VP_OPS_FOCUS_MODE, so weather reaches the engine only after that.
+        Do Until vd.vp_Status <> vData.vpStatus.VP_OPS_FOCUS_MODE
             System.Threading.Thread.Sleep(1000)
         Loop
         SetWeatherMemory()

@@ -122,7 +122,7 @@ Partial Public Class Form1
         profileFitting.ShowTopSideViewImages()
     End Sub
     Private Sub SinglePlotInstruction(ballSpeed As Double, launchAngle As Double, backSpin As Double, sideSpin As Double, sideAngle As Double, ballColor As Color)
-        ProfileInstruction.AdjTopViewHeight = 20
+        ProfileInstruction.AdjTopViewHeight = Y_DistAboveField
         ProfileInstruction.SetBaseImages()
         ProfileInstruction.PlotBallFlight(ballSpeed, launchAngle, backSpin, sideSpin, sideAngle, Color.Yellow)
         ProfileInstruction.SavePlotImages()

@@ -27,7 +27,7 @@ Partial Public Class Form1
 
         ' This check must stay ahead of the general saved-session exit below; otherwise a 303
         ' while a saved session is open would be dropped without showing the message.
-        If ViewingSavedSession = True And msg = 303 Then ' tried to impact for saved session so show message
+        If ViewingSavedSession = True And msg = VectorData.vData.vpStatus.VP_OPS_ANALYSIS_COMPLETE Then ' tried to impact for saved session so show message
             frm.ShowDialog(Me)
             Exit Sub
         End If
@@ -55,7 +55,7 @@ Partial Public Class Form1
 
         With vd
             Select Case msg
-                Case &H12D ' 301 Tee Off
+                Case VectorData.vData.vpStatus.VP_OPS_TEE_OFF
                     ' This flag is cleared before the zoom and two-click exits, so it is cleared
                     ' on every tee-off.
                     Club_Sensor.Set_Tmr_Reset_DataReady = False
@@ -92,7 +92,7 @@ Partial Public Class Form1
                     End If
                     If ShowMsg Then fd.AddMsg("Tee Off")
 
-                Case &H12E ' 302 Terminated
+                Case VectorData.vData.vpStatus.VP_OPS_ANALYSIS_TERMINATED
                     Club_Sensor.Reset_All_DataReady_Flags()
                     VideoReady = False
                     If ZoomFlag = True Then Exit Sub
@@ -119,7 +119,7 @@ Partial Public Class Form1
                     lmsgTerminated2.BringToFront()
                     If ShowMsg Then fd.AddMsg("Analysis Terminated")
 
-                Case &H12F ' 303 Impact Data Ready
+                Case VectorData.vData.vpStatus.VP_OPS_ANALYSIS_COMPLETE
                     ' A value of -1 makes GetClubInformation work out club speed itself. Any other
                     ' value is used as the measured club speed.
                     Dim testD As Double = -1 ' need to know if passed in value or routine should do calc

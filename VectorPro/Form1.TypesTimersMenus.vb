@@ -296,21 +296,21 @@ Partial Public Class Form1
             showProductionOnly = True
             vd.VectorProAction(vd.vpCmd.VP_CMD_SHOW_PRODCON, 0, 0, "")
             If vd.vpHwnd Then vd.SetVpParent(0)
-            vd.VectorProAction(4101, 0, 0, "")
+            vd.VectorProAction(vd.vpCmd.VP_CMD_SHOW, 0, 0, "")
             vd.ShowWindow(vd.vpHwnd, 1)
             bodystring = "Vector Pro Production Mode"
 
-            ' Message 12 is WM_SETTEXT, which sets the detached engine window's caption.
-            vd.SendMessageStr(vd.vpHwnd, 12, 0, bodystring)
+            ' WM_SETTEXT sets the detached engine window's caption.
+            vd.SendMessageStr(vd.vpHwnd, vd.WM_SETTEXT, 0, bodystring)
         End If
         If Val(INI.GetIniKeyValue(vpProcessPath & "\" & vpINIFile, "Setup", "ServiceCenterControls", "0")) = 1 Then
             showProductionOnly = True
             vd.VectorProAction(vd.vpCmd.vpAutoService, 0, 0, "")
             If vd.vpHwnd Then vd.SetVpParent(0)
-            vd.VectorProAction(4101, 0, 0, "")
+            vd.VectorProAction(vd.vpCmd.VP_CMD_SHOW, 0, 0, "")
             vd.ShowWindow(vd.vpHwnd, 1)
             bodystring = "Vector Pro Service Center Mode"
-            vd.SendMessageStr(vd.vpHwnd, 12, 0, bodystring)
+            vd.SendMessageStr(vd.vpHwnd, vd.WM_SETTEXT, 0, bodystring)
         End If
         ' The advanced engine view opens only when neither special mode was switched on.
         If showProductionOnly = False Then
@@ -378,10 +378,10 @@ Partial Public Class Form1
     Private Sub ts_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ts.MouseDown
         If e.Button = Windows.Forms.MouseButtons.Left Then
             ReleaseCapture()
-            ' wParam 2 is HTCAPTION, so Windows treats a left press on the tool strip as a press
+            ' With HTCAPTION, Windows treats a left press on the tool strip as a press
             ' on the title bar and drags the borderless form. ReleaseCapture must come first, or
             ' the tool strip keeps the mouse capture and the move never starts.
-            SendMessage(Me.Handle.ToInt32(), WM_NCLBUTTONDOWN, 2, 0)
+            SendMessage(Me.Handle.ToInt32(), WM_NCLBUTTONDOWN, HTCAPTION, 0)
 
         End If
     End Sub
