@@ -479,7 +479,7 @@ Partial Public Class Form1
     '************************************ show Help Start
     Private Sub ShowHelp()
         ' Only "Japanese" selects the Japanese guide. Every other language uses the English one.
-        If CStr(CurrLanguage) = "Japanese" Then
+        If CurrLanguage = "Japanese" Then
             ' Dir returns an empty string when the file is missing, so Len is 0 and the message is
             ' shown.
             If Len(Dir(Application.StartupPath & "\VectorPro User Guide - Japanese.pdf")) Then

@@ -129,14 +129,14 @@ Partial Public Class Form1
                     txtBackSpin.Text = .GetData(ROW_NBR, "BackSpin")
                     txtSideSpin.Text = .GetData(ROW_NBR, "SideSpin")
                     txtSideAngle.Text = .GetData(ROW_NBR, "SideAngle")
-                    DoAnalysis(Convert(.GetData(ROW_NBR, "BallSpeed"), UnitType.Speed, True), .GetData(ROW_NBR, "LaunchAngle"), .GetData(ROW_NBR, "BackSpin"), .GetData(ROW_NBR, "SideSpin"), .GetData(ROW_NBR, "SideAngle"), .GetData(ROW_NBR, "Total"), CDbl(Val(.GetData(ROW_NBR, "Offline"))))
+                    DoAnalysis(Convert(.GetData(ROW_NBR, "BallSpeed"), UnitType.Speed, True), .GetData(ROW_NBR, "LaunchAngle"), .GetData(ROW_NBR, "BackSpin"), .GetData(ROW_NBR, "SideSpin"), .GetData(ROW_NBR, "SideAngle"), .GetData(ROW_NBR, "Total"), Val(.GetData(ROW_NBR, "Offline")))
                 Else
                     txtBallSpeed.Text = Format(.GetData(1, "BallSpeed"), "0.0")
                     txtLaunch.Text = .GetData(1, "LaunchAngle")
                     txtBackSpin.Text = .GetData(1, "BackSpin")
                     txtSideSpin.Text = .GetData(1, "SideSpin")
                     txtSideAngle.Text = .GetData(1, "SideAngle")
-                    DoAnalysis(Convert(.GetData(1, "BallSpeed"), UnitType.Speed, True), CDbl(Val(.GetData(1, "LaunchAngle"))), CDbl(Val(.GetData(1, "BackSpin"))), CDbl(Val(.GetData(1, "SideSpin"))), CDbl(Val(.GetData(1, "SideAngle"))), CDbl(Val(.GetData(1, "Total"))), CDbl(Val(.GetData(1, "Offline"))))
+                    DoAnalysis(Convert(.GetData(1, "BallSpeed"), UnitType.Speed, True), Val(.GetData(1, "LaunchAngle")), Val(.GetData(1, "BackSpin")), Val(.GetData(1, "SideSpin")), Val(.GetData(1, "SideAngle")), Val(.GetData(1, "Total")), Val(.GetData(1, "Offline")))
                 End If
             End If
         End With
@@ -200,18 +200,18 @@ Partial Public Class Form1
 
             ' Slot 0 holds the averages, and the shots occupy slots 1 to CurrentShortNbr.
             For I = 1 To CurrentShortNbr
-                ballspeedAvg += CDbl(Val(sShotData(I).ballspeed))
-                clubspeedAvg += CDbl(Val(sShotData(I).clubspeed))
-                launchAngleAvg += CDbl(Val(sShotData(I).launchAngle))
-                backspinAvg += CDbl(Val(sShotData(I).backSpin))
-                sideSpinAvg += CDbl(Val(sShotData(I).sideSpin))
-                sideAngleAvg += CDbl(Val(sShotData(I).sideAngle))
-                TotalDistAvg += CDbl(Val(sShotData(I).TotalDist))
+                ballspeedAvg += Val(sShotData(I).ballspeed)
+                clubspeedAvg += Val(sShotData(I).clubspeed)
+                launchAngleAvg += Val(sShotData(I).launchAngle)
+                backspinAvg += Val(sShotData(I).backSpin)
+                sideSpinAvg += Val(sShotData(I).sideSpin)
+                sideAngleAvg += Val(sShotData(I).sideAngle)
+                TotalDistAvg += Val(sShotData(I).TotalDist)
                 ' Unlike the other fields, carryDist goes to CDbl without Val, so a non-numeric
                 ' value throws and ends up in the Catch below.
                 carryDistAvg += CDbl(sShotData(I).carryDist)
-                carryOfflineAvg += CDbl(Val(sShotData(I).carryOffline))
-                scoreAvg += CDbl(Val(sShotData(I).score))
+                carryOfflineAvg += Val(sShotData(I).carryOffline)
+                scoreAvg += Val(sShotData(I).score)
             Next
             sShotData(0).ballspeed = Format(Convert(ballspeedAvg, UnitType.Speed, False) / CurrentShortNbr, "#.0")
             sShotData(0).clubspeed = Format(Convert(clubspeedAvg, UnitType.Speed, False) / CurrentShortNbr, "#.0")

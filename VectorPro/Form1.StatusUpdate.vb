@@ -165,7 +165,7 @@ Partial Public Class Form1
                         lShotCnt.Text = CStr(CurrentShortNbr)
                     End If
                     ' Put data in table for Session_shots table
-                    insertShotData(uNameID, CurrSessionName, IIf(lClubTag = "1", "vls", lClubTag), Val(lShotCnt.Text), "None", testD, Val(vd.BallSpeedFPS), Val(vd.BallVerticalAngle), vd.BallBackSpin, vd.BallTotalSpin, vd.BallSideSpin, Val(Val(vd.FlightCarryDRft)), vd.BallSideAngle, Val(vd.FlightCarryOLft), vd.FlightFlightTime, vd.FlightMaxHeight, "feet", score, weHave, lLessonTag, currVisual, vd.ClubAngleOfAttack, vd.ClubPathAngle, vd.ClubFaceAngle, Val(vd.FlightTotalDRft), Val(vd.FlightTotalOLft), annVideoFileName, annFlagFileName, Val(vd.ClubEffectiveLoft), Val(vd.FlightRollft), Val(vd.BallDescendingAngle), TwoClick)
+                    insertShotData(uNameID, CurrSessionName, IIf(lClubTag = "1", "vls", lClubTag), Val(lShotCnt.Text), "None", testD, Val(vd.BallSpeedFPS), Val(vd.BallVerticalAngle), vd.BallBackSpin, vd.BallTotalSpin, vd.BallSideSpin, Val(vd.FlightCarryDRft), vd.BallSideAngle, Val(vd.FlightCarryOLft), vd.FlightFlightTime, vd.FlightMaxHeight, "feet", score, weHave, lLessonTag, currVisual, vd.ClubAngleOfAttack, vd.ClubPathAngle, vd.ClubFaceAngle, Val(vd.FlightTotalDRft), Val(vd.FlightTotalOLft), annVideoFileName, annFlagFileName, Val(vd.ClubEffectiveLoft), Val(vd.FlightRollft), Val(vd.BallDescendingAngle), TwoClick)
                     ' Place Data on Screen
                     If CurrLanguage <> "Japanese" Then
                         ' Goldenrod marks a club speed that was calculated rather than measured by
