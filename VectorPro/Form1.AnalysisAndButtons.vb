@@ -232,8 +232,6 @@ Partial Public Class Form1
         ' picNav stays disabled while the panels are switched and is re-enabled at the end.
         picNav.Enabled = False
 
-        Dim currW As New VectorProfile
-
         Dim i As Integer
 
         If mode Then

@@ -231,14 +231,13 @@ Err_Handler:
     Friend Sub SetDisplayValues()
 
         Dim tmpSpeed As Double
-        Dim tmpvData As vData = vd
 
         ' "--" means no shot is counted, so nothing is updated.
         If lShotCnt.Text = "--" Then
             Return
         End If
 
-        With tmpvData
+        With vd
 
             ' A distUnit other than these three leaves the distance labels and Tag as they were.
             Select Case distUnit

@@ -48,7 +48,6 @@ Partial Public Class Form1
 
         Dim weHave As String = ""
         Dim annFlagFileName As String = ""
-        Dim cProfile As New VectorProfile
         Dim score As String = ""
         Dim savedMsg As frmMsg
         Dim cnt As Integer

@@ -477,7 +477,6 @@ Partial Public Class Form1
     Friend Sub resetGrid()
 
         Dim gridRowCnt, cc, rrr As Integer
-        Dim sNothing As String
         Dim grayBackColor As C1.Win.C1FlexGrid.CellStyle
 
         ' Row 0 is the header. Row 1 is removed until only the header remains.
@@ -494,11 +493,9 @@ Partial Public Class Form1
         grayBackColor.BackColor = Color.White
         grayBackColor.ForeColor = Color.Black
 
-        sNothing = ""
         ' Clears and paints white rows 1–15 and columns 1–13 of grdAnal.
         For cc = 1 To 13
             For rrr = 1 To 15
-                sNothing = ""
                 grdAnal.SetCellStyle(rrr, cc, grayBackColor)
                 grdAnal.SetData(rrr, cc, Nothing, True)
             Next
