@@ -121,16 +121,16 @@ Partial Public Class Form1
         Roll = Convert(Roll * 3, UnitType.Distance, False)
 
         'Loop through table to find the shot
-        For SpinRow = 1 To 13
-            For LaunchColumn = 1 To 15
-                If SpinRow = 1 Then
-                    ' In this loop SpinRow indexes grid columns, whose row-0 headings are launch
-                    ' angles, and LaunchColumn indexes grid rows, whose column-0 headings are spin
-                    ' rates. SpinRow runs 1 to 13, which covers the 13 launch headings, and
-                    ' LaunchColumn runs 1 to 15, which covers the 15 spin headings.
-                    Call profileFitting.FlyBall(ballSpeed, grdAnal.GetData(0, SpinRow), grdAnal.GetData(LaunchColumn, 0), sideSpin, sideAngle, False) 'Call the simulator to get values
+        For LaunchColumn = 1 To 13
+            For SpinRow = 1 To 15
+                If LaunchColumn = 1 Then
+                    ' In this loop LaunchColumn indexes grid columns, whose row-0 headings are launch
+                    ' angles, and SpinRow indexes grid rows, whose column-0 headings are spin
+                    ' rates. LaunchColumn runs 1 to 13, which covers the 13 launch headings, and
+                    ' SpinRow runs 1 to 15, which covers the 15 spin headings.
+                    Call profileFitting.FlyBall(ballSpeed, grdAnal.GetData(0, LaunchColumn), grdAnal.GetData(SpinRow, 0), sideSpin, sideAngle, False) 'Call the simulator to get values
                 Else
-                    Call profileFitting.FlyBall(ballSpeed, grdAnal.GetData(0, SpinRow), grdAnal.GetData(LaunchColumn, 0), sideSpin, sideAngle, False) 'Call the simulator to get values
+                    Call profileFitting.FlyBall(ballSpeed, grdAnal.GetData(0, LaunchColumn), grdAnal.GetData(SpinRow, 0), sideSpin, sideAngle, False) 'Call the simulator to get values
 
                 End If
 
@@ -152,38 +152,38 @@ Partial Public Class Form1
                         ' red, and higher is green.
                         Select Case carry1
                             Case Is < (d - 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs2)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs2)
 
                             Case Is > (d + 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs3)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs3)
 
                             Case Else
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs)
                         End Select
 
-                        grdAnal.SetData(LaunchColumn, SpinRow, carry1, True)
+                        grdAnal.SetData(SpinRow, LaunchColumn, carry1, True)
 
 
                     Case "Total", My.Resources.JapaneseRes.Total
                         Select Case total1
                             Case Is < (t - 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs2)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs2)
                             Case Is > (t + 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs3)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs3)
                             Case Else
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs)
                         End Select
-                        grdAnal.SetData(LaunchColumn, SpinRow, total1, True)
+                        grdAnal.SetData(SpinRow, LaunchColumn, total1, True)
                     Case "Roll", My.Resources.JapaneseRes.Roll
                         Select Case roll1
                             Case Is < (Roll - 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs2)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs2)
                             Case Is > (Roll + 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs3)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs3)
                             Case Else
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs)
                         End Select
-                        grdAnal.SetData(LaunchColumn, SpinRow, roll1, True)
+                        grdAnal.SetData(SpinRow, LaunchColumn, roll1, True)
                 End Select
 
                 If Not done Then
@@ -192,21 +192,21 @@ Partial Public Class Form1
                     ' as the match. The yellow cell is then moved back one column and/or one row
                     ' when the previous heading is closer to the measured value. This happens only
                     ' once per call.
-                    If grdAnal.GetData(0, SpinRow) >= launchAngle And grdAnal.GetData(LaunchColumn, 0) >= backSpin Then
-                        leftLaunch = grdAnal.GetData(0, SpinRow) - launchAngle
-                        rightLaunch = Math.Abs(grdAnal.GetData(0, SpinRow - 1) - launchAngle)
-                        upperSpin = grdAnal.GetData(LaunchColumn, 0) - backSpin
-                        lowerSpin = Math.Abs(grdAnal.GetData(LaunchColumn - 1, 0) - backSpin)
+                    If grdAnal.GetData(0, LaunchColumn) >= launchAngle And grdAnal.GetData(SpinRow, 0) >= backSpin Then
+                        leftLaunch = grdAnal.GetData(0, LaunchColumn) - launchAngle
+                        rightLaunch = Math.Abs(grdAnal.GetData(0, LaunchColumn - 1) - launchAngle)
+                        upperSpin = grdAnal.GetData(SpinRow, 0) - backSpin
+                        lowerSpin = Math.Abs(grdAnal.GetData(SpinRow - 1, 0) - backSpin)
 
                         If leftLaunch > rightLaunch Then
-                            hitCol = SpinRow - 1
+                            hitCol = LaunchColumn - 1
                         Else
-                            hitCol = SpinRow
+                            hitCol = LaunchColumn
                         End If
                         If upperSpin > lowerSpin Then
-                            hitRow = LaunchColumn - 1
+                            hitRow = SpinRow - 1
                         Else
-                            hitRow = LaunchColumn
+                            hitRow = SpinRow
                         End If
 
                         ' This stops the highlight from landing on the spin-heading row.
