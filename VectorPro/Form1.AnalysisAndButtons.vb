@@ -22,9 +22,9 @@ Partial Public Class Form1
         Dim d As Double
         Dim t As Double
         Dim Roll As Double
-        Dim flightValue4 As Double
-        Dim flightValue6 As Double
-        Dim flightValue7 As Double
+        Dim totalOffline As Double
+        Dim maxAltitude As Double
+        Dim flightTime As Double
         Dim hitRow As Integer
         Dim hitCol As Integer
 
@@ -40,7 +40,7 @@ Partial Public Class Form1
 
         'Calculate orginal carry and total
 
-        Call profileFitting.GetFlight(d, v, t, flightValue4, Roll, flightValue6, flightValue7)
+        Call profileFitting.GetFlight(d, v, t, totalOffline, Roll, maxAltitude, flightTime)
         ' The baseline flight is read before the loop because each FlyBall call in the loop is
         ' followed by its own GetFlight. Any later read would return a table cell's flight instead
         ' of the shot's.
@@ -57,12 +57,12 @@ Partial Public Class Form1
 
         'Populate the spinrate row heading
         Dim bsStart As Integer
-        Dim NumIterations As Integer
+        Dim bsMin As Integer
         Dim j As Integer
         Dim interval As Integer
 
         bsStart = 500
-        NumIterations = 0
+        bsMin = 0
         interval = 250
 
         ' Rounds backspin down to a multiple of 500 and then steps 7 intervals of 250 lower. For
@@ -73,7 +73,7 @@ Partial Public Class Form1
 
         ' Keeps the spin headings from going negative. For example, a backspin of 1200 would give
         ' -1250, which is raised to 0, so that table runs from 0 to 3500.
-        If bsStart < NumIterations Then bsStart = NumIterations
+        If bsStart < bsMin Then bsStart = bsMin
 
         j = 1
         While j < 16
@@ -82,25 +82,25 @@ Partial Public Class Form1
             j += 1
         End While
 
-        Dim cs As CellStyle
-        Dim cs2 As CellStyle
-        Dim cs3 As CellStyle
-        Dim cs4 As CellStyle
-        cs2 = grdAnal.Styles.Add("Red")
-        cs2.BackColor = Color.Red
-        cs2.ForeColor = Color.White
+        Dim csBlack As CellStyle
+        Dim csRed As CellStyle
+        Dim csGreen As CellStyle
+        Dim csYellow As CellStyle
+        csRed = grdAnal.Styles.Add("Red")
+        csRed.BackColor = Color.Red
+        csRed.ForeColor = Color.White
 
-        cs = grdAnal.Styles.Add("Black")
-        cs.BackColor = Color.Black
-        cs.ForeColor = Color.White
+        csBlack = grdAnal.Styles.Add("Black")
+        csBlack.BackColor = Color.Black
+        csBlack.ForeColor = Color.White
 
-        cs3 = grdAnal.Styles.Add("Green")
-        cs3.BackColor = Color.LimeGreen
-        cs3.ForeColor = Color.White
+        csGreen = grdAnal.Styles.Add("Green")
+        csGreen.BackColor = Color.LimeGreen
+        csGreen.ForeColor = Color.White
 
-        cs4 = grdAnal.Styles.Add("Yellow")
-        cs4.BackColor = Color.Yellow
-        cs4.ForeColor = Color.Black
+        csYellow = grdAnal.Styles.Add("Yellow")
+        csYellow.BackColor = Color.Yellow
+        csYellow.ForeColor = Color.Black
 
         Dim done As Boolean = False
         Dim LaunchColumn As Integer
@@ -135,7 +135,7 @@ Partial Public Class Form1
                 End If
 
 
-                Call profileFitting.GetFlight(carry1, v, total1, flightValue4, roll1, flightValue6, flightValue7)
+                Call profileFitting.GetFlight(carry1, v, total1, totalOffline, roll1, maxAltitude, flightTime)
 
                 'Convert simulator values to UOM
                 carry1 = Convert(carry1 * 3, UnitType.Distance, False)
@@ -152,13 +152,13 @@ Partial Public Class Form1
                         ' red, and higher is green.
                         Select Case carry1
                             Case Is < (d - 1)
-                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs2)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csRed)
 
                             Case Is > (d + 1)
-                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs3)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csGreen)
 
                             Case Else
-                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csBlack)
                         End Select
 
                         grdAnal.SetData(SpinRow, LaunchColumn, carry1, True)
@@ -167,21 +167,21 @@ Partial Public Class Form1
                     Case "Total", My.Resources.JapaneseRes.Total
                         Select Case total1
                             Case Is < (t - 1)
-                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs2)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csRed)
                             Case Is > (t + 1)
-                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs3)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csGreen)
                             Case Else
-                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csBlack)
                         End Select
                         grdAnal.SetData(SpinRow, LaunchColumn, total1, True)
                     Case "Roll", My.Resources.JapaneseRes.Roll
                         Select Case roll1
                             Case Is < (Roll - 1)
-                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs2)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csRed)
                             Case Is > (Roll + 1)
-                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs3)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csGreen)
                             Case Else
-                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, cs)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csBlack)
                         End Select
                         grdAnal.SetData(SpinRow, LaunchColumn, roll1, True)
                 End Select
@@ -211,7 +211,7 @@ Partial Public Class Form1
 
                         ' This stops the highlight from landing on the spin-heading row.
                         If hitRow = 0 Then hitRow = 1
-                        grdAnal.SetCellStyle(hitRow, hitCol, cs4)
+                        grdAnal.SetCellStyle(hitRow, hitCol, csYellow)
                         done = True
                     End If
                 End If
