@@ -322,10 +322,10 @@ Partial Public Class Form1
 
             uNameID = -1
 
-            Dim displayArray As String
-            displayArray = Trim(INI.GetIniKeyValue(VectorProINI, "PracticeMonitor", "MonitorNbr", ""))
+            Dim monitorNbr As String
+            monitorNbr = Trim(INI.GetIniKeyValue(VectorProINI, "PracticeMonitor", "MonitorNbr", ""))
             ' Values other than blank, OFF, 1 or 2 leave the button text unchanged.
-            Select Case displayArray
+            Select Case monitorNbr
                 Case "", "OFF"
                     butScr.Text = "OFF"
                 Case "1"

@@ -46,7 +46,7 @@ Partial Public Class Form1
             lmsgTerminated2.Tag = 0
         End If
 
-        Dim weHave As String = ""
+        Dim videoFileName As String = ""
         Dim annFlagFileName As String = ""
         Dim score As String = ""
         Dim savedMsg As frmMsg
@@ -121,15 +121,15 @@ Partial Public Class Form1
                 Case VectorData.vData.vpStatus.VP_OPS_ANALYSIS_COMPLETE
                     ' A value of -1 makes GetClubInformation work out club speed itself. Any other
                     ' value is used as the measured club speed.
-                    Dim testD As Double = -1 ' need to know if passed in value or routine should do calc
+                    Dim clubSpeedFPS As Double = -1 ' need to know if passed in value or routine should do calc
 
                     If Club_Sensor.DataReady_Lazer = False Then
-                        vd.GetClubInformation(vd.BallSpeedFPS, vd.BallVerticalAngle, vd.BallBackSpin, vd.BallSideSpin, Val(vd.BallSideAngle), testD)
+                        vd.GetClubInformation(vd.BallSpeedFPS, vd.BallVerticalAngle, vd.BallBackSpin, vd.BallSideSpin, Val(vd.BallSideAngle), clubSpeedFPS)
                     Else
                         ' The laser speed is rounded to one decimal through a string, e.g. 95.46
                         ' becomes "95.5", which becomes 95.5.
-                        testD = Format(Club_Sensor.ClubSpeedLazerFPS, "0.0")
-                        vd.GetClubInformation(vd.BallSpeedFPS, vd.BallVerticalAngle, vd.BallBackSpin, vd.BallSideSpin, Val(vd.BallSideAngle), testD)
+                        clubSpeedFPS = Format(Club_Sensor.ClubSpeedLazerFPS, "0.0")
+                        vd.GetClubInformation(vd.BallSpeedFPS, vd.BallVerticalAngle, vd.BallBackSpin, vd.BallSideSpin, Val(vd.BallSideAngle), clubSpeedFPS)
                     End If
 
                     SetBallErrorMsg()
@@ -164,7 +164,7 @@ Partial Public Class Form1
                         lShotCnt.Text = CStr(CurrentShortNbr)
                     End If
                     ' Put data in table for Session_shots table
-                    insertShotData(uNameID, CurrSessionName, IIf(lClubTag = "1", "vls", lClubTag), Val(lShotCnt.Text), "None", testD, Val(vd.BallSpeedFPS), Val(vd.BallVerticalAngle), vd.BallBackSpin, vd.BallTotalSpin, vd.BallSideSpin, Val(vd.FlightCarryDRft), vd.BallSideAngle, Val(vd.FlightCarryOLft), vd.FlightFlightTime, vd.FlightMaxHeight, "feet", score, weHave, lLessonTag, currVisual, vd.ClubAngleOfAttack, vd.ClubPathAngle, vd.ClubFaceAngle, Val(vd.FlightTotalDRft), Val(vd.FlightTotalOLft), annVideoFileName, annFlagFileName, Val(vd.ClubEffectiveLoft), Val(vd.FlightRollft), Val(vd.BallDescendingAngle), TwoClick)
+                    insertShotData(uNameID, CurrSessionName, IIf(lClubTag = "1", "vls", lClubTag), Val(lShotCnt.Text), "None", clubSpeedFPS, Val(vd.BallSpeedFPS), Val(vd.BallVerticalAngle), vd.BallBackSpin, vd.BallTotalSpin, vd.BallSideSpin, Val(vd.FlightCarryDRft), vd.BallSideAngle, Val(vd.FlightCarryOLft), vd.FlightFlightTime, vd.FlightMaxHeight, "feet", score, videoFileName, lLessonTag, currVisual, vd.ClubAngleOfAttack, vd.ClubPathAngle, vd.ClubFaceAngle, Val(vd.FlightTotalDRft), Val(vd.FlightTotalOLft), annVideoFileName, annFlagFileName, Val(vd.ClubEffectiveLoft), Val(vd.FlightRollft), Val(vd.BallDescendingAngle), TwoClick)
                     ' Place Data on Screen
                     If CurrLanguage <> "Japanese" Then
                         ' Goldenrod marks a club speed that was calculated rather than measured by
@@ -228,7 +228,7 @@ Partial Public Class Form1
                     sShotData(Val(lShotCnt.Text)).carryOffline = vd.FlightCarryOLft
                     sShotData(Val(lShotCnt.Text)).flightTime = vd.FlightFlightTime
 
-                    sShotData(Val(lShotCnt.Text)).clubspeed = CStr(testD)
+                    sShotData(Val(lShotCnt.Text)).clubspeed = CStr(clubSpeedFPS)
                     sShotData(Val(lShotCnt.Text)).clubspeed_Calculated = IIf(Club_Sensor.DataReady_Lazer = False, True, False)
 
                     sShotData(Val(lShotCnt.Text)).effectiveLaunchAngle = vd.ClubEffectiveLoft
@@ -244,10 +244,10 @@ Partial Public Class Form1
                     sShotData(Val(lShotCnt.Text)).roll = Val(vd.FlightRollft)
                     sShotData(Val(lShotCnt.Text)).TotalDist = vd.FlightTotalDRft
                     sShotData(Val(lShotCnt.Text)).TotalOffLine = vd.FlightTotalOLft
-                    sShotData(Val(lShotCnt.Text)).videoFile = StudentPath & "\" & weHave
+                    sShotData(Val(lShotCnt.Text)).videoFile = StudentPath & "\" & videoFileName
                     ' The name is kept up to and including its first dot, then "bmp" is added,
                     ' e.g. "shot12.avi" becomes "shot12.bmp". A name with no dot gives just "bmp".
-                    sShotData(Val(lShotCnt.Text)).BallFile = StudentPath & "\" & Mid(weHave, 1, InStr(weHave, ".")) & "bmp"
+                    sShotData(Val(lShotCnt.Text)).BallFile = StudentPath & "\" & Mid(videoFileName, 1, InStr(videoFileName, ".")) & "bmp"
                     sShotData(Val(lShotCnt.Text)).AnnotationVideoFile = annVideoFileName
                     sShotData(Val(lShotCnt.Text)).AnnotationFlagFile = annFlagFileName
                     sShotData(Val(lShotCnt.Text)).clubPath = vd.ClubPathAngle
@@ -279,7 +279,7 @@ Partial Public Class Form1
                         sShotData(Val(lShotCnt.Text)).shotNbr = cnt
                     End If
 
-                    AddRow(txtItem.Text, cnt, Val(score), Convert(Val(vd.BallSpeedFPS), UnitType.Speed, False), Val(vd.BallVerticalAngle), Val(vd.BallTotalSpin), Val(vd.BallBackSpin), Val(vd.BallSideSpin), Val(vd.BallSideAngle), Convert(Val(testD), UnitType.Speed, False), Convert(Val(vd.FlightCarryDRft), UnitType.Distance, False), Convert(Val(vd.FlightCarryOLft), UnitType.Distance, False), Val(vd.FlightFlightTime), Convert(Val(vd.FlightTotalDRft), UnitType.Distance, False), Format(Convert(Val(vd.FlightMaxHeight), UnitType.Distance, False), "0.0"), vd.DateTime, Val(vd.ClubAngleOfAttack), Val(vd.ClubFaceAngle), Val(vd.ClubPathAngle), Convert(Val(vd.FlightTotalOLft), UnitType.Distance, False), Convert(Val(vd.FlightRollft), UnitType.Distance, False), vd.BallDescendingAngle, TwoClick, 0)
+                    AddRow(txtItem.Text, cnt, Val(score), Convert(Val(vd.BallSpeedFPS), UnitType.Speed, False), Val(vd.BallVerticalAngle), Val(vd.BallTotalSpin), Val(vd.BallBackSpin), Val(vd.BallSideSpin), Val(vd.BallSideAngle), Convert(Val(clubSpeedFPS), UnitType.Speed, False), Convert(Val(vd.FlightCarryDRft), UnitType.Distance, False), Convert(Val(vd.FlightCarryOLft), UnitType.Distance, False), Val(vd.FlightFlightTime), Convert(Val(vd.FlightTotalDRft), UnitType.Distance, False), Format(Convert(Val(vd.FlightMaxHeight), UnitType.Distance, False), "0.0"), vd.DateTime, Val(vd.ClubAngleOfAttack), Val(vd.ClubFaceAngle), Val(vd.ClubPathAngle), Convert(Val(vd.FlightTotalOLft), UnitType.Distance, False), Convert(Val(vd.FlightRollft), UnitType.Distance, False), vd.BallDescendingAngle, TwoClick, 0)
 
                     ' For a player who is not right-handed, side spin and side angle are negated
                     ' on this plot. The practice form plot below gets the unchanged signs.
@@ -295,7 +295,7 @@ Partial Public Class Form1
                     ' This blocks the UI thread for one second before the process files are copied
                     ' and the overlay image is loaded.
                     Call Threading.Thread.Sleep(1000)
-                    CopyVpProcessFiles(weHave) ' handle wiz video file copy also
+                    CopyVpProcessFiles(videoFileName) ' handle wiz video file copy also
                     If IsNothing(picBall.Image) = False Then
                         picBall.Image.Dispose()
                         picBall.Image = Nothing
@@ -309,7 +309,7 @@ Partial Public Class Form1
                     ' stored here for it to use.
                     If TwoClick = False And chkUsingVideo.Checked = True Then
                         gTwoClick = TwoClick
-                        gvfileName = StudentPath & "\" & weHave
+                        gvfileName = StudentPath & "\" & videoFileName
                         tmrVideoCapture.Enabled = True
                     End If
 

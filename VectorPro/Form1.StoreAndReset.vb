@@ -26,7 +26,7 @@ Partial Public Class Form1
         Dim cn As System.Data.OleDb.OleDbConnection = Nothing
         Try
 
-            Dim BallFileName As String
+            Dim VideoName As String
             Dim BallImageName As String
 
             Dim Success As Boolean = False
@@ -106,14 +106,14 @@ Partial Public Class Form1
                 ' The ID digits are part of the format string and come out unchanged after the
                 ' date. For ID 42 the names are the six-digit date followed by _42.avi, _42.bmp,
                 ' _42V.ann and _42F.ann. The date is today's date, not the shot's.
-                BallFileName = Trim(Format(Now, "yyMMdd_" & NewID)) & ".avi"
+                VideoName = Trim(Format(Now, "yyMMdd_" & NewID)) & ".avi"
                 BallImageName = Trim(Format(Now, "yyMMdd_" & NewID)) & ".bmp" 'extension changed 10/1/2015
-                VideoFileName = BallFileName
+                VideoFileName = VideoName
                 AnnotationVideoName = Trim(Format(Now, "yyMMdd_" & NewID)) & "V.ann"
                 AnnotationFlagName = Trim(Format(Now, "yyMMdd_" & NewID)) & "F.ann"
                 ' This second statement stores the file names on the row, because they need the
                 ' new ID.
-                sCmd = "UPDATE tShotData SET VideoFile = '" & BallFileName & "', BallFile = '" & BallImageName & "', AnnotationVideoFile = '" & AnnotationVideoName & "', AnnotationFlagFile = '" & AnnotationFlagName & "' where ID = " & NewID & ";"
+                sCmd = "UPDATE tShotData SET VideoFile = '" & VideoName & "', BallFile = '" & BallImageName & "', AnnotationVideoFile = '" & AnnotationVideoName & "', AnnotationFlagFile = '" & AnnotationFlagName & "' where ID = " & NewID & ";"
 
                 Dim cmd2 As OleDb.OleDbCommand = New OleDb.OleDbCommand(sCmd, cn)
                 cmd2.Connection.Open()
@@ -149,9 +149,9 @@ Partial Public Class Form1
 
                 ' The names are those the shot's files were stored under, which the file columns
                 ' in the database already hold.
-                BallFileName = Mid(sShotData(Val(ShotNbr)).videoFile, InStrRev(sShotData(Val(ShotNbr)).videoFile, "\") + 1)
+                VideoName = Mid(sShotData(Val(ShotNbr)).videoFile, InStrRev(sShotData(Val(ShotNbr)).videoFile, "\") + 1)
                 BallImageName = Mid(sShotData(Val(ShotNbr)).BallFile, InStrRev(sShotData(Val(ShotNbr)).BallFile, "\") + 1)
-                VideoFileName = BallFileName
+                VideoFileName = VideoName
                 AnnotationVideoName = sShotData(Val(ShotNbr)).AnnotationVideoFile
                 AnnotationFlagName = sShotData(Val(ShotNbr)).AnnotationFlagFile
 
@@ -477,7 +477,7 @@ Partial Public Class Form1
     Friend Sub resetGrid()
 
         Dim gridRowCnt, cc, rrr As Integer
-        Dim grayBackColor As C1.Win.C1FlexGrid.CellStyle
+        Dim csWhite As C1.Win.C1FlexGrid.CellStyle
 
         ' Row 0 is the header. Row 1 is removed until only the header remains.
         If grdShot.Rows.Count > 1 Then
@@ -489,14 +489,14 @@ Partial Public Class Form1
                 End If
             Next
         End If
-        grayBackColor = grdShot.Styles.Add("White") ' have grid on a gray background with white row color
-        grayBackColor.BackColor = Color.White
-        grayBackColor.ForeColor = Color.Black
+        csWhite = grdShot.Styles.Add("White") ' have grid on a gray background with white row color
+        csWhite.BackColor = Color.White
+        csWhite.ForeColor = Color.Black
 
         ' Clears and paints white rows 1–15 and columns 1–13 of grdAnal.
         For cc = 1 To 13
             For rrr = 1 To 15
-                grdAnal.SetCellStyle(rrr, cc, grayBackColor)
+                grdAnal.SetCellStyle(rrr, cc, csWhite)
                 grdAnal.SetData(rrr, cc, Nothing, True)
             Next
         Next
