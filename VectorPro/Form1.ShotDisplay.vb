@@ -26,16 +26,12 @@ Partial Public Class Form1
         ' display as it was while the rest of the shot still loads.
         On Error GoTo Err_Handler
 
-        Dim lastShot As Integer
-
         lmsgTerminated2.Text = ""
 
         ' This runs before any field is changed to the new shot.
         SaveAnnotation()
         ' Drawings from here on are saved with this shot.
         annVideoFileName = sShotData(ShotNbr).AnnotationVideoFile
-
-        lastShot = CurrentShortNbr
 
         Dim tmpProfile As New VectorProfile
 

@@ -264,17 +264,15 @@ Partial Public Class Form1
                     Call CalcAvg()
                     If TwoClick = False Then
                         ' Test if shot is duplicate and if same then adjust shotnbr
-                        Dim k = grdShot.Rows.Count - 1, nbr, y As Integer
+                        Dim k = grdShot.Rows.Count - 1, nbr As Integer
                         For nbr = 1 To k
                             If CStr(grdShot.GetData(nbr, "Item0")) = txtItem.Text Then ' find a match
                                 cnt = grdShot.GetData(nbr, 2) + 1
-                                y = nbr
                             End If
                         Next
 
                         If cnt = 0 Then cnt = 1
                         If k = 0 Then cnt = 1
-                        If y = 0 Then y = k
 
                         sShotData(Val(lShotCnt.Text)).shotNbr = cnt
                     End If
