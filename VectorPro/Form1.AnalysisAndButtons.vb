@@ -269,7 +269,7 @@ Partial Public Class Form1
         Next
 
         Select Case currVisual
-            Case 1 'Instructor
+            Case Session.Instruction
                 lPracticeInfo.Visible = False
                 picNavSm.Visible = False
                 txtItem.Visible = True
@@ -290,7 +290,7 @@ Partial Public Class Form1
 
                 lSkill.Visible = True
 
-            Case 2 'Practice
+            Case Session.Practice
                 picNavSm.Visible = False
                 txtItem.Visible = True
                 panInstruction.Visible = False
@@ -312,7 +312,7 @@ Partial Public Class Form1
                     lPracticeInfo.BringToFront()
                 End If
 
-            Case 3   'Fitting
+            Case Session.Fitting
                 panInstruction.Visible = False
                 lPracticeInfo.Visible = False
                 picNavSm.Visible = True

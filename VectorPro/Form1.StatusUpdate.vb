@@ -83,7 +83,7 @@ Partial Public Class Form1
                     If CVideo.Dev_Lost = False Then ' only start it once so both cameras do not run when the 2nd one is connecting
                         If CVideo.LiveVideoRunning Then
                             CVideo.BringToFront()
-                            If currVisual = 1 Then
+                            If currVisual = Session.Instruction Then
                                 lStatus.BringToFront()
                             End If
                             CVideo.StartCapture()
@@ -107,7 +107,7 @@ Partial Public Class Form1
                         lmsgTerminated2.Left = 864
                         lmsgTerminated2.BringToFront()
                     End If
-                    If currVisual = 1 Then
+                    If currVisual = Session.Instruction Then
                         lStatus.SendToBack()
                     End If
                     If IsNothing(picBall.Image) = False Then
@@ -299,7 +299,7 @@ Partial Public Class Form1
                         picBall.Image = Nothing
                     End If
                     picBall.Image = GetPicImage(vpProcessPath & "\vpCompOverlay.bmp")
-                    If currVisual = 1 Then
+                    If currVisual = Session.Instruction Then
                         lStatus.SendToBack()
                     End If
 

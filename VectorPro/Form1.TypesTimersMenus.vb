@@ -519,9 +519,9 @@ Partial Public Class Form1
         ' of playing.
         If Len(Dir(gvfileName)) > 0 Then
             Me.CVideo.SendToBack()
-            ' The status label is sent behind only when currVisual is 1, so it does not cover the
+            ' The status label is sent behind only in the instruction view, so it does not cover the
             ' player.
-            If currVisual = 1 Then lStatus.SendToBack()
+            If currVisual = Session.Instruction Then lStatus.SendToBack()
             Me.Player1.BringToFront()
             Me.Player1.playFile(gvfileName)
         Else
