@@ -523,9 +523,9 @@ Partial Public Class Form1
 
     ' reload the grid with entire session shot data (single user)
     Friend Sub reloadGrid()
-        Dim oldsw As String = ""
+        Dim prevItem As String = ""
         Dim shtcnt As Integer
-        Dim newsw As Integer = 0
+        Dim itemShotNbr As Integer = 0
 
         ' Rows before CurrentShortNbr - 1 are added with loadingDataFlag True. From that row on,
         ' or from the start when CurrentShortNbr is 1, they are added with it False.
@@ -534,9 +534,9 @@ Partial Public Class Form1
         ' least that many entries.
         For shtcnt = 1 To Val(lShotMaxCnt.Text)
 
-            If oldsw <> sShotData(shtcnt).Item Then
-                newsw = 1
-                oldsw = sShotData(shtcnt).Item
+            If prevItem <> sShotData(shtcnt).Item Then
+                itemShotNbr = 1
+                prevItem = sShotData(shtcnt).Item
             End If
 
             If shtcnt = CurrentShortNbr - 1 Or CurrentShortNbr = 1 Then
@@ -545,10 +545,10 @@ Partial Public Class Form1
 
             ' Speeds and distances go through Convert for the display units. The club angles have
             ' their last character stripped before Val; the launch angle is kept as a number.
-            AddRow(sShotData(shtcnt).Item, newsw, Val(sShotData(shtcnt).score), Convert(Val(sShotData(shtcnt).ballspeed), UnitType.Speed, False), Val(sShotData(shtcnt).launchAngle), Val(sShotData(shtcnt).TotalSpin), Val(sShotData(shtcnt).backSpin), Val(sShotData(shtcnt).sideSpin), Val(sShotData(shtcnt).sideAngle), Convert(Val(sShotData(shtcnt).clubspeed), UnitType.Speed, False), Convert(Val(sShotData(shtcnt).carryDist), UnitType.Distance, False), Convert(Val(sShotData(shtcnt).carryOffline), UnitType.Distance, False), Val(sShotData(shtcnt).flightTime), Convert(Val(sShotData(shtcnt).TotalDist), UnitType.Distance, False), Format(Convert(CDbl(sShotData(shtcnt).maxHeight), UnitType.Distance, False), "0.0"), sShotData(shtcnt).DateCreated, Val(StripDegree(sShotData(shtcnt).clubAttack)), Val(StripDegree(sShotData(shtcnt).clubFaceAngle)), Val(StripDegree(sShotData(shtcnt).clubPath)), Format(Convert(CDbl(sShotData(shtcnt).TotalOffLine), UnitType.Distance, False), "0.0"), Format(Convert(CDbl(sShotData(shtcnt).roll), UnitType.Distance, False), "0.0"), CDbl(sShotData(shtcnt).descendingAngle), False, 0)
+            AddRow(sShotData(shtcnt).Item, itemShotNbr, Val(sShotData(shtcnt).score), Convert(Val(sShotData(shtcnt).ballspeed), UnitType.Speed, False), Val(sShotData(shtcnt).launchAngle), Val(sShotData(shtcnt).TotalSpin), Val(sShotData(shtcnt).backSpin), Val(sShotData(shtcnt).sideSpin), Val(sShotData(shtcnt).sideAngle), Convert(Val(sShotData(shtcnt).clubspeed), UnitType.Speed, False), Convert(Val(sShotData(shtcnt).carryDist), UnitType.Distance, False), Convert(Val(sShotData(shtcnt).carryOffline), UnitType.Distance, False), Val(sShotData(shtcnt).flightTime), Convert(Val(sShotData(shtcnt).TotalDist), UnitType.Distance, False), Format(Convert(CDbl(sShotData(shtcnt).maxHeight), UnitType.Distance, False), "0.0"), sShotData(shtcnt).DateCreated, Val(StripDegree(sShotData(shtcnt).clubAttack)), Val(StripDegree(sShotData(shtcnt).clubFaceAngle)), Val(StripDegree(sShotData(shtcnt).clubPath)), Format(Convert(CDbl(sShotData(shtcnt).TotalOffLine), UnitType.Distance, False), "0.0"), Format(Convert(CDbl(sShotData(shtcnt).roll), UnitType.Distance, False), "0.0"), CDbl(sShotData(shtcnt).descendingAngle), False, 0)
 
 
-            newsw = newsw + 1
+            itemShotNbr = itemShotNbr + 1
         Next shtcnt
         loadingDataFlag = False
 
