@@ -22,9 +22,9 @@ Partial Public Class Form1
         Dim d As Double
         Dim t As Double
         Dim Roll As Double
-        Dim flightValue4 As Double
-        Dim flightValue6 As Double
-        Dim flightValue7 As Double
+        Dim totalOffline As Double
+        Dim maxAltitude As Double
+        Dim flightTime As Double
         Dim hitRow As Integer
         Dim hitCol As Integer
 
@@ -40,7 +40,7 @@ Partial Public Class Form1
 
         'Calculate orginal carry and total
 
-        Call profileFitting.GetFlight(d, v, t, flightValue4, Roll, flightValue6, flightValue7)
+        Call profileFitting.GetFlight(d, v, t, totalOffline, Roll, maxAltitude, flightTime)
         ' The baseline flight is read before the loop because each FlyBall call in the loop is
         ' followed by its own GetFlight. Any later read would return a table cell's flight instead
         ' of the shot's.
@@ -57,12 +57,12 @@ Partial Public Class Form1
 
         'Populate the spinrate row heading
         Dim bsStart As Integer
-        Dim NumIterations As Integer
+        Dim bsMin As Integer
         Dim j As Integer
         Dim interval As Integer
 
         bsStart = 500
-        NumIterations = 0
+        bsMin = 0
         interval = 250
 
         ' Rounds backspin down to a multiple of 500 and then steps 7 intervals of 250 lower. For
@@ -73,7 +73,7 @@ Partial Public Class Form1
 
         ' Keeps the spin headings from going negative. For example, a backspin of 1200 would give
         ' -1250, which is raised to 0, so that table runs from 0 to 3500.
-        If bsStart < NumIterations Then bsStart = NumIterations
+        If bsStart < bsMin Then bsStart = bsMin
 
         j = 1
         While j < 16
@@ -82,25 +82,25 @@ Partial Public Class Form1
             j += 1
         End While
 
-        Dim cs As CellStyle
-        Dim cs2 As CellStyle
-        Dim cs3 As CellStyle
-        Dim cs4 As CellStyle
-        cs2 = grdAnal.Styles.Add("Red")
-        cs2.BackColor = Color.Red
-        cs2.ForeColor = Color.White
+        Dim csBlack As CellStyle
+        Dim csRed As CellStyle
+        Dim csGreen As CellStyle
+        Dim csYellow As CellStyle
+        csRed = grdAnal.Styles.Add("Red")
+        csRed.BackColor = Color.Red
+        csRed.ForeColor = Color.White
 
-        cs = grdAnal.Styles.Add("Black")
-        cs.BackColor = Color.Black
-        cs.ForeColor = Color.White
+        csBlack = grdAnal.Styles.Add("Black")
+        csBlack.BackColor = Color.Black
+        csBlack.ForeColor = Color.White
 
-        cs3 = grdAnal.Styles.Add("Green")
-        cs3.BackColor = Color.LimeGreen
-        cs3.ForeColor = Color.White
+        csGreen = grdAnal.Styles.Add("Green")
+        csGreen.BackColor = Color.LimeGreen
+        csGreen.ForeColor = Color.White
 
-        cs4 = grdAnal.Styles.Add("Yellow")
-        cs4.BackColor = Color.Yellow
-        cs4.ForeColor = Color.Black
+        csYellow = grdAnal.Styles.Add("Yellow")
+        csYellow.BackColor = Color.Yellow
+        csYellow.ForeColor = Color.Black
 
         Dim done As Boolean = False
         Dim LaunchColumn As Integer
@@ -121,21 +121,21 @@ Partial Public Class Form1
         Roll = Convert(Roll * 3, UnitType.Distance, False)
 
         'Loop through table to find the shot
-        For SpinRow = 1 To 13
-            For LaunchColumn = 1 To 15
-                If SpinRow = 1 Then
-                    ' In this loop SpinRow indexes grid columns, whose row-0 headings are launch
-                    ' angles, and LaunchColumn indexes grid rows, whose column-0 headings are spin
-                    ' rates. SpinRow runs 1 to 13, which covers the 13 launch headings, and
-                    ' LaunchColumn runs 1 to 15, which covers the 15 spin headings.
-                    Call profileFitting.FlyBall(ballSpeed, grdAnal.GetData(0, SpinRow), grdAnal.GetData(LaunchColumn, 0), sideSpin, sideAngle, False) 'Call the simulator to get values
+        For LaunchColumn = 1 To 13
+            For SpinRow = 1 To 15
+                If LaunchColumn = 1 Then
+                    ' In this loop LaunchColumn indexes grid columns, whose row-0 headings are launch
+                    ' angles, and SpinRow indexes grid rows, whose column-0 headings are spin
+                    ' rates. LaunchColumn runs 1 to 13, which covers the 13 launch headings, and
+                    ' SpinRow runs 1 to 15, which covers the 15 spin headings.
+                    Call profileFitting.FlyBall(ballSpeed, grdAnal.GetData(0, LaunchColumn), grdAnal.GetData(SpinRow, 0), sideSpin, sideAngle, False) 'Call the simulator to get values
                 Else
-                    Call profileFitting.FlyBall(ballSpeed, grdAnal.GetData(0, SpinRow), grdAnal.GetData(LaunchColumn, 0), sideSpin, sideAngle, False) 'Call the simulator to get values
+                    Call profileFitting.FlyBall(ballSpeed, grdAnal.GetData(0, LaunchColumn), grdAnal.GetData(SpinRow, 0), sideSpin, sideAngle, False) 'Call the simulator to get values
 
                 End If
 
 
-                Call profileFitting.GetFlight(carry1, v, total1, flightValue4, roll1, flightValue6, flightValue7)
+                Call profileFitting.GetFlight(carry1, v, total1, totalOffline, roll1, maxAltitude, flightTime)
 
                 'Convert simulator values to UOM
                 carry1 = Convert(carry1 * 3, UnitType.Distance, False)
@@ -152,38 +152,38 @@ Partial Public Class Form1
                         ' red, and higher is green.
                         Select Case carry1
                             Case Is < (d - 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs2)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csRed)
 
                             Case Is > (d + 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs3)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csGreen)
 
                             Case Else
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csBlack)
                         End Select
 
-                        grdAnal.SetData(LaunchColumn, SpinRow, carry1, True)
+                        grdAnal.SetData(SpinRow, LaunchColumn, carry1, True)
 
 
                     Case "Total", My.Resources.JapaneseRes.Total
                         Select Case total1
                             Case Is < (t - 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs2)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csRed)
                             Case Is > (t + 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs3)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csGreen)
                             Case Else
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csBlack)
                         End Select
-                        grdAnal.SetData(LaunchColumn, SpinRow, total1, True)
+                        grdAnal.SetData(SpinRow, LaunchColumn, total1, True)
                     Case "Roll", My.Resources.JapaneseRes.Roll
                         Select Case roll1
                             Case Is < (Roll - 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs2)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csRed)
                             Case Is > (Roll + 1)
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs3)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csGreen)
                             Case Else
-                                grdAnal.SetCellStyle(LaunchColumn, SpinRow, cs)
+                                grdAnal.SetCellStyle(SpinRow, LaunchColumn, csBlack)
                         End Select
-                        grdAnal.SetData(LaunchColumn, SpinRow, roll1, True)
+                        grdAnal.SetData(SpinRow, LaunchColumn, roll1, True)
                 End Select
 
                 If Not done Then
@@ -192,26 +192,26 @@ Partial Public Class Form1
                     ' as the match. The yellow cell is then moved back one column and/or one row
                     ' when the previous heading is closer to the measured value. This happens only
                     ' once per call.
-                    If grdAnal.GetData(0, SpinRow) >= launchAngle And grdAnal.GetData(LaunchColumn, 0) >= backSpin Then
-                        leftLaunch = grdAnal.GetData(0, SpinRow) - launchAngle
-                        rightLaunch = Math.Abs(grdAnal.GetData(0, SpinRow - 1) - launchAngle)
-                        upperSpin = grdAnal.GetData(LaunchColumn, 0) - backSpin
-                        lowerSpin = Math.Abs(grdAnal.GetData(LaunchColumn - 1, 0) - backSpin)
+                    If grdAnal.GetData(0, LaunchColumn) >= launchAngle And grdAnal.GetData(SpinRow, 0) >= backSpin Then
+                        leftLaunch = grdAnal.GetData(0, LaunchColumn) - launchAngle
+                        rightLaunch = Math.Abs(grdAnal.GetData(0, LaunchColumn - 1) - launchAngle)
+                        upperSpin = grdAnal.GetData(SpinRow, 0) - backSpin
+                        lowerSpin = Math.Abs(grdAnal.GetData(SpinRow - 1, 0) - backSpin)
 
                         If leftLaunch > rightLaunch Then
-                            hitCol = SpinRow - 1
+                            hitCol = LaunchColumn - 1
                         Else
-                            hitCol = SpinRow
+                            hitCol = LaunchColumn
                         End If
                         If upperSpin > lowerSpin Then
-                            hitRow = LaunchColumn - 1
+                            hitRow = SpinRow - 1
                         Else
-                            hitRow = LaunchColumn
+                            hitRow = SpinRow
                         End If
 
                         ' This stops the highlight from landing on the spin-heading row.
                         If hitRow = 0 Then hitRow = 1
-                        grdAnal.SetCellStyle(hitRow, hitCol, cs4)
+                        grdAnal.SetCellStyle(hitRow, hitCol, csYellow)
                         done = True
                     End If
                 End If
@@ -231,8 +231,6 @@ Partial Public Class Form1
         On Error Resume Next
         ' picNav stays disabled while the panels are switched and is re-enabled at the end.
         picNav.Enabled = False
-
-        Dim currW As New VectorProfile
 
         Dim i As Integer
 
@@ -271,7 +269,7 @@ Partial Public Class Form1
         Next
 
         Select Case currVisual
-            Case 1 'Instructor
+            Case Session.Instruction
                 lPracticeInfo.Visible = False
                 picNavSm.Visible = False
                 txtItem.Visible = True
@@ -292,7 +290,7 @@ Partial Public Class Form1
 
                 lSkill.Visible = True
 
-            Case 2 'Practice
+            Case Session.Practice
                 picNavSm.Visible = False
                 txtItem.Visible = True
                 panInstruction.Visible = False
@@ -314,7 +312,7 @@ Partial Public Class Form1
                     lPracticeInfo.BringToFront()
                 End If
 
-            Case 3   'Fitting
+            Case Session.Fitting
                 panInstruction.Visible = False
                 lPracticeInfo.Visible = False
                 picNavSm.Visible = True

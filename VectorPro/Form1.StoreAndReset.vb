@@ -26,7 +26,7 @@ Partial Public Class Form1
         Dim cn As System.Data.OleDb.OleDbConnection = Nothing
         Try
 
-            Dim BallFileName As String
+            Dim VideoName As String
             Dim BallImageName As String
 
             Dim Success As Boolean = False
@@ -106,14 +106,14 @@ Partial Public Class Form1
                 ' The ID digits are part of the format string and come out unchanged after the
                 ' date. For ID 42 the names are the six-digit date followed by _42.avi, _42.bmp,
                 ' _42V.ann and _42F.ann. The date is today's date, not the shot's.
-                BallFileName = Trim(Format(Now, "yyMMdd_" & NewID)) & ".avi"
+                VideoName = Trim(Format(Now, "yyMMdd_" & NewID)) & ".avi"
                 BallImageName = Trim(Format(Now, "yyMMdd_" & NewID)) & ".bmp" 'extension changed 10/1/2015
-                VideoFileName = BallFileName
+                VideoFileName = VideoName
                 AnnotationVideoName = Trim(Format(Now, "yyMMdd_" & NewID)) & "V.ann"
                 AnnotationFlagName = Trim(Format(Now, "yyMMdd_" & NewID)) & "F.ann"
                 ' This second statement stores the file names on the row, because they need the
                 ' new ID.
-                sCmd = "UPDATE tShotData SET VideoFile = '" & BallFileName & "', BallFile = '" & BallImageName & "', AnnotationVideoFile = '" & AnnotationVideoName & "', AnnotationFlagFile = '" & AnnotationFlagName & "' where ID = " & NewID & ";"
+                sCmd = "UPDATE tShotData SET VideoFile = '" & VideoName & "', BallFile = '" & BallImageName & "', AnnotationVideoFile = '" & AnnotationVideoName & "', AnnotationFlagFile = '" & AnnotationFlagName & "' where ID = " & NewID & ";"
 
                 Dim cmd2 As OleDb.OleDbCommand = New OleDb.OleDbCommand(sCmd, cn)
                 cmd2.Connection.Open()
@@ -149,9 +149,9 @@ Partial Public Class Form1
 
                 ' The names are those the shot's files were stored under, which the file columns
                 ' in the database already hold.
-                BallFileName = Mid(sShotData(Val(ShotNbr)).videoFile, InStrRev(sShotData(Val(ShotNbr)).videoFile, "\") + 1)
+                VideoName = Mid(sShotData(Val(ShotNbr)).videoFile, InStrRev(sShotData(Val(ShotNbr)).videoFile, "\") + 1)
                 BallImageName = Mid(sShotData(Val(ShotNbr)).BallFile, InStrRev(sShotData(Val(ShotNbr)).BallFile, "\") + 1)
-                VideoFileName = BallFileName
+                VideoFileName = VideoName
                 AnnotationVideoName = sShotData(Val(ShotNbr)).AnnotationVideoFile
                 AnnotationFlagName = sShotData(Val(ShotNbr)).AnnotationFlagFile
 
@@ -477,8 +477,7 @@ Partial Public Class Form1
     Friend Sub resetGrid()
 
         Dim gridRowCnt, cc, rrr As Integer
-        Dim sNothing As String
-        Dim grayBackColor As C1.Win.C1FlexGrid.CellStyle
+        Dim csWhite As C1.Win.C1FlexGrid.CellStyle
 
         ' Row 0 is the header. Row 1 is removed until only the header remains.
         If grdShot.Rows.Count > 1 Then
@@ -490,16 +489,14 @@ Partial Public Class Form1
                 End If
             Next
         End If
-        grayBackColor = grdShot.Styles.Add("White") ' have grid on a gray background with white row color
-        grayBackColor.BackColor = Color.White
-        grayBackColor.ForeColor = Color.Black
+        csWhite = grdShot.Styles.Add("White") ' have grid on a gray background with white row color
+        csWhite.BackColor = Color.White
+        csWhite.ForeColor = Color.Black
 
-        sNothing = ""
         ' Clears and paints white rows 1–15 and columns 1–13 of grdAnal.
         For cc = 1 To 13
             For rrr = 1 To 15
-                sNothing = ""
-                grdAnal.SetCellStyle(rrr, cc, grayBackColor)
+                grdAnal.SetCellStyle(rrr, cc, csWhite)
                 grdAnal.SetData(rrr, cc, Nothing, True)
             Next
         Next
@@ -526,9 +523,9 @@ Partial Public Class Form1
 
     ' reload the grid with entire session shot data (single user)
     Friend Sub reloadGrid()
-        Dim oldsw As String = ""
+        Dim prevItem As String = ""
         Dim shtcnt As Integer
-        Dim newsw As Integer = 0
+        Dim itemShotNbr As Integer = 0
 
         ' Rows before CurrentShortNbr - 1 are added with loadingDataFlag True. From that row on,
         ' or from the start when CurrentShortNbr is 1, they are added with it False.
@@ -537,9 +534,9 @@ Partial Public Class Form1
         ' least that many entries.
         For shtcnt = 1 To Val(lShotMaxCnt.Text)
 
-            If oldsw <> sShotData(shtcnt).Item Then
-                newsw = 1
-                oldsw = sShotData(shtcnt).Item
+            If prevItem <> sShotData(shtcnt).Item Then
+                itemShotNbr = 1
+                prevItem = sShotData(shtcnt).Item
             End If
 
             If shtcnt = CurrentShortNbr - 1 Or CurrentShortNbr = 1 Then
@@ -548,10 +545,10 @@ Partial Public Class Form1
 
             ' Speeds and distances go through Convert for the display units. The club angles have
             ' their last character stripped before Val; the launch angle is kept as a number.
-            AddRow(sShotData(shtcnt).Item, newsw, Val(sShotData(shtcnt).score), Convert(Val(sShotData(shtcnt).ballspeed), UnitType.Speed, False), Val(sShotData(shtcnt).launchAngle), Val(sShotData(shtcnt).TotalSpin), Val(sShotData(shtcnt).backSpin), Val(sShotData(shtcnt).sideSpin), Val(sShotData(shtcnt).sideAngle), Convert(Val(sShotData(shtcnt).clubspeed), UnitType.Speed, False), Convert(Val(sShotData(shtcnt).carryDist), UnitType.Distance, False), Convert(Val(sShotData(shtcnt).carryOffline), UnitType.Distance, False), Val(sShotData(shtcnt).flightTime), Convert(Val(sShotData(shtcnt).TotalDist), UnitType.Distance, False), Format(Convert(CDbl(sShotData(shtcnt).maxHeight), UnitType.Distance, False), "0.0"), sShotData(shtcnt).DateCreated, Val(StripDegree(sShotData(shtcnt).clubAttack)), Val(StripDegree(sShotData(shtcnt).clubFaceAngle)), Val(StripDegree(sShotData(shtcnt).clubPath)), Format(Convert(CDbl(sShotData(shtcnt).TotalOffLine), UnitType.Distance, False), "0.0"), Format(Convert(CDbl(sShotData(shtcnt).roll), UnitType.Distance, False), "0.0"), CDbl(sShotData(shtcnt).descendingAngle), False, 0)
+            AddRow(sShotData(shtcnt).Item, itemShotNbr, Val(sShotData(shtcnt).score), Convert(Val(sShotData(shtcnt).ballspeed), UnitType.Speed, False), Val(sShotData(shtcnt).launchAngle), Val(sShotData(shtcnt).TotalSpin), Val(sShotData(shtcnt).backSpin), Val(sShotData(shtcnt).sideSpin), Val(sShotData(shtcnt).sideAngle), Convert(Val(sShotData(shtcnt).clubspeed), UnitType.Speed, False), Convert(Val(sShotData(shtcnt).carryDist), UnitType.Distance, False), Convert(Val(sShotData(shtcnt).carryOffline), UnitType.Distance, False), Val(sShotData(shtcnt).flightTime), Convert(Val(sShotData(shtcnt).TotalDist), UnitType.Distance, False), Format(Convert(CDbl(sShotData(shtcnt).maxHeight), UnitType.Distance, False), "0.0"), sShotData(shtcnt).DateCreated, Val(StripDegree(sShotData(shtcnt).clubAttack)), Val(StripDegree(sShotData(shtcnt).clubFaceAngle)), Val(StripDegree(sShotData(shtcnt).clubPath)), Format(Convert(CDbl(sShotData(shtcnt).TotalOffLine), UnitType.Distance, False), "0.0"), Format(Convert(CDbl(sShotData(shtcnt).roll), UnitType.Distance, False), "0.0"), CDbl(sShotData(shtcnt).descendingAngle), False, 0)
 
 
-            newsw = newsw + 1
+            itemShotNbr = itemShotNbr + 1
         Next shtcnt
         loadingDataFlag = False
 

@@ -27,7 +27,7 @@ Partial Public Class Form1
 
         ' This check must stay ahead of the general saved-session exit below; otherwise a 303
         ' while a saved session is open would be dropped without showing the message.
-        If ViewingSavedSession = True And msg = 303 Then ' tried to impact for saved session so show message
+        If ViewingSavedSession = True And msg = VectorData.vData.vpStatus.VP_OPS_ANALYSIS_COMPLETE Then ' tried to impact for saved session so show message
             frm.ShowDialog(Me)
             Exit Sub
         End If
@@ -46,16 +46,15 @@ Partial Public Class Form1
             lmsgTerminated2.Tag = 0
         End If
 
-        Dim weHave As String = ""
+        Dim videoFileName As String = ""
         Dim annFlagFileName As String = ""
-        Dim cProfile As New VectorProfile
         Dim score As String = ""
         Dim savedMsg As frmMsg
         Dim cnt As Integer
 
         With vd
             Select Case msg
-                Case &H12D ' 301 Tee Off
+                Case VectorData.vData.vpStatus.VP_OPS_TEE_OFF
                     ' This flag is cleared before the zoom and two-click exits, so it is cleared
                     ' on every tee-off.
                     Club_Sensor.Set_Tmr_Reset_DataReady = False
@@ -84,7 +83,7 @@ Partial Public Class Form1
                     If CVideo.Dev_Lost = False Then ' only start it once so both cameras do not run when the 2nd one is connecting
                         If CVideo.LiveVideoRunning Then
                             CVideo.BringToFront()
-                            If currVisual = 1 Then
+                            If currVisual = Session.Instruction Then
                                 lStatus.BringToFront()
                             End If
                             CVideo.StartCapture()
@@ -92,7 +91,7 @@ Partial Public Class Form1
                     End If
                     If ShowMsg Then fd.AddMsg("Tee Off")
 
-                Case &H12E ' 302 Terminated
+                Case VectorData.vData.vpStatus.VP_OPS_ANALYSIS_TERMINATED
                     Club_Sensor.Reset_All_DataReady_Flags()
                     VideoReady = False
                     If ZoomFlag = True Then Exit Sub
@@ -108,7 +107,7 @@ Partial Public Class Form1
                         lmsgTerminated2.Left = 864
                         lmsgTerminated2.BringToFront()
                     End If
-                    If currVisual = 1 Then
+                    If currVisual = Session.Instruction Then
                         lStatus.SendToBack()
                     End If
                     If IsNothing(picBall.Image) = False Then
@@ -119,18 +118,18 @@ Partial Public Class Form1
                     lmsgTerminated2.BringToFront()
                     If ShowMsg Then fd.AddMsg("Analysis Terminated")
 
-                Case &H12F ' 303 Impact Data Ready
+                Case VectorData.vData.vpStatus.VP_OPS_ANALYSIS_COMPLETE
                     ' A value of -1 makes GetClubInformation work out club speed itself. Any other
                     ' value is used as the measured club speed.
-                    Dim testD As Double = -1 ' need to know if passed in value or routine should do calc
+                    Dim clubSpeedFPS As Double = -1 ' need to know if passed in value or routine should do calc
 
                     If Club_Sensor.DataReady_Lazer = False Then
-                        vd.GetClubInformation(vd.BallSpeedFPS, vd.BallVerticalAngle, vd.BallBackSpin, vd.BallSideSpin, Val(vd.BallSideAngle), testD)
+                        vd.GetClubInformation(vd.BallSpeedFPS, vd.BallVerticalAngle, vd.BallBackSpin, vd.BallSideSpin, Val(vd.BallSideAngle), clubSpeedFPS)
                     Else
                         ' The laser speed is rounded to one decimal through a string, e.g. 95.46
                         ' becomes "95.5", which becomes 95.5.
-                        testD = Format(Club_Sensor.ClubSpeedLazerFPS, "0.0")
-                        vd.GetClubInformation(vd.BallSpeedFPS, vd.BallVerticalAngle, vd.BallBackSpin, vd.BallSideSpin, Val(vd.BallSideAngle), testD)
+                        clubSpeedFPS = Format(Club_Sensor.ClubSpeedLazerFPS, "0.0")
+                        vd.GetClubInformation(vd.BallSpeedFPS, vd.BallVerticalAngle, vd.BallBackSpin, vd.BallSideSpin, Val(vd.BallSideAngle), clubSpeedFPS)
                     End If
 
                     SetBallErrorMsg()
@@ -165,7 +164,7 @@ Partial Public Class Form1
                         lShotCnt.Text = CStr(CurrentShortNbr)
                     End If
                     ' Put data in table for Session_shots table
-                    insertShotData(uNameID, CurrSessionName, IIf(lClubTag = "1", "vls", lClubTag), Val(lShotCnt.Text), "None", testD, Val(vd.BallSpeedFPS), Val(vd.BallVerticalAngle), vd.BallBackSpin, vd.BallTotalSpin, vd.BallSideSpin, Val(Val(vd.FlightCarryDRft)), vd.BallSideAngle, Val(vd.FlightCarryOLft), vd.FlightFlightTime, vd.FlightMaxHeight, "feet", score, weHave, lLessonTag, currVisual, vd.ClubAngleOfAttack, vd.ClubPathAngle, vd.ClubFaceAngle, Val(vd.FlightTotalDRft), Val(vd.FlightTotalOLft), annVideoFileName, annFlagFileName, Val(vd.ClubEffectiveLoft), Val(vd.FlightRollft), Val(vd.BallDescendingAngle), TwoClick)
+                    insertShotData(uNameID, CurrSessionName, IIf(lClubTag = "1", "vls", lClubTag), Val(lShotCnt.Text), "None", clubSpeedFPS, Val(vd.BallSpeedFPS), Val(vd.BallVerticalAngle), vd.BallBackSpin, vd.BallTotalSpin, vd.BallSideSpin, Val(vd.FlightCarryDRft), vd.BallSideAngle, Val(vd.FlightCarryOLft), vd.FlightFlightTime, vd.FlightMaxHeight, "feet", score, videoFileName, lLessonTag, currVisual, vd.ClubAngleOfAttack, vd.ClubPathAngle, vd.ClubFaceAngle, Val(vd.FlightTotalDRft), Val(vd.FlightTotalOLft), annVideoFileName, annFlagFileName, Val(vd.ClubEffectiveLoft), Val(vd.FlightRollft), Val(vd.BallDescendingAngle), TwoClick)
                     ' Place Data on Screen
                     If CurrLanguage <> "Japanese" Then
                         ' Goldenrod marks a club speed that was calculated rather than measured by
@@ -229,7 +228,7 @@ Partial Public Class Form1
                     sShotData(Val(lShotCnt.Text)).carryOffline = vd.FlightCarryOLft
                     sShotData(Val(lShotCnt.Text)).flightTime = vd.FlightFlightTime
 
-                    sShotData(Val(lShotCnt.Text)).clubspeed = CStr(testD)
+                    sShotData(Val(lShotCnt.Text)).clubspeed = CStr(clubSpeedFPS)
                     sShotData(Val(lShotCnt.Text)).clubspeed_Calculated = IIf(Club_Sensor.DataReady_Lazer = False, True, False)
 
                     sShotData(Val(lShotCnt.Text)).effectiveLaunchAngle = vd.ClubEffectiveLoft
@@ -245,10 +244,10 @@ Partial Public Class Form1
                     sShotData(Val(lShotCnt.Text)).roll = Val(vd.FlightRollft)
                     sShotData(Val(lShotCnt.Text)).TotalDist = vd.FlightTotalDRft
                     sShotData(Val(lShotCnt.Text)).TotalOffLine = vd.FlightTotalOLft
-                    sShotData(Val(lShotCnt.Text)).videoFile = StudentPath & "\" & weHave
+                    sShotData(Val(lShotCnt.Text)).videoFile = StudentPath & "\" & videoFileName
                     ' The name is kept up to and including its first dot, then "bmp" is added,
                     ' e.g. "shot12.avi" becomes "shot12.bmp". A name with no dot gives just "bmp".
-                    sShotData(Val(lShotCnt.Text)).BallFile = StudentPath & "\" & Mid(weHave, 1, InStr(weHave, ".")) & "bmp"
+                    sShotData(Val(lShotCnt.Text)).BallFile = StudentPath & "\" & Mid(videoFileName, 1, InStr(videoFileName, ".")) & "bmp"
                     sShotData(Val(lShotCnt.Text)).AnnotationVideoFile = annVideoFileName
                     sShotData(Val(lShotCnt.Text)).AnnotationFlagFile = annFlagFileName
                     sShotData(Val(lShotCnt.Text)).clubPath = vd.ClubPathAngle
@@ -265,22 +264,20 @@ Partial Public Class Form1
                     Call CalcAvg()
                     If TwoClick = False Then
                         ' Test if shot is duplicate and if same then adjust shotnbr
-                        Dim k = grdShot.Rows.Count - 1, nbr, y As Integer
+                        Dim k = grdShot.Rows.Count - 1, nbr As Integer
                         For nbr = 1 To k
                             If CStr(grdShot.GetData(nbr, "Item0")) = txtItem.Text Then ' find a match
                                 cnt = grdShot.GetData(nbr, 2) + 1
-                                y = nbr
                             End If
                         Next
 
                         If cnt = 0 Then cnt = 1
                         If k = 0 Then cnt = 1
-                        If y = 0 Then y = k
 
                         sShotData(Val(lShotCnt.Text)).shotNbr = cnt
                     End If
 
-                    AddRow(txtItem.Text, cnt, Val(score), Convert(Val(vd.BallSpeedFPS), UnitType.Speed, False), Val(vd.BallVerticalAngle), Val(vd.BallTotalSpin), Val(vd.BallBackSpin), Val(vd.BallSideSpin), Val(vd.BallSideAngle), Convert(Val(testD), UnitType.Speed, False), Convert(Val(vd.FlightCarryDRft), UnitType.Distance, False), Convert(Val(vd.FlightCarryOLft), UnitType.Distance, False), Val(vd.FlightFlightTime), Convert(Val(vd.FlightTotalDRft), UnitType.Distance, False), Format(Convert(Val(vd.FlightMaxHeight), UnitType.Distance, False), "0.0"), vd.DateTime, Val(vd.ClubAngleOfAttack), Val(vd.ClubFaceAngle), Val(vd.ClubPathAngle), Convert(Val(vd.FlightTotalOLft), UnitType.Distance, False), Convert(Val(vd.FlightRollft), UnitType.Distance, False), vd.BallDescendingAngle, TwoClick, 0)
+                    AddRow(txtItem.Text, cnt, Val(score), Convert(Val(vd.BallSpeedFPS), UnitType.Speed, False), Val(vd.BallVerticalAngle), Val(vd.BallTotalSpin), Val(vd.BallBackSpin), Val(vd.BallSideSpin), Val(vd.BallSideAngle), Convert(Val(clubSpeedFPS), UnitType.Speed, False), Convert(Val(vd.FlightCarryDRft), UnitType.Distance, False), Convert(Val(vd.FlightCarryOLft), UnitType.Distance, False), Val(vd.FlightFlightTime), Convert(Val(vd.FlightTotalDRft), UnitType.Distance, False), Format(Convert(Val(vd.FlightMaxHeight), UnitType.Distance, False), "0.0"), vd.DateTime, Val(vd.ClubAngleOfAttack), Val(vd.ClubFaceAngle), Val(vd.ClubPathAngle), Convert(Val(vd.FlightTotalOLft), UnitType.Distance, False), Convert(Val(vd.FlightRollft), UnitType.Distance, False), vd.BallDescendingAngle, TwoClick, 0)
 
                     ' For a player who is not right-handed, side spin and side angle are negated
                     ' on this plot. The practice form plot below gets the unchanged signs.
@@ -296,13 +293,13 @@ Partial Public Class Form1
                     ' This blocks the UI thread for one second before the process files are copied
                     ' and the overlay image is loaded.
                     Call Threading.Thread.Sleep(1000)
-                    CopyVpProcessFiles(weHave) ' handle wiz video file copy also
+                    CopyVpProcessFiles(videoFileName) ' handle wiz video file copy also
                     If IsNothing(picBall.Image) = False Then
                         picBall.Image.Dispose()
                         picBall.Image = Nothing
                     End If
                     picBall.Image = GetPicImage(vpProcessPath & "\vpCompOverlay.bmp")
-                    If currVisual = 1 Then
+                    If currVisual = Session.Instruction Then
                         lStatus.SendToBack()
                     End If
 
@@ -310,7 +307,7 @@ Partial Public Class Form1
                     ' stored here for it to use.
                     If TwoClick = False And chkUsingVideo.Checked = True Then
                         gTwoClick = TwoClick
-                        gvfileName = StudentPath & "\" & weHave
+                        gvfileName = StudentPath & "\" & videoFileName
                         tmrVideoCapture.Enabled = True
                     End If
 

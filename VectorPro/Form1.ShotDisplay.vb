@@ -26,16 +26,12 @@ Partial Public Class Form1
         ' display as it was while the rest of the shot still loads.
         On Error GoTo Err_Handler
 
-        Dim lastShot As Integer
-
         lmsgTerminated2.Text = ""
 
         ' This runs before any field is changed to the new shot.
         SaveAnnotation()
         ' Drawings from here on are saved with this shot.
         annVideoFileName = sShotData(ShotNbr).AnnotationVideoFile
-
-        lastShot = CurrentShortNbr
 
         Dim tmpProfile As New VectorProfile
 
@@ -231,14 +227,13 @@ Err_Handler:
     Friend Sub SetDisplayValues()
 
         Dim tmpSpeed As Double
-        Dim tmpvData As vData = vd
 
         ' "--" means no shot is counted, so nothing is updated.
         If lShotCnt.Text = "--" Then
             Return
         End If
 
-        With tmpvData
+        With vd
 
             ' A distUnit other than these three leaves the distance labels and Tag as they were.
             Select Case distUnit

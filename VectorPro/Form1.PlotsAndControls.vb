@@ -122,7 +122,7 @@ Partial Public Class Form1
         profileFitting.ShowTopSideViewImages()
     End Sub
     Private Sub SinglePlotInstruction(ballSpeed As Double, launchAngle As Double, backSpin As Double, sideSpin As Double, sideAngle As Double, ballColor As Color)
-        ProfileInstruction.AdjTopViewHeight = 20
+        ProfileInstruction.AdjTopViewHeight = Y_DistAboveField
         ProfileInstruction.SetBaseImages()
         ProfileInstruction.PlotBallFlight(ballSpeed, launchAngle, backSpin, sideSpin, sideAngle, Color.Yellow)
         ProfileInstruction.SavePlotImages()
@@ -479,7 +479,7 @@ Partial Public Class Form1
     '************************************ show Help Start
     Private Sub ShowHelp()
         ' Only "Japanese" selects the Japanese guide. Every other language uses the English one.
-        If CStr(CurrLanguage) = "Japanese" Then
+        If CurrLanguage = "Japanese" Then
             ' Dir returns an empty string when the file is missing, so Len is 0 and the message is
             ' shown.
             If Len(Dir(Application.StartupPath & "\VectorPro User Guide - Japanese.pdf")) Then
