@@ -741,12 +741,12 @@ EntryPoint:="SendMessage")> _
 
 		Dim DataOK As Boolean = True
 		Dim ErrorMsg$ = ""
-		Dim i As Integer, nbrOfBytes As Integer, GolfTekByteStart As Integer = -1
+		Dim i As Integer, nbrOfBytes As Integer, MatByteStart As Integer = -1
 		Const BufferSize As Integer = 100
 		Dim ReadRawData(BufferSize) As Byte
 		nbrOfBytes = sp.BytesToRead
 
-		' ReadRawData has indices 0 to 100. GolfTekByteStart ends at the last 'g' that a whole
+		' ReadRawData has indices 0 to 100. MatByteStart ends at the last 'g' that a whole
 		' 13-byte frame follows (a data byte may be a 'g' too), and every field below is read at a
 		' fixed offset from it.
 		For i = 1 To nbrOfBytes
@@ -756,16 +756,16 @@ EntryPoint:="SendMessage")> _
 			' Look for SOT byte (ASCII 'g')
 			If (ReadRawData(i - 1) = 103) And (i + 12 <= nbrOfBytes) Then
 				' We've found the SOT byte, so store it's array index
-				GolfTekByteStart = i - 1
+				MatByteStart = i - 1
 			End If
 		Next
 
 		' Check for data
-		If ((GolfTekByteStart > -1) And (nbrOfBytes >= 13)) Then
+		If ((MatByteStart > -1) And (nbrOfBytes >= 13)) Then
 			DataOK = True
 			' Read the SOT data from the serial port
-			Club_Data2.SOT = ReadRawData(GolfTekByteStart)
-			Club_Data2.Packet_Format = ReadRawData(GolfTekByteStart + 1)
+			Club_Data2.SOT = ReadRawData(MatByteStart)
+			Club_Data2.Packet_Format = ReadRawData(MatByteStart + 1)
 			Club_Data2.Nbr_Of_Bytes = nbrOfBytes
 			'Do some checks on the data we've received to
 			'ensure that we've received a complete data frame
@@ -774,20 +774,20 @@ EntryPoint:="SendMessage")> _
 				ErrorMsg = ErrorMsg + vbCrLf + "Error: incomplete packet"
 			End If
 			'Continue reading and storing the data from the serial port
-			Club_Data2.BallSpeed100 = ReadRawData(GolfTekByteStart + 4)
-			Club_Data2.BallSpeed10 = ReadRawData(GolfTekByteStart + 5)
-			Club_Data2.BallSpeed1 = ReadRawData(GolfTekByteStart + 6)
-			Club_Data2.BallSpeed110 = ReadRawData(GolfTekByteStart + 7)
+			Club_Data2.BallSpeed100 = ReadRawData(MatByteStart + 4)
+			Club_Data2.BallSpeed10 = ReadRawData(MatByteStart + 5)
+			Club_Data2.BallSpeed1 = ReadRawData(MatByteStart + 6)
+			Club_Data2.BallSpeed110 = ReadRawData(MatByteStart + 7)
 
-			Club_Data2.BallDirection = (ReadRawData(GolfTekByteStart + 8))
+			Club_Data2.BallDirection = (ReadRawData(MatByteStart + 8))
 			'Data comes in ADSX3 like +131 = 31 degrees right
 			'Data comes in ADSX3 like -131 = 31 degrees left
 
-			Club_Data2.BallDirectionAngle10 = (ReadRawData(GolfTekByteStart + 9))
-			Club_Data2.BallDirectionAngle1 = (ReadRawData(GolfTekByteStart + 10))
+			Club_Data2.BallDirectionAngle10 = (ReadRawData(MatByteStart + 9))
+			Club_Data2.BallDirectionAngle1 = (ReadRawData(MatByteStart + 10))
 
-			Club_Data2.CheckSum = ReadRawData(GolfTekByteStart + 11)
-			Club_Data2.EOT = ReadRawData(GolfTekByteStart + 12)
+			Club_Data2.CheckSum = ReadRawData(MatByteStart + 11)
+			Club_Data2.EOT = ReadRawData(MatByteStart + 12)
 			If (Club_Data2.EOT <> 13) Then
 				DataOK = False
 				ErrorMsg = ErrorMsg + vbCrLf + "Error: EOT not found"
